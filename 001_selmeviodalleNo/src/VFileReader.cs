@@ -1,0 +1,6 @@
+namespace selmevio.dalleNo
+{
+    public class VFileReader
+    {
+    }
+}

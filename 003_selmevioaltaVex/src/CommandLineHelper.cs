@@ -1,0 +1,10 @@
+namespace selmevio.altaVex
+{
+    public class CommandLineHelper
+    {
+        public CommandLineHelper()
+        {
+            
+        }
+    }
+}

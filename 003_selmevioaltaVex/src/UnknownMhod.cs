@@ -1,0 +1,8 @@
+namespace selmevio.altaVex
+{
+    internal class UnknownMhod : TrackDbBase
+    {
+        private byte[] data;
+        public UnknownMhod(bool isbe) : base(isbe){ }
+    }
+}

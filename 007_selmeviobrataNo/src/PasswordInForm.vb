@@ -1,0 +1,61 @@
+Option Explicit On 
+Option Strict On
+
+Imports ResourceDll.Resource
+
+''' <summary>
+''' Asks for one password; reports Cancel unless confirmed.
+''' </summary>
+Public Class PasswordInForm
+    Inherits GuiBaseForm
+
+    ''' <summary>
+    ''' Starts empty, not Nothing, so it can be read after Cancel.
+    ''' </summary>
+    Public PassWord As String = String.Empty
+
+    ''' <summary>
+    ''' Runs once per type, before the first instance.
+    ''' </summary>
+    Shared Sub New()
+        PriviZo.Startup()
+    End Sub
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+
+        ' Both buttons share the pressed, hover and normal images.
+        ndGuiBackground = MyResourceDLL.GetImage("bgr_white")
+        btnOK.MouseDownImage = MyResourceDLL.GetImage("button_d")
+        btnOK.MouseHoverImage = MyResourceDLL.GetImage("button_h")
+        btnOK.MouseLeaveImage = MyResourceDLL.GetImage("button")
+
+        btnCancel.MouseDownImage = MyResourceDLL.GetImage("button_d")
+        btnCancel.MouseHoverImage = MyResourceDLL.GetImage("button_h")
+        btnCancel.MouseLeaveImage = MyResourceDLL.GetImage("button")
+
+        Me.Text = Resource.GetInstance().GetString("PassWordForm.Text")
+        Me.btnOK.LabelText = Resource.GetInstance().GetString("Common.Button.OK")
+        Me.btnCancel.LabelText = Resource.GetInstance().GetString("Common.Button.Cancel")
+
+        Me.LabelPass1.Text = Resource.GetInstance().GetString("PassWordForm.Label.Enter1")
+
+        AddToControl(btnCancel)
+        AddToControl(btnOK)
+
+        ' Closing any way other than confirming reports Cancel.
+        MyBase.DialogResult = DialogResult.Cancel
+
+    End Sub
+
+    Public Sub SetText(ByVal strText As String)
+        Label.Text() = strText
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) 
+        Me.Close()
+    End Sub
+
+
+End Class
