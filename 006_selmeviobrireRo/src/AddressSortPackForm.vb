@@ -1,6 +1,6 @@
 Imports selmevio.iPhone
 Imports selmevio.brataNo
-Imports Finisar.SQLite
+Imports Mono.Data.Sqlite
 Imports System.IO
 Imports System.Text
 

@@ -1,4 +1,4 @@
-Imports Finisar.SQLite
+Imports Mono.Data.Sqlite
 Imports selmevio.brataNo
 Imports selmevio.dalleNo
 

@@ -278,7 +278,7 @@ Public Class PhotoUpForm
             Me.lblPictureStatus.Text = iResource.GetString("PhotoUpload.PhotoIndex.Loding") & intIndex
             objPhoto = New sdPicture()
             With objPhoto
-                .BorderStyle = BorderStyle.FixedSingle
+                .BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
                 .Size = New System.Drawing.Size(75, 75)
                 .SizeMode = PictureBoxSizeMode.StretchImage
                 .Load(strFileName)

@@ -1,5 +1,5 @@
 Imports selmevio.iPhone
-Imports Finisar.SQLite
+Imports Mono.Data.Sqlite
 Imports selmevio.brataNo
 
 ''' <summary>

@@ -2,7 +2,7 @@ Imports System.Text
 Imports System.IO
 Imports selmevio.brataNo
 Imports selmevio.iPhone
-Imports Finisar.SQLite
+Imports Mono.Data.Sqlite
 
 ''' <summary>
 ''' Sends a message through the connected phone by dropping a request file into a phone folder, then
@@ -22,7 +22,7 @@ Public Class SendSMSForm
     ''' </summary>
     Private mstrSendSmsPath As String = "/var/root/Media/ndDaemon/sms/"
     Private mstrAddressTempDB As String = gstrTempFolder & "AddressBook.sqlitedb"
-    Private mcnnAddress As Finisar.SQLite.SQLiteConnection = Nothing
+    Private mcnnAddress As Mono.Data.Sqlite.SQLiteConnection = Nothing
 
 
     Dim emptyNumber As String = String.Empty

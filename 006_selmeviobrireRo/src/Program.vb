@@ -1,0 +1,30 @@
+Imports selmevio.iPhone
+Imports selmevio.brataNo
+
+''' <summary>
+''' The start of "iPhone PC Suite.exe [ScreenClassName]": the shared phone and language resource,
+''' the folder, what's-new and helper daemon checks, then the named screen (FileManage when none).
+''' </summary>
+Module Program
+
+    Public Sub Main(ByVal args As String())
+        Application.EnableVisualStyles()
+        Dim MyiPhone As iPhoneInterface = MyPCSuite.MyPhone
+        Dim iResource As Resource = MyPCSuite.MyResource
+
+        CheckFolder()
+        CheckWhatIsNew(iResource)
+        If MyiPhone.IsConnected Then CheckTQServer(MyiPhone, iResource)
+
+        ' A screen of this program or of the file manager library, found by its class name.
+        Dim sName As String = IIf(args.Length > 0, args(0), "FileManage")
+        Dim tScreen As Type = Type.GetType("selmevio.brireRo." & sName)
+        If tScreen Is Nothing Then tScreen = Type.GetType("selmevio.iPhoneExplorer." & sName & ", selmevio.iPhoneExplorer", True)
+        If tScreen.GetConstructor(New Type() {GetType(iPhoneInterface), GetType(Resource)}) Is Nothing Then
+            Application.Run(CType(Activator.CreateInstance(tScreen), Form))
+        Else
+            Application.Run(CType(Activator.CreateInstance(tScreen, MyiPhone, iResource), Form))
+        End If
+    End Sub
+
+End Module
