@@ -5,7 +5,7 @@ Imports selmevio.brataNo
 ''' The start of "iPhone PC Suite.exe [ScreenClassName]": the shared phone and language resource,
 ''' the folder, what's-new and helper daemon checks, then the named screen (FileManage when none).
 ''' </summary>
-Module Program
+Public Module Program
 
     Public Sub Main(ByVal args As String())
         Application.EnableVisualStyles()

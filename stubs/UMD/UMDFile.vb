@@ -82,7 +82,7 @@ Namespace UMD
             If offsets.Count = 0 Then offsets.Add(0)
             For i As Integer = 0 To offsets.Count - 1
                 Dim first As Integer = Math.Min(offsets(i), bytes.Length)
-                Dim last As Integer = IIf(i + 1 < offsets.Count, Math.Min(offsets(i + 1), bytes.Length), bytes.Length)
+                Dim last As Integer = If(i + 1 < offsets.Count, Math.Min(offsets(i + 1), bytes.Length), bytes.Length)
                 Dim content As String = System.Text.Encoding.Unicode.GetString(bytes, first, Math.Max(last - first, 0))
                 mChapters.Add(New Chapter(content.Replace(ChrW(&H2029), vbCrLf)))
             Next

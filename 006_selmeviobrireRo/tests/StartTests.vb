@@ -1,0 +1,99 @@
+Imports selmevio.brataNo
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The suite's start (S0), what's new (S1) and the helper daemon check (S2), on a copy of the
+''' sample phone that SELMEVIO_PHONE names before MyPCSuite is first touched.
+''' </summary>
+Public Class StartTests
+
+    Private Shared ReadOnly mPhone As String = CopyPhone()
+    Private ReadOnly mApp As String = gstrAppFolder.Replace("\", "/")
+    Private Const Daemon As String = "/var/root/Media/ndDaemon/"
+
+    Private Shared Function CopyPhone() As String
+        Dim sPhone As String = Path.Combine(Path.GetTempPath(), "suite-phone-" & Guid.NewGuid.ToString("N"))
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "phone"), sPhone)
+        Environment.SetEnvironmentVariable("SELMEVIO_PHONE", sPhone)
+        Return sPhone
+    End Function
+
+    ''' <summary>Runs the call; each window it opens is handed to onForm, which closes it.</summary>
+    Private Shared Function Opened(ByVal run As Action, ByVal onForm As Action(Of Form)) As List(Of Form)
+        Dim seen As New List(Of Form)
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
+                                     If f.Visible AndAlso Not seen.Contains(f) Then
+                                         seen.Add(f)
+                                         onForm(f)
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            run()
+        Finally
+            tmr.Stop()
+        End Try
+        Return seen
+    End Function
+
+    Private Shared Function Ctl(ByVal f As Form, ByVal sName As String) As Object
+        Return f.GetType.GetProperty(sName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f, Nothing)
+    End Function
+
+    Private Function ReadInfo() As String
+        Return File.ReadAllText(mPhone & Daemon & "Info.plist")
+    End Function
+
+    <Fact>
+    Public Sub S0_Start_OpensTheNamedScreenOnTheSharedPhone()
+        File.WriteAllText(mApp & "Update.ini", "[Main]" & vbCrLf & "ShowWhatIsNew=False" & vbCrLf)
+        Dim forms = Opened(Sub() Program.Main(New String() {"ShutdownForm"}), Sub(f) f.Close())
+
+        Assert.Equal(New String() {"ShutdownForm"}, forms.Select(Function(f) f.GetType.Name).ToArray)
+        Assert.True(Directory.Exists(gstrTempFolder.Replace("\", "/")))
+        Assert.True(MyPCSuite.MyPhone.IsConnected)
+    End Sub
+
+    <Fact>
+    Public Sub S1_WhatIsNew_ShowsHistoryOnceAfterAnUpdate()
+        File.WriteAllText(mApp & "Update.ini", "[Main]" & vbCrLf & "ShowWhatIsNew=True" & vbCrLf)
+        Dim sText As String = ""
+        Dim first = Opened(Sub() CheckWhatIsNew(MyPCSuite.MyResource), Sub(f)
+                                                                          sText = Ctl(f, "txt_Info").Text
+                                                                          f.Close()
+                                                                      End Sub)
+        Dim second = Opened(Sub() CheckWhatIsNew(MyPCSuite.MyResource), Sub(f) f.Close())
+
+        Assert.Single(first)
+        Assert.Equal(File.ReadAllText(mApp & "History.txt").TrimEnd.Replace("\r\n", vbCrLf), sText)
+        Assert.Empty(second)
+        Assert.Contains("ShowWhatIsNew=False", File.ReadAllText(mApp & "Update.ini"))
+    End Sub
+
+    <Fact>
+    Public Sub S2_TQServer_InstallsWhenMissingAndUpgradesKeepingTheGuid()
+        Dim phone = MyPCSuite.MyPhone
+        Directory.Delete(mPhone & Daemon, True)
+        Dim install = Opened(Sub() Assert.True(CheckTQServer(phone, MyPCSuite.MyResource)), Sub(f) Ctl(f, "btnOK").PerformClick())
+        Assert.IsType(Of TQServerInstallForm)(install.Single)
+        Assert.Equal("0.0.6", SearchXmlByKey(ReadInfo, "Version"))
+        Assert.Equal(32, SearchXmlByKey(ReadInfo, "GUID").Length)
+
+        File.WriteAllText(mPhone & Daemon & "Info.plist", ReadInfo.Replace("0.0.6", "0.0.5").Replace(SearchXmlByKey(ReadInfo, "GUID"), "ABC"))
+        Dim update = Opened(Sub() Assert.True(CheckTQServer(phone, MyPCSuite.MyResource)), Sub(f) Ctl(f, "btnOK").PerformClick())
+        Assert.IsType(Of TQServerUpdateForm)(update.Single)
+        Assert.Equal("0.0.6", SearchXmlByKey(ReadInfo, "Version"))
+        Assert.Equal("ABC", SearchXmlByKey(ReadInfo, "GUID"))
+
+        ' Up to date: nothing opens. Cancel leaves the phone as it was and reports False.
+        Assert.Empty(Opened(Sub() Assert.True(CheckTQServer(phone, MyPCSuite.MyResource)), Sub(f) f.Close()))
+        Directory.Delete(mPhone & Daemon, True)
+        Opened(Sub() Assert.False(CheckTQServer(phone, MyPCSuite.MyResource)), Sub(f) Ctl(f, "btnExit").PerformClick())
+        Assert.False(Directory.Exists(mPhone & Daemon))
+    End Sub
+
+End Class
