@@ -77,11 +77,14 @@ Namespace selmevio.iPhone
                 SyncLock m_lock
                     m_connectHandlers = CType([Delegate].Combine(m_connectHandlers, value), iPhoneConnectEventHandler)
                 End SyncLock
-                ' A late subscriber still hears that the phone is there.
-                If IsConnected Then
+                ' A late subscriber still hears that the phone is there (once it has been announced).
+                If IsConnected AndAlso m_lastState Then
                     ThreadPool.QueueUserWorkItem(Sub(state)
-                                                     Thread.Sleep(300)
-                                                     If IsConnected AndAlso HasHandler(m_connectHandlers, value) Then value(Me, New NotificationMessage)
+                                                     Thread.Sleep(500)
+                                                     Try
+                                                         If IsConnected AndAlso m_lastState AndAlso HasHandler(m_connectHandlers, value) Then value(Me, New NotificationMessage)
+                                                     Catch ex As Exception
+                                                     End Try
                                                  End Sub)
                 End If
             End AddHandler
@@ -119,9 +122,19 @@ Namespace selmevio.iPhone
         End Function
 
         Private Sub WatchState(ByVal state As Object)
+            Try
+                UpdateState()
+            Catch ex As Exception
+            End Try
+        End Sub
+
+        ''' <summary>Raises Connect or Disconnect when the phone has come or gone since the last look.</summary>
+        Private Sub UpdateState()
             Dim now As Boolean = IsConnected
-            If now = m_lastState Then Return
-            m_lastState = now
+            SyncLock m_lock
+                If now = m_lastState Then Return
+                m_lastState = now
+            End SyncLock
             If now Then RaiseEvent Connect(Me, New NotificationMessage) Else RaiseEvent Disconnect(Me, New NotificationMessage)
         End Sub
 
@@ -155,16 +168,28 @@ Namespace selmevio.iPhone
             End Get
         End Property
 
+        ''' <summary>The phone reloads its data; it stays connected.</summary>
         Public Sub Restart()
             WriteLog("Restart")
         End Sub
 
+        ''' <summary>The phone goes away and comes back a moment later.</summary>
         Public Sub Reboot()
             WriteLog("Reboot")
+            m_poweredOff = True
+            UpdateState()
+            ThreadPool.QueueUserWorkItem(Sub(state)
+                                             Thread.Sleep(2000)
+                                             m_poweredOff = False
+                                             WatchState(Nothing)
+                                         End Sub)
         End Sub
 
+        ''' <summary>The phone goes away and stays away.</summary>
         Public Sub Shutdown()
             WriteLog("Shutdown")
+            m_poweredOff = True
+            UpdateState()
         End Sub
 #End Region
 
@@ -408,9 +433,144 @@ Namespace selmevio.iPhone
 #End Region
 
 #Region "Daemon"
+        Private Const DaemonSmsFolder As String = "var/root/Media/ndDaemon/sms"
+        Private Const PxlFolder As String = "var/root/Media/PXL"
+
         ''' <summary>The daemon on the phone acts on request files as they arrive.</summary>
         Private Sub OnFileArrived(ByVal phonePath As String, ByVal local As String)
+            Dim relative As String = local.Substring(m_root.Length).Replace("\", "/").Trim("/"c)
+            Dim folder As String = relative.Substring(0, Math.Max(0, relative.LastIndexOf("/"c)))
+            Dim name As String = Path.GetFileName(local)
+            If String.Equals(folder, DaemonSmsFolder, StringComparison.OrdinalIgnoreCase) AndAlso Regex.IsMatch(name, "^send\.[0-9a-fA-F]{32}$") Then
+                SendSms(local)
+            ElseIf String.Equals(relative, PxlFolder & "/Dropoff/PxlPickup", StringComparison.OrdinalIgnoreCase) Then
+                PickupPxl(local)
+            End If
         End Sub
+
+        ''' <summary>Sends the message of a request file: records it in sms.db and writes one report per recipient.</summary>
+        Private Sub SendSms(ByVal request As String)
+            Dim text As String = File.ReadAllText(request, Encoding.UTF8)
+            File.Delete(request)
+            Dim recipients As Match = Regex.Match(text, "<to>(.*?)</to>\r?\n")
+            If Not recipients.Success Then
+                WriteLog("SMS " & Path.GetFileName(request) & ": no recipients")
+                Return
+            End If
+            ' The recipients line, an empty line, then the body.
+            Dim body As String = Regex.Replace(text.Substring(recipients.Index + recipients.Length), "^\r?\n|\r?\n$", "")
+            Dim reports As New List(Of String)
+            For Each number As String In recipients.Groups(1).Value.Split(","c)
+                number = number.Trim()
+                Dim sent As Boolean = number <> "" AndAlso RecordSms(number, body)
+                reports.Add(request & "." & number & If(sent, ".S", ".F"))
+                WriteLog("SMS " & Path.GetFileName(request) & " to '" & number & "': " & If(sent, "sent", "failed"))
+            Next
+            WriteReports(reports)
+        End Sub
+
+        Private Function RecordSms(ByVal number As String, ByVal body As String) As Boolean
+            Try
+                Dim database As String = LocalPath(m_common.SMS_DB)
+                If Not File.Exists(database) Then Return False
+                Using connection As New SqliteConnection("Data Source=" & database & ";Version=3")
+                    connection.Open()
+                    Using command As New SqliteCommand("INSERT INTO message(address, date, text, flags) VALUES (@address, @date, @text, 3)", connection)
+                        command.Parameters.AddWithValue("@address", number)
+                        command.Parameters.AddWithValue("@date", CLng((DateTime.UtcNow - New DateTime(1970, 1, 1)).TotalSeconds))
+                        command.Parameters.AddWithValue("@text", body)
+                        Return command.ExecuteNonQuery() = 1
+                    End Using
+                End Using
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>Writes the reports; one whose name is still waiting to be taken follows once the suite has deleted it.</summary>
+        Private Sub WriteReports(ByVal reports As List(Of String))
+            Dim later As New List(Of String)
+            For Each report As String In reports
+                If File.Exists(report) OrElse later.Contains(report) Then later.Add(report) Else File.WriteAllText(report, "")
+            Next
+            If later.Count = 0 Then Return
+            ThreadPool.QueueUserWorkItem(Sub(state)
+                                             Dim deadline As DateTime = DateTime.Now.AddMinutes(2)
+                                             Do While later.Count > 0 AndAlso DateTime.Now < deadline
+                                                 Thread.Sleep(100)
+                                                 Try
+                                                     If Not File.Exists(later(0)) Then
+                                                         File.WriteAllText(later(0), "")
+                                                         later.RemoveAt(0)
+                                                     End If
+                                                 Catch ex As Exception
+                                                 End Try
+                                             Loop
+                                         End Sub)
+        End Sub
+
+        ''' <summary>Handles a PxlPickup request: an install when ndapp.pxl lies beside it, else an uninstall.</summary>
+        Private Sub PickupPxl(ByVal pickup As String)
+            Dim package As String = Path.Combine(Path.GetDirectoryName(pickup), "ndapp.pxl")
+            Dim database As String = LocalPath(PxlFolder & "/DB")
+            Try
+                Directory.CreateDirectory(database)
+                If File.Exists(package) Then
+                    Dim info As String = PackageInfo(package)
+                    Dim bundle As String = If(info Is Nothing, "", PlistValue(info, "CFBundleIdentifier"))
+                    If bundle = "" OrElse bundle.IndexOfAny(Path.GetInvalidFileNameChars()) >= 0 Then
+                        WriteLog("PXL install failed: the package names no CFBundleIdentifier")
+                    Else
+                        File.WriteAllText(Path.Combine(database, bundle & ".plist"), info, Encoding.UTF8)
+                        WriteLog("PXL install " & bundle)
+                    End If
+                Else
+                    Dim removed As Boolean = False
+                    For Each value As Match In Regex.Matches(File.ReadAllText(pickup), "<string>\s*(.*?)\s*</string>", RegexOptions.Singleline)
+                        Dim bundle As String = value.Groups(1).Value
+                        If bundle = "" OrElse bundle.IndexOfAny(Path.GetInvalidFileNameChars()) >= 0 Then Continue For
+                        If File.Exists(Path.Combine(database, bundle & ".plist")) Then
+                            File.Delete(Path.Combine(database, bundle & ".plist"))
+                            If File.Exists(Path.Combine(database, bundle & ".png")) Then File.Delete(Path.Combine(database, bundle & ".png"))
+                            WriteLog("PXL uninstall " & bundle)
+                            removed = True
+                        End If
+                    Next
+                    If Not removed Then WriteLog("PXL uninstall: the request names no installed package")
+                End If
+            Catch ex As Exception
+                WriteLog("PXL request failed: " & ex.Message)
+            End Try
+            Try
+                If File.Exists(package) Then File.Delete(package)
+                File.Delete(pickup)
+            Catch ex As Exception
+            End Try
+        End Sub
+
+        ''' <summary>The package's description: the plist naming CFBundleIdentifier inside the package (a zip), or the package itself when it is such a plist.</summary>
+        Private Shared Function PackageInfo(ByVal package As String) As String
+            Try
+                Using archive As ZipArchive = ZipFile.OpenRead(package)
+                    For Each entry As ZipArchiveEntry In archive.Entries.OrderBy(Function(e) e.FullName.Count(Function(c) c = "/"c))
+                        If Not entry.Name.EndsWith(".plist", StringComparison.OrdinalIgnoreCase) Then Continue For
+                        Using reader As New StreamReader(entry.Open(), Encoding.UTF8)
+                            Dim text As String = reader.ReadToEnd()
+                            If PlistValue(text, "CFBundleIdentifier") <> "" Then Return text
+                        End Using
+                    Next
+                End Using
+                Return Nothing
+            Catch ex As InvalidDataException
+                Return File.ReadAllText(package)
+            End Try
+        End Function
+
+        ''' <summary>The string that follows a key in a plist, or "".</summary>
+        Private Shared Function PlistValue(ByVal plist As String, ByVal key As String) As String
+            Dim found As Match = Regex.Match(plist, "<key>\s*" & Regex.Escape(key) & "\s*</key>\s*<string>\s*(.*?)\s*</string>", RegexOptions.Singleline)
+            Return If(found.Success, found.Groups(1).Value, "")
+        End Function
 
         ''' <summary>Appends a line to the log file beside the phone's folder.</summary>
         Private Sub WriteLog(ByVal line As String)
