@@ -17,6 +17,16 @@ namespace selmevio.altaVex
             return ReadFile(inFile, -1);
         }
 
+        /// <summary>
+        /// Reads the first length bytes of the file, or all of it when length is negative.
+        /// </summary>
+        private static byte[] ReadFile(string inFile, int length)
+        {
+            byte[] data = System.IO.File.ReadAllBytes(inFile);
+            if (length >= 0 && length < data.Length) Array.Resize(ref data, length);
+            return data;
+        }
+
         [DllImport("CoreFoundation.dll", CallingConvention = CallingConvention.Cdecl)]
         private static extern byte[] CFPropertyListCreateFromXMLData(IntPtr allocator, string xmlData, CFPropertyListMutabilityOptions optionFlags, StringBuilder errorString);
 

@@ -103,6 +103,11 @@ namespace selmevio.altaVex
         }
         #endregion
 
+        private int CPUCount()
+        {
+            return Environment.ProcessorCount;
+        }
+
         #region 与完成，失败，取消相关的事件
 
         /// <summary>

@@ -41,6 +41,18 @@ namespace selmevio.altaVex
         {
             return Count_Get(StreamKind, -1);
         }
+        public int Count_Get(StreamKind StreamKind, int StreamNumber)
+        {
+            return MediaInfo_Count_Get(Handle, StreamKind, StreamNumber);
+        }
+        public String Get(StreamKind StreamKind, uint StreamNumber, String Parameter, InfoKind KindOfInfo, InfoKind KindOfSearch)
+        {
+            return Marshal.PtrToStringUni(MediaInfo_Get(Handle, StreamKind, StreamNumber, Parameter, KindOfInfo, KindOfSearch));
+        }
+        public String Option(String Option_, String Value)
+        {
+            return Marshal.PtrToStringUni(MediaInfo_Option(Handle, Option_, Value));
+        }
         public String Get(StreamKind StreamKind, uint StreamNumber, String Parameter)
         {
             // This shorthand matches Parameter against field names and asks for the text form of

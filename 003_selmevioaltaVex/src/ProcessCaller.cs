@@ -64,6 +64,30 @@ namespace selmevio.altaVex
             : base(isi)
         {
         }
+        /// <summary>
+        /// 运行命令，逐行发出其标准输出和错误输出；每 SleepTime 毫秒检查一次是否请求取消
+        /// </summary>
+        protected override void DoWork()
+        {
+            process = new Process();
+            process.StartInfo = new ProcessStartInfo(FileName, Arguments);
+            process.StartInfo.WorkingDirectory = WorkingDirectory;
+            process.StartInfo.UseShellExecute = false;
+            process.StartInfo.CreateNoWindow = true;
+            process.StartInfo.RedirectStandardOutput = true;
+            process.StartInfo.RedirectStandardError = true;
+            process.OutputDataReceived += (s, e) => { if (e.Data != null) FireAsync(StdOutReceived, this, e.Data); };
+            process.ErrorDataReceived += (s, e) => { if (e.Data != null) FireAsync(StdErrReceived, this, e.Data); };
+            process.Start();
+            if (EnableOneCPUOnly) process.ProcessorAffinity = (System.IntPtr)1;
+            process.BeginOutputReadLine();
+            process.BeginErrorReadLine();
+            while (!process.WaitForExit(SleepTime))
+            {
+                if (CancelRequested) { process.Kill(); break; }
+            }
+            process.WaitForExit();
+        }
         #endregion
     }
 }

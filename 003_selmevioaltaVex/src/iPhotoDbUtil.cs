@@ -36,5 +36,17 @@ namespace selmevio.altaVex
         {
             Write((short)val);
         }
+        public override void Write(short val)
+        {
+            base.Write(Utility.MaybeSwap(val, isbe));
+        }
+        public override void Write(int val)
+        {
+            base.Write(Utility.MaybeSwap(val, isbe));
+        }
+        public override void Write(long val)
+        {
+            base.Write(Utility.MaybeSwap(val, isbe));
+        }
     }
 }

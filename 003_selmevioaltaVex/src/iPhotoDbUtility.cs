@@ -53,11 +53,39 @@ namespace selmevio.altaVex {
         public ItemBase(bool isbe) {
             IsBE = isbe;
         }
+        /// <summary>
+        /// Reads the record's tag, header size and total size; a tag other than Name is a read error.
+        /// </summary>
+        protected void ReadHeader(BinaryReader reader) {
+            string tag = System.Text.Encoding.ASCII.GetString(MaybeSwap(reader.ReadBytes(4)));
+            if (tag != Name) throw new DbReadException("Expected a {0} record, found {1}", Name, tag);
+            HeaderSize = MaybeSwap(reader.ReadInt32());
+            TotalSize = MaybeSwap(reader.ReadInt32());
+        }
     }
 
     public class Utility {
         private static Dictionary<int, ThumbFormat> artwork_formats;
         private static DateTime startDate;
+
+        /// <summary>
+        /// Turns a value read or to be written in the machine's byte order into the record's order:
+        /// the bytes are reversed when isbe differs from the machine's order. The byte[] form
+        /// reverses the array in place and returns it.
+        /// </summary>
+        public static byte[] MaybeSwap(byte[] val, bool isbe) {
+            if (isbe == BitConverter.IsLittleEndian) Array.Reverse(val);
+            return val;
+        }
+        public static short MaybeSwap(short val, bool isbe) {
+            return BitConverter.ToInt16(MaybeSwap(BitConverter.GetBytes(val), isbe), 0);
+        }
+        public static int MaybeSwap(int val, bool isbe) {
+            return BitConverter.ToInt32(MaybeSwap(BitConverter.GetBytes(val), isbe), 0);
+        }
+        public static long MaybeSwap(long val, bool isbe) {
+            return BitConverter.ToInt64(MaybeSwap(BitConverter.GetBytes(val), isbe), 0);
+        }
 
     }
 }

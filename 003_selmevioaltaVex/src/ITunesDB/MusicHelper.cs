@@ -133,5 +133,25 @@ namespace selmevio.altaVex.ITunesDB
             Reset();
         }
         #endregion  
+
+        /// <summary>
+        /// 清空歌曲、播放单数据表及各索引
+        /// </summary>
+        private void Reset()
+        {
+            SongListInfo = new SongList();
+            PlayListInfo = new PlayList();
+            SongList = SongListInfo.CurrentTable;
+            PlayList = PlayListInfo.CurrentTable;
+            SongID2Index = new Hashtable();
+            PlayListCollectionBySongID = new Hashtable();
+            PlayIndexBySongName = new Hashtable();
+            PlayIndexByArtist = new Hashtable();
+            PlayIndexByAlbum = new Hashtable();
+            PlayIndexByGenre = new Hashtable();
+            PlayIndexByComposer = new Hashtable();
+            ErrorPosition.Clear();
+            TotalByte = 0;
+        }
     }
 }
