@@ -150,10 +150,13 @@ Public Class GuiBaseForm
             Me.Invalidate()
         End Set
     End Property
-    Public ReadOnly Property ndGuiPositionData() As String
+    Public Property ndGuiPositionData() As String
         Get
             Return m_GuiPositionData.GetString
         End Get
+        Set(ByVal value As String)
+            m_GuiPositionData = New ndGuiPositionStructure(value)
+        End Set
     End Property
 
     Public Property ndGuiTitlemarkLocation() As Point
@@ -492,6 +495,66 @@ Public Class GuiBaseForm
     ''' cases flip it back. Example: X = 500, Y = 300, W = -200, H = -150 gives Left 300, Top 150,
     ''' Width 200, Height 150.
     ''' </summary>
+    ''' <summary>
+    ''' Starts an edge resize when (x, y), in client coordinates, lies in one of the zones whose
+    ''' cursors OnMouseMove shows. theRectangle is anchored at the corner opposite the dragged edge.
+    ''' </summary>
+    Private Sub BeginResize(ByVal x As Integer, ByVal y As Integer)
+        Dim w As Integer = CInt(IIf(m_radius / 2 > m_resizeActiveBorderWidth, m_radius / 2, m_resizeActiveBorderWidth))
+        w = CInt(IIf(w < 10, 10, w))
+        If x < w AndAlso y < w Then
+            direction = ResizeDirection.TopLeft
+        ElseIf x < w AndAlso y > Me.Height - w Then
+            direction = ResizeDirection.BottomLeft
+        ElseIf x > Me.Width - w AndAlso y < w Then
+            direction = ResizeDirection.TopRight
+        ElseIf x > Me.Width - w AndAlso y > Me.Height - w Then
+            direction = ResizeDirection.BottomRight
+        ElseIf x < m_resizeActiveBorderWidth Then
+            direction = ResizeDirection.Left
+        ElseIf x > Me.Width - m_resizeActiveBorderWidth Then
+            direction = ResizeDirection.Right
+        ElseIf y < m_resizeActiveBorderWidth Then
+            direction = ResizeDirection.Top
+        ElseIf y > Me.Height - m_resizeActiveBorderWidth Then
+            direction = ResizeDirection.Bottom
+        Else
+            Exit Sub
+        End If
+        Dim b As Rectangle = Me.Bounds
+        Select Case direction
+            Case ResizeDirection.Top, ResizeDirection.TopLeft
+                theRectangle = New Rectangle(b.Right, b.Bottom, -b.Width, -b.Height)
+            Case ResizeDirection.Left, ResizeDirection.BottomLeft
+                theRectangle = New Rectangle(b.Right, b.Top, -b.Width, b.Height)
+            Case ResizeDirection.TopRight
+                theRectangle = New Rectangle(b.Left, b.Bottom, b.Width, -b.Height)
+            Case Else
+                theRectangle = b
+        End Select
+        startPoint = Me.PointToScreen(New Point(x, y))
+        isDrag = True
+    End Sub
+
+    ''' <summary>
+    ''' Moves the dragged edges by the mouse movement since the last call.
+    ''' </summary>
+    Private Sub Resizing(ByVal x As Integer, ByVal y As Integer)
+        Dim p As Point = Me.PointToScreen(New Point(x, y))
+        If direction <> ResizeDirection.Top AndAlso direction <> ResizeDirection.Bottom Then
+            theRectangle.Width += p.X - startPoint.X
+        End If
+        If direction <> ResizeDirection.Left AndAlso direction <> ResizeDirection.Right Then
+            theRectangle.Height += p.Y - startPoint.Y
+        End If
+        startPoint = p
+        ResizeWindow()
+    End Sub
+
+    Private Sub EndResize()
+        isDrag = False
+    End Sub
+
     Private Sub ResizeWindow()
         Select Case direction
             Case ResizeDirection.Top, ResizeDirection.TopLeft
@@ -546,7 +609,7 @@ Public Class GuiBaseForm
 
 #Region "私有变量"
 
-    Private m_colFormControls As Collection
+    Protected m_colFormControls As Collection
     Protected m_PressEscCanClose As Boolean
     Private m_OnControlsEnabled As Boolean
     Private m_radius As Integer

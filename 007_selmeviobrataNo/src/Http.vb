@@ -155,8 +155,8 @@ Public Class Http
     ''' <param name="file"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function DownLoadFile(ByVal URL As String, ByVal file As String, ByVal Prog As System.Windows.Forms.ProgressBar) As Boolean
-        Return DownLoadFile(URL, file, Prog, True)
+    Public Shared Function DownLoadFile(ByVal URL As String, ByVal file As String, ByVal Prog As System.Windows.Forms.ProgressBar) As Boolean
+        Return New Http().DownLoadFile(URL, file, Prog, True)
     End Function
 
     ''' <summary>

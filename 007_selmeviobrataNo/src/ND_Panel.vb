@@ -21,10 +21,13 @@ Public Class ND_Panel
     Private m_Split As ndGuiSplitStructure
 
     <Category("PriviZo 属性"), Description("背景图片的切割位置（Width1,Height1,Width2,Height2）")> _
-    Public ReadOnly Property ndSplit() As String
+    Public Property ndSplit() As String
         Get
             Return Me.m_Split.GetString
         End Get
+        Set(ByVal value As String)
+            m_Split = New ndGuiSplitStructure(value)
+        End Set
     End Property
 
     Public Property SizeMode() As ndSizeMode

@@ -55,7 +55,7 @@ Public Class Resource
 
 #Region "Constuct/Destruct"
 
-    Private Sub New()
+    Public Sub New()
         Me.LoadLanguagePackAuto(System.Windows.Forms.Application.StartupPath & "\LangPack", "", "")
 
     End Sub

@@ -19,4 +19,5 @@ Public Enum SpellOptions
     ''' enable unicode letter as unknow word.
     ''' </summary>
     EnableUnicodeLetter = 4
+    All = FirstLetterOnly Or TranslateUnknowWordToInterrogation Or EnableUnicodeLetter
 End Enum

@@ -22,7 +22,7 @@ Imports PriviZo.Windows.Controls
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(WaitForm))
         Me.lblStatus = New System.Windows.Forms.Label
         Me.ProgressBar = New System.Windows.Forms.PictureBox
-        Me.ProgressPanel = New PriviZo.Windows.Controls.ndPanel
+        Me.ProgressPanel = New ND_Panel
         Me.pic_Light = New System.Windows.Forms.PictureBox
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         CType(Me.btn_close, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -92,7 +92,7 @@ Imports PriviZo.Windows.Controls
         Me.ProgressPanel.ndBackgroundImage = CType(resources.GetObject("ProgressPanel.ndBackgroundImage"), System.Drawing.Image)
         Me.ProgressPanel.ndSplit = "0,0,0,0"
         Me.ProgressPanel.Size = New System.Drawing.Size(183, 25)
-        Me.ProgressPanel.SizeMode = PriviZo.Windows.Controls.ndPanel.ndSizeMode.Stretch
+        Me.ProgressPanel.SizeMode = ND_Panel.ndSizeMode.StretchImage
         Me.ProgressPanel.TabIndex = 40
         '
         'pic_Light
@@ -139,7 +139,7 @@ Imports PriviZo.Windows.Controls
     End Sub
     Friend WithEvents lblStatus As System.Windows.Forms.Label
     Friend WithEvents ProgressBar As System.Windows.Forms.PictureBox
-    Friend WithEvents ProgressPanel As PriviZo.Windows.Controls.ndPanel
+    Friend WithEvents ProgressPanel As ND_Panel
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents pic_Light As System.Windows.Forms.PictureBox
 

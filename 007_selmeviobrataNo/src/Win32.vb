@@ -32,3 +32,13 @@ Public Class Win32
     End Function
 
 End Class
+
+''' <summary>
+''' The WM_COPYDATA payload: lpData is the text, cbData its byte length with the terminator.
+''' </summary>
+<StructLayout(LayoutKind.Sequential)> _
+Public Structure COPYDATASTRUCT
+    Public dwData As IntPtr
+    Public cbData As Integer
+    <MarshalAs(UnmanagedType.LPStr)> Public lpData As String
+End Structure

@@ -25,10 +25,13 @@ Public Class ndCheckBox
     ''' Text form "Width1,Height1,Width2,Height2", the same form the structure's string constructor
     ''' reads.
     ''' </summary>
-    Public ReadOnly Property ndGuiPositionData() As String
+    Public Property ndGuiPositionData() As String
         Get
             Return m_GuiPositionData.GetString
         End Get
+        Set(ByVal value As String)
+            m_GuiPositionData = New ndGuiPositionStructure(value)
+        End Set
     End Property
     Public Property ndCheckedImage() As Image
         Get

@@ -14,10 +14,13 @@ Public Class ndPanel
 
     Private m_GuiPositionData As ndGuiPositionStructure
 
-    Public ReadOnly Property ndGuiPositionData() As String
+    Public Property ndGuiPositionData() As String
         Get
             Return m_GuiPositionData.GetString
         End Get
+        Set(ByVal value As String)
+            m_GuiPositionData = New ndGuiPositionStructure(value)
+        End Set
     End Property
 
     ''' <summary>

@@ -3,6 +3,12 @@ Partial Class ndPictureBox
     Inherits System.Windows.Forms.PictureBox
 
     <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New(ByVal Container As System.ComponentModel.IContainer)
         MyClass.New()
         Container.Add(Me)

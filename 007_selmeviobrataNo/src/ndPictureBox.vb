@@ -10,10 +10,13 @@ Public Class ndPictureBox
     ''' <summary>
     ''' Exposes the position data only as text, and there is no setter here.
     ''' </summary>
-    Public ReadOnly Property ndGuiPositionData() As String
+    Public Property ndGuiPositionData() As String
         Get
             Return m_GuiPositionData.GetString
         End Get
+        Set(ByVal value As String)
+            m_GuiPositionData = New ndGuiPositionStructure(value)
+        End Set
     End Property
 
 

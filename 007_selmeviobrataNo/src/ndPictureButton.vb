@@ -122,10 +122,13 @@ Partial Public Class ndPictureButton
     ''' <summary>
     ''' Return the string data gui position.
     ''' </summary>
-    Public ReadOnly Property ndGuiPositionData() As String
+    Public Property ndGuiPositionData() As String
         Get
             Return m_GuiPositionData.GetString
         End Get
+        Set(ByVal value As String)
+            m_GuiPositionData = New ndGuiPositionStructure(value)
+        End Set
     End Property
 
     ''' <summary>
