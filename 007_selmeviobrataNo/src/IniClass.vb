@@ -30,7 +30,7 @@ Public Class IniClass
                 i += 1
                 Do While i < lines.Count AndAlso Not lines(i).TrimStart.StartsWith("[")
                     If String.Equals(KeyOf(lines(i)), lpKeyName, StringComparison.OrdinalIgnoreCase) Then
-                        lines(i) = lpKeyName & "=" & lpString
+                        lines(i) = KeyOf(lines(i)) & "=" & lpString
                         last = -1
                         Exit Do
                     End If
