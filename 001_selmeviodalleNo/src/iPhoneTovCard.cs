@@ -1,4 +1,5 @@
-using Finisar.SQLite;
+using Mono.Data.Sqlite;
+using SQLiteConnection = Mono.Data.Sqlite.SqliteConnection;
 
 namespace selmevio.dalleNo
 {

@@ -1,4 +1,7 @@
+using System;
 using System.Collections;
+using System.IO;
+using System.Text;
 
 namespace selmevio.dalleNo
 {
@@ -63,7 +66,60 @@ namespace selmevio.dalleNo
         {
             return this.setValue(vnodes, null, nodeValue);
         }
+        /// <summary>修改第一个名称和参数都匹配的值
+        /// </summary>
+        public bool setValue(string nodeName, string[] parameters, string nodeValue)
+        {
+            VNode node = this.find(nodeName, parameters);
+            if (node != null) node.NodeValue = nodeValue;
+            return node != null;
+        }
+        public bool setValue(VNode vnodes, string[] parameters, string nodeValue)
+        {
+            return this.setValue(vnodes.NodeName, parameters ?? vnodes.Parameters, nodeValue);
+        }
         #endregion
+        /// <summary>获取第一个名称和参数都匹配的值,没有时为null
+        /// </summary>
+        public string getValue(string nodeName, string[] parameters)
+        {
+            VNode node = this.find(nodeName, parameters);
+            return node == null ? null : node.NodeValue;
+        }
+        public string getValue(VNode vnodes, string[] parameters)
+        {
+            return this.getValue(vnodes.NodeName, parameters ?? vnodes.Parameters);
+        }
+        /// <summary>名称不区分大小写;parameters为null时不比较参数
+        /// </summary>
+        VNode find(string nodeName, string[] parameters)
+        {
+            foreach (VNode node in this.alVCalendar)
+                if (string.Equals(node.NodeName, nodeName, StringComparison.OrdinalIgnoreCase)
+                    && (parameters == null || Array.TrueForAll(parameters, p => node.Parameters != null && Array.IndexOf(node.Parameters, p) >= 0)))
+                    return node;
+            return null;
+        }
+        /// <summary>写成.ics文件(UTF-8,CRLF,超过75字节的行折行)
+        /// </summary>
+        public void Save(string fileName)
+        {
+            StringBuilder sb = new StringBuilder();
+            foreach (VNode node in this.alVCalendar)
+            {
+                string line = node.NodeName + (node.Parameters == null ? "" : ";" + string.Join(";", node.Parameters)) + ":" + node.NodeValue;
+                int bytes = 0;
+                foreach (char c in line)
+                {
+                    int n = Encoding.UTF8.GetByteCount(new[] { c });
+                    if (bytes + n > 75 && !char.IsLowSurrogate(c)) { sb.Append("\r\n "); bytes = 1; }
+                    sb.Append(c);
+                    bytes += n;
+                }
+                sb.Append("\r\n");
+            }
+            File.WriteAllText(fileName, sb.ToString(), new UTF8Encoding(false));
+        }
         #endregion
     }
 }
