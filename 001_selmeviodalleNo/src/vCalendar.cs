@@ -46,6 +46,17 @@ namespace selmevio.dalleNo
         {
             return this.getValue(vnodes, null);
         }
+        /// <summary>获取第一个名称和参数都匹配的值,没有时为null
+        /// </summary>
+        public string getValue(string nodeName, string[] parameters)
+        {
+            VNode node = this.find(nodeName, parameters);
+            return node == null ? null : node.NodeValue;
+        }
+        public string getValue(VNode vnodes, string[] parameters)
+        {
+            return this.getValue(vnodes.NodeName, parameters ?? vnodes.Parameters);
+        }
         #endregion
         #region setValue
         /// <summary>修改匹配的值
@@ -79,17 +90,6 @@ namespace selmevio.dalleNo
             return this.setValue(vnodes.NodeName, parameters ?? vnodes.Parameters, nodeValue);
         }
         #endregion
-        /// <summary>获取第一个名称和参数都匹配的值,没有时为null
-        /// </summary>
-        public string getValue(string nodeName, string[] parameters)
-        {
-            VNode node = this.find(nodeName, parameters);
-            return node == null ? null : node.NodeValue;
-        }
-        public string getValue(VNode vnodes, string[] parameters)
-        {
-            return this.getValue(vnodes.NodeName, parameters ?? vnodes.Parameters);
-        }
         /// <summary>名称不区分大小写;parameters为null时不比较参数
         /// </summary>
         VNode find(string nodeName, string[] parameters)
