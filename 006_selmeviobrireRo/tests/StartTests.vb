@@ -77,6 +77,7 @@ Public Class StartTests
     <Fact>
     Public Sub S2_TQServer_InstallsWhenMissingAndUpgradesKeepingTheGuid()
         Dim phone = MyPCSuite.MyPhone
+        Dim sSample As String = ReadInfo()
         Directory.Delete(mPhone & Daemon, True)
         Dim install = Opened(Sub() Assert.True(CheckTQServer(phone, MyPCSuite.MyResource)), Sub(f) Ctl(f, "btnOK").PerformClick())
         Assert.IsType(Of TQServerInstallForm)(install.Single)
@@ -94,6 +95,8 @@ Public Class StartTests
         Directory.Delete(mPhone & Daemon, True)
         Opened(Sub() Assert.False(CheckTQServer(phone, MyPCSuite.MyResource)), Sub(f) Ctl(f, "btnExit").PerformClick())
         Assert.False(Directory.Exists(mPhone & Daemon))
+        Directory.CreateDirectory(mPhone & Daemon)
+        File.WriteAllText(mPhone & Daemon & "Info.plist", sSample)
     End Sub
 
 End Class
