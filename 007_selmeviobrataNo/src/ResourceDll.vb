@@ -26,7 +26,7 @@ Namespace Global.ResourceDll
                     Dim size As Size
                     Select Case LCase(name)
                         Case "bgr_white"
-                            size = New Size(40, 40)
+                            size = New Size(240, 160)
                         Case "watting_wm"
                             size = New Size(308, 141)
                         Case "button", "button_d", "button_h"
