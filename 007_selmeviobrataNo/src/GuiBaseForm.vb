@@ -27,8 +27,7 @@ Public Class GuiBaseForm
             ' The flag is stored inverted: it is True while the controls are switched off.
             ' OnFormClosing reads it to refuse closing during that time.
             m_OnControlsEnabled = Not Value
-            ' The collection is rebuilt from the current control tree, replacing anything added
-            ' with AddToControl.
+            ' The collection is rebuilt from the current control tree.
             FillControlsToCollection()
 
             For Each objControl In FormControls
@@ -217,6 +216,8 @@ Public Class GuiBaseForm
         Me.InitControls()
         Me.SetSkinInterface()
         Me.SetInterface()
+        ' Subclasses find their controls by name in the collection while BeforeFormShow runs.
+        FillControlsToCollection()
         Me.BeforeFormShow()
         Resize_Collect()
         Me.Icon = Me.MyResourceDLL.GetIcon("iPhone")
@@ -251,7 +252,7 @@ Public Class GuiBaseForm
         End If
     End Sub
 
-    Private Sub GuiBaseForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub GuiBaseForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If Me.m_bAutoCloseWhenDisconnect Then
             If Me.MyPhone Is Nothing = False Then
                 RemoveHandler Me.MyPhone.Disconnect, New selmevio.iPhone.iPhoneConnectEventHandler(AddressOf myPhone_Disconnect)
@@ -282,7 +283,7 @@ Public Class GuiBaseForm
     Private m_GuiPositionData As ndGuiPositionStructure
     Private m_GuiTitlemarkLocation As Point
     Private m_GuiWatermarkLocation As Point
-    Public Sub MainForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Public Sub MainForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         '当窗体大小为0时不显示
         If Me.WindowState <> System.Windows.Forms.FormWindowState.Minimized Then
             ' A Bitmap cannot be created with a zero width or height, so painting stops here.
@@ -400,7 +401,7 @@ Public Class GuiBaseForm
 
     Public Sub AddToControl(ByVal value As Control)
         ' Items added here have no key. The first one added sets the row top in Resize_Collect.
-        m_colFormControls.Add(value)
+        m_colBottomControls.Add(value)
     End Sub
 
     Private Sub OnMaximize()
@@ -434,16 +435,16 @@ Public Class GuiBaseForm
         ' px from the right and bottom edges with 3 px gaps. The row's top comes from the first
         ' item, even if that item is hidden. Example: a 400 x 300 form with a first item 25 high
         ' and two 75 px wide items puts them at (313, 263) and (235, 263).
-        If m_colFormControls.Count > 0 Then
+        If m_colBottomControls.Count > 0 Then
             ' Collection is 1-based.
-            Dim pConpatible As Control = m_colFormControls.Item(1)
+            Dim pConpatible As Control = m_colBottomControls.Item(1)
             Dim dblTop As Integer
             Dim dblLeft As Integer
             dblTop = (Me.Height - pConpatible.Height) - 12
             dblLeft = Me.Width - 12
 
             Dim objControl As Control
-            For Each objControl In m_colFormControls
+            For Each objControl In m_colBottomControls
                 If objControl.Visible Then
                     objControl.Location = New Point(dblLeft - objControl.Width, dblTop)
                     dblLeft = objControl.Location.X - 3
@@ -522,6 +523,13 @@ Public Class GuiBaseForm
 #Region "实现窗体可移动"
     Private m_MousePoint As Point
     Private m_MouseDown As Boolean
+    Private Sub Form_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+        If Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
+            m_MousePoint = e.Location
+            m_MouseDown = True
+        End If
+    End Sub
+
     Private Sub Form_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None Then
             If m_MouseDown Then
@@ -554,9 +562,11 @@ Public Class GuiBaseForm
     Private m_InitResizeAble As Boolean
     Private m_resizeActiveBorderWidth As Integer
     Private m_bAutoCloseWhenDisconnect As Boolean
-    Protected MyPhone As selmevio.iPhone.iPhoneInterface
-    Protected MyResource As Resource
-    Protected MyResourceDLL As ResourceDll.ResourceDll
+    ' The bottom button row that AddToControl fills and Resize_Collect lays out.
+    Private m_colBottomControls As New Collection
+    Protected MyPhone As selmevio.iPhone.iPhoneInterface = MyPCSuite.MyPhone
+    Protected MyResource As Resource = MyPCSuite.MyResource
+    Protected MyResourceDLL As ResourceDll.ResourceDll = MyPCSuite.MyResourceDLL
 
 #End Region
 

@@ -36,7 +36,7 @@ Imports System.ComponentModel
 
     Private m_Split As ndGuiSplitStructure
 
-    Private m_ToolTipControl As System.Windows.Forms.ToolTip
+    Private m_ToolTipControl As New System.Windows.Forms.ToolTip
 #End Region
 
     ''' <summary>
@@ -327,7 +327,7 @@ Imports System.ComponentModel
     ''' With auto size on, the size snaps back to the current background, which may be the hover or
     ''' pressed picture rather than the normal one.
     ''' </summary>
-    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Invalidate()
 
         If Me.ndAutoSize AndAlso Not m_imgBackImage Is Nothing Then
@@ -335,19 +335,19 @@ Imports System.ComponentModel
         End If
     End Sub
 
-    Private Sub ndButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ndButton_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         ' With no pressed picture the normal picture is shown, so the button gives no pressed
         ' feedback.
         m_imgBackImage = IIf(Not ndImageMouseDown Is Nothing, ndImageMouseDown, ndImageMouseLeave)
         Invalidate()
     End Sub
 
-    Private Sub ndButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ndButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
         m_imgBackImage = ndImageMouseLeave
         Invalidate()
     End Sub
 
-    Private Sub ndButton_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ndButton_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         ' While the left button is held the pressed picture is kept. The Is test skips repeated
         ' repaints once the hover picture is already current.
         If e.Button <> MouseButtons.Left AndAlso Not m_imgBackImage Is ndImageMouseHover Then

@@ -55,7 +55,19 @@ Public Class PasswordOutForm
         Label.Text() = strText
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        ' The two entries must agree; otherwise the confirmation is cleared for another try.
+        If TextBox1.Text <> TextBox2.Text Then
+            TextBox2.Clear()
+            TextBox2.Focus()
+            Return
+        End If
+        PassWord = TextBox1.Text
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
 

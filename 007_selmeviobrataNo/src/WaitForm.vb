@@ -12,7 +12,7 @@ Public Class WaitForm
 
     Private m_Value As Int64
 
-    Private m_MaxValue As Int64
+    Private m_MaxValue As Int64 = 100
 
     Private m_AutoProgress As Boolean
 
@@ -139,7 +139,7 @@ Public Class WaitForm
         Loop Until Microsoft.VisualBasic.DateAndTime.Timer - StartTime > timer
     End Sub
 
-    Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With Timer1
             ' With 25 ms ticks, AutoProgress counts 0 to 100 in about 2.5 seconds.
             .Interval = 25
@@ -152,7 +152,7 @@ Public Class WaitForm
     ''' <summary>
     ''' The region is rebuilt on every size change so the window shape follows the image.
     ''' </summary>
-    Private Sub Form_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         BitmapRegion.CreateControlRegion(Me, Me.BackgroundImage)
     End Sub
 End Class

@@ -26,7 +26,7 @@ Imports System.Drawing
     Private m_imgBackImage As Image
     Private m_AutoSize As Boolean
     Dim m_Split As ndGuiSplitStructure
-    Private m_ToolTipControl As ToolTip
+    Private m_ToolTipControl As New ToolTip
 
     Dim mVisible As Boolean
 
@@ -306,7 +306,7 @@ Public Property ndImageMouseHover() As Image
 			End If
 		End If
 		If (ndIconMore) Then
-			Dim pic As Image = Nothing
+			Dim pic As Image = ResourceDll.ResourceDll.GetInstance.GetImage("icon_more")
 			g.DrawImage(pic, ClientRectangle.Width - pic.Width - 7, CInt((ClientRectangle.Height - pic.Height) / 2))
 		End If
 
@@ -328,7 +328,7 @@ Public Property ndImageMouseHover() As Image
 		GraphicSupport.WriteText(g, Me.ndText, ndTextFont, Me.Enabled, ndTextAlign, ndTextColor, iImageLeft, iImageTop, ClientRectangle.Width - (iImageLeft + iImageRight), ClientRectangle.Height - (iImageTop + iImageBottom) + 3 - iTooltipHeight)
 	End Sub
 
-	Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 		Invalidate()
 
 		If ndAutoSize AndAlso Not m_imgBackImage Is Nothing Then

@@ -61,7 +61,7 @@ Public Class ndCheckBox
 #End Region
 
 #Region "Event Method(s)"
-    Private Sub MainForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub MainForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim imgImage As Image
         ' Checked selects the checked image, otherwise the unchecked one.
         imgImage = CType(IIf(Checked, Me.ndCheckedImage, Me.ndUnCheckImage), Image)

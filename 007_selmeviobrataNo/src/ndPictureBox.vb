@@ -21,7 +21,7 @@ Public Class ndPictureBox
     ''' Same slicing rules as ndPanel.OnPaint, except that the source sizes come from
     ''' BackgroundImage and all drawing goes to e.Graphics.
     ''' </summary>
-    Private Sub MainForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub MainForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim g As Drawing.Graphics = e.Graphics
         ' Nothing is drawn here when there is no background image.
         If Not Me.BackgroundImage Is Nothing Then
@@ -68,7 +68,7 @@ Public Class ndPictureBox
 
     End Sub
 
-    Private Sub MainForm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MainForm_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.Invalidate()
     End Sub
 End Class

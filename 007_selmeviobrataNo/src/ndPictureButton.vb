@@ -178,27 +178,27 @@ Partial Public Class ndPictureButton
 
 #Region " Events "
 
-    Private Sub ndPictureButton_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ndPictureButton_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
         Me.Invalidate()
     End Sub
 
-    Private Sub ndPictureButton_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub ndPictureButton_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown
         ' With no down image set, Image becomes Nothing and no picture is painted while the
         ' button is held.
         Me.Image = imgMouseDownImage
         Me.Invalidate()
     End Sub
 
-    Private Sub ndPictureButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ndPictureButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseEnter
 
     End Sub
 
-    Private Sub ndPictureButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ndPictureButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MouseLeave
         Me.Image = imgMouseLeaveImage
         Me.Invalidate()
     End Sub
 
-    Private Sub ndPictureButton_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub ndPictureButton_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseMove
         ' No swap while the left button is held, so the down image stays during a drag.
         If e.Button <> MouseButtons.Left Then
             ' Reference check so repeated moves over the control do not repaint each time;
@@ -210,7 +210,7 @@ Partial Public Class ndPictureButton
         End If
     End Sub
 
-    Private Sub ndPictureButton_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+    Private Sub ndPictureButton_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp
         ' Release goes back to the leave image even with the cursor still inside; the next
         ' MouseMove restores the hover image.
         Me.Image = imgMouseLeaveImage
@@ -226,7 +226,7 @@ Partial Public Class ndPictureButton
     ''' least Width1+Width2 wide and Height1+Height2 high, otherwise the middle slices get
     ''' negative sizes.
     ''' </summary>
-    Private Sub MainForm_Paint(ByVal sender As Object, ByVal e As PaintEventArgs)
+    Private Sub MainForm_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         Dim objGraphics As Graphics = e.Graphics
 
         If Not Image Is Nothing Then
@@ -330,7 +330,7 @@ Partial Public Class ndPictureButton
         End If
     End Sub
 
-    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         Me.Invalidate()
 
