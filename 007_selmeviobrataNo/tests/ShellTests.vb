@@ -1,0 +1,54 @@
+Imports selmevio.brataNo
+
+Public Class ShellTests
+
+    Private Shared Function Contact(ByVal first As String, ByVal mobile As String) As ContactDTO
+        Dim c As New ContactDTO With {.Person = New PersonDTO With {.FirstName = first, .MiddleName = "", .LastName = "Lee", .GroupName = "Friends"}}
+        c.PropertyList.Add(New PropertyDTO With {.NdProperty = 3, .LabelText = "_$!<Mobile>!$_", .Value = mobile})
+        Return c
+    End Function
+
+    <Fact>
+    Public Sub OutlookContacts_SaveReportsProgressAndConflicts_AndLoadBack()
+        Environment.SetEnvironmentVariable("SELMEVIO_OUTLOOK", Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml"))
+        Dim progress As New List(Of Integer)
+        Dim first As New OutLookSyncHelper
+        AddHandler first.OnProgress, Sub(s, e) progress.Add(e.Current)
+        first.SaveOutlookContacts(New List(Of ContactDTO) From {Contact("Ann", "555"), Contact("Bob", "777")})
+        Assert.Equal({1, 2}, progress)
+
+        ' Saving Ann again asks what to do; covering her keeps one Ann with the new number.
+        Dim conflicts As Integer = 0
+        Dim second As New OutLookSyncHelper
+        AddHandler second.OnDataConflict, Sub(s, e)
+                                               conflicts += 1
+                                               Assert.Equal("555", e.TagData.PropertyList.Find(Function(p) p.NdProperty = 3).Value)
+                                               e.HandleType = ConflictHandleType.CoverOne
+                                           End Sub
+        second.SaveOutlookContacts(New List(Of ContactDTO) From {Contact("Ann", "666")})
+        Assert.Equal(1, conflicts)
+
+        Dim loaded As List(Of ContactDTO) = New OutLookSyncHelper().LoadOutlookContacts()
+        Assert.Equal(2, loaded.Count)
+        Dim ann As ContactDTO = loaded.Find(Function(c) c.Person.FirstName = "Ann")
+        Assert.Equal("Friends", ann.Person.GroupName)
+        Assert.Equal("666", ann.PropertyList.Find(Function(p) p.NdProperty = 3).Value)
+    End Sub
+
+    <Fact>
+    Public Sub CreateShortCut_PutsALinkToTheProgramOnTheDesktop()
+        Dim desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
+        Dim link As String = Path.Combine(desktop, "selmevio test.lnk")
+        Dim madeDesktop As Boolean = Not Directory.Exists(desktop)
+        Try
+            Assert.True(Util.CreateShortCut("selmevio test", "/opt/suite/iPhone PC Suite.exe", "/opt/suite"))
+            Dim text As String = File.ReadAllText(link)
+            Assert.Contains("TargetPath=/opt/suite/iPhone PC Suite.exe", text)
+            Assert.Contains("WorkingDirectory=/opt/suite", text)
+        Finally
+            File.Delete(link)
+            If madeDesktop AndAlso Directory.Exists(desktop) Then Directory.Delete(desktop, True)
+        End Try
+    End Sub
+
+End Class
