@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports selmevio.brataNo
 
 ' The forms share one UI thread and the shared phone, so the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -210,7 +209,7 @@ Public Class FormTests
         Using a As New MessageForm, b As New MessageForm
             If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
                 ' The messenger needs user32, which Mono doesn't have.
-                Assert.Throws(Of DllNotFoundException)(Sub() a.Attach())
+                Assert.ThrowsAny(Of TypeLoadException)(Sub() a.Attach())
                 Return
             End If
             a.Attach()

@@ -1,4 +1,3 @@
-Imports selmevio.brataNo
 
 Public Class ShellTests
 
