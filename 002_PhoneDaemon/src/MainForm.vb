@@ -29,7 +29,7 @@ Partial Public Class MainForm
         Try
             msg = New selmevio.brataNo.WMMessager(Me, String.Empty)
             AddHandler msg.OnMessage, AddressOf msg_OnMessage
-        Catch ex As DllNotFoundException
+        Catch ex As EntryPointNotFoundException
             ' User32 is Windows only: without it no peer window messages arrive.
         End Try
 
