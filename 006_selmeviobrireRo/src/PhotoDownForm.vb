@@ -370,7 +370,7 @@ Public Class PhotoDownForm
                         ' Tag holds the phone path of the JPG. Its last segment minus four
                         ' characters plus ".THM" gives the thumbnail already cached in the temp
                         ' folder, e.g. "IMG_0001.JPG" becomes "IMG_0001.THM".
-                        picView.Load(mstrTempPath & Strings.Left(strTmp, strTmp.Length - 4) & ".THM")
+                        picView.Load((mstrTempPath & Strings.Left(strTmp, strTmp.Length - 4) & ".THM").Replace("\"c, IO.Path.DirectorySeparatorChar))
                         If chkOnlyDelete.Checked = False AndAlso chkUseOwnName.Checked = False Then
                             ' The counter is read before the increment below, so custom names
                             ' start at 0000. With prefix "IMG_", the first checked photo becomes

@@ -353,7 +353,7 @@ Public Class PhotoUpForm
 
                         ' Saves the control's loaded Image under the .THM name in the local temp
                         ' folder. It is not resized here.
-                        Call objPicture.Image.Save(strjpgFile)
+                        Call objPicture.Image.Save(strjpgFile.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
                         MyiPhone.CopyToPhone(strjpgFile, strThmCopy)
                         ' The Tag holds the source path, so the original file goes to the phone
@@ -368,7 +368,7 @@ Public Class PhotoUpForm
         ' If nothing was checked, no poster is written.
         If Not objPicture Is Nothing Then
             Dim strPhoneTempFile As String = mstrTempPath & "PosterImage.jpg"
-            objPicture.GetMinPic(objPicture.Image, New System.Drawing.Size(55, 55)).Save(strPhoneTempFile)
+            objPicture.GetMinPic(objPicture.Image, New System.Drawing.Size(55, 55)).Save(strPhoneTempFile.Replace("\"c, IO.Path.DirectorySeparatorChar))
             ' Checked again here because the folder could have been removed during the upload.
             If Not MyiPhone.Exists(MyiPhone.CommonFile.Camera_MISC) Then MyiPhone.CreateDirectory(MyiPhone.CommonFile.Camera_MISC)
             MyiPhone.CopyToPhone(strPhoneTempFile, MyiPhone.CommonFile.Camera_MISC & "/PosterImage.jpg")

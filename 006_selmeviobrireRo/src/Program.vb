@@ -20,11 +20,29 @@ Public Module Program
         Dim sName As String = IIf(args.Length > 0, args(0), "FileManage")
         Dim tScreen As Type = Type.GetType("selmevio.brireRo." & sName)
         If tScreen Is Nothing Then tScreen = Type.GetType("selmevio.iPhoneExplorer." & sName & ", selmevio.iPhoneExplorer", True)
+        Dim frmScreen As Form
         If tScreen.GetConstructor(New Type() {GetType(iPhoneInterface), GetType(Resource)}) Is Nothing Then
-            Application.Run(CType(Activator.CreateInstance(tScreen), Form))
+            frmScreen = CType(Activator.CreateInstance(tScreen), Form)
         Else
-            Application.Run(CType(Activator.CreateInstance(tScreen, MyiPhone, iResource), Form))
+            frmScreen = CType(Activator.CreateInstance(tScreen, MyiPhone, iResource), Form)
         End If
+        ' A screen that opens the next window and closes itself (PhotoChooseForm) leaves the
+        ' program running until its last window is closed.
+        Dim ctx As New ApplicationContext()
+        Dim onClosed As FormClosedEventHandler = Nothing
+        onClosed = Sub(sender As Object, e As FormClosedEventArgs)
+                       For Each frm As Form In Application.OpenForms
+                           If frm IsNot sender AndAlso frm.Visible Then
+                               RemoveHandler frm.FormClosed, onClosed
+                               AddHandler frm.FormClosed, onClosed
+                               Return
+                           End If
+                       Next
+                       ctx.ExitThread()
+                   End Sub
+        AddHandler frmScreen.FormClosed, onClosed
+        frmScreen.Show()
+        Application.Run(ctx)
     End Sub
 
 End Module

@@ -57,7 +57,7 @@ Public Class sdPicture
     ''' Every loaded picture becomes a 75 x 75 thumbnail.
     ''' </summary>
     Public Sub Load(ByVal url As String)
-        picImage.Image = GetMinPic(Image.FromFile(url), New Size(75, 75))
+        picImage.Image = GetMinPic(Image.FromFile(url.Replace("\"c, IO.Path.DirectorySeparatorChar)), New Size(75, 75))
     End Sub
 
     ''' <summary>
