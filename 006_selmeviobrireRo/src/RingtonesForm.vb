@@ -167,7 +167,7 @@ Public Class RingtonesForm
                     Dim Extension As String = ""
 
                     Dim ext As String = Mid(FileName, InStrRev(FileName, ".")).ToLower
-                    Dim CustomName As String = Mid(FileName, InStrRev(FileName, "\") + 1)
+                    Dim CustomName As String = Mid(FileName, InStrRev(FileName, IO.Path.DirectorySeparatorChar) + 1)
                     CustomName = Microsoft.VisualBasic.Left(CustomName, CustomName.Length - ext.Length)
 
                     Dim besweet, faac As String
@@ -254,7 +254,7 @@ Public Class RingtonesForm
 
 
                     If Val(Me.MyiPhone.Version.Replace(".", "")) > 102 Then
-                        ext = " .m4r"
+                        ext = ".m4r"
                     End If
 
                     MyWaitForm.SetStatusText(Me.iResource.GetString("Ringtone.WaitFormInfo3"))
