@@ -357,8 +357,8 @@ Public Class EBookForm
                 Array.Sort(aryStr)
 
                 For Each strFile In aryStr
-                    strName = Mid(strFile, InStrRev(strFile, "\") + 1)
-                    strPath = Strings.Left(strFile, InStrRev(strFile, "\"))
+                    strName = Mid(strFile, InStrRev(strFile, IO.Path.DirectorySeparatorChar) + 1)
+                    strPath = Strings.Left(strFile, InStrRev(strFile, IO.Path.DirectorySeparatorChar))
 
                     ' The duplicate check goes by file name, not full path.
                     If Me.lvwFiles.FindItemWithText(strName) Is Nothing Then
@@ -492,7 +492,7 @@ Public Class EBookForm
             ' The book title defaults to the first file's name without extension, e.g.
             ' "D:\a\Book.txt" gives "Book".
             If strName.Length = 0 Then
-                strName = Mid(strFile, InStrRev(strFile, "\") + 1)
+                strName = Mid(strFile, InStrRev(strFile, IO.Path.DirectorySeparatorChar) + 1)
                 strName = Strings.Left(strName, strName.Length - strExt.Length)
             End If
 
@@ -698,7 +698,7 @@ Public Class EBookForm
 
         '上传文件
         For Each strFile In My.Computer.FileSystem.GetFiles(mstrSaveFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.htm")
-            strName = Mid(strFile, InStrRev(strFile, "\") + 1)
+            strName = Mid(strFile, InStrRev(strFile, IO.Path.DirectorySeparatorChar) + 1)
             MyiPhone.CopyToPhone(strFile, strBook & "/" & strName)
         Next
 
