@@ -28,7 +28,6 @@ Partial Class TQServerInstallForm
         'lblInfo
         '
         Me.lblInfo.BackColor = System.Drawing.Color.Transparent
-        Me.lblInfo.ForeColor = System.Drawing.Color.White
         Me.lblInfo.Location = New System.Drawing.Point(24, 52)
         Me.lblInfo.Name = "lblInfo"
         Me.lblInfo.Size = New System.Drawing.Size(305, 120)
