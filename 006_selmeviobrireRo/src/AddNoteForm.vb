@@ -81,9 +81,10 @@ Public Class AddNoteForm
             MessageBox.Show(iResource.GetString("Notes.Add.EnterContent"), iResource.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        Me.DialogResult = Windows.Forms.DialogResult.OK
-        ' Must be set before Close so FormClosing skips the discard prompt on a successful save.
+        ' Must be set before DialogResult and Close, either of which may raise FormClosing, so it
+        ' skips the discard prompt on a successful save.
         mblnAllowClose = True
+        Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
 

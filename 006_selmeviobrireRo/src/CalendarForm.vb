@@ -910,8 +910,8 @@ myExit:
                 ' must have the same string form.
                 If item.AllDayEvent AndAlso drRow("all_day") Then
                     Return item
-                ElseIf item.Start.ToString() = GetPcTime(drRow("start_date")).ToString() Then
-                    If item.End.ToString() = GetPcTime(drRow("end_date")).ToString() Then
+                ElseIf item.Start.ToString() = GetPcTime(drRow("start_date"), "2001-01-01 00:00").ToString() Then
+                    If item.End.ToString() = GetPcTime(drRow("end_date"), "2001-01-01 00:00").ToString() Then
                         Return item
                     End If
                 End If

@@ -196,10 +196,12 @@ Public Class NotesForm
     '整理备忘
     Private Function FormatNotes(ByVal notes As String) As String
         ' The stored body is HTML; writing it into the browser document lets the browser turn it
-        ' into plain text.
-        mobjWebBrowser.Document.OpenNew(False)
-        mobjWebBrowser.Document.Write(notes)
-        If mobjWebBrowser.Document.Body IsNot Nothing AndAlso mobjWebBrowser.Document.Body.OuterText IsNot Nothing Then
+        ' into plain text. A browser without a document (Mono's) leaves the text empty.
+        If mobjWebBrowser.Document IsNot Nothing Then
+            mobjWebBrowser.Document.OpenNew(False)
+            mobjWebBrowser.Document.Write(notes)
+        End If
+        If mobjWebBrowser.Document IsNot Nothing AndAlso mobjWebBrowser.Document.Body IsNot Nothing AndAlso mobjWebBrowser.Document.Body.OuterText IsNot Nothing Then
             ' A single Replace pass, so four line breaks in a row become two, not one.
             notes = mobjWebBrowser.Document.Body.OuterText.Replace(vbCrLf & vbCrLf, vbCrLf)
         Else

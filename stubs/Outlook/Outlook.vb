@@ -12,8 +12,12 @@ Namespace Outlook
 
     <ProgId("Outlook.Application")> Public Class Application
 
+        Private mNamespace As [NameSpace]
+
+        ''' <summary>One session a program: items that CreateItem saves show in the folders it hands out.</summary>
         Public Function GetNamespace(ByVal type As String) As [NameSpace]
-            Return New [NameSpace]()
+            If mNamespace Is Nothing Then mNamespace = New [NameSpace]()
+            Return mNamespace
         End Function
 
         ''' <summary>A new unsaved item (1 appointment, else contact); Save files it in its default folder.</summary>

@@ -1,0 +1,183 @@
+Imports System.Data
+Imports System.Reflection
+Imports Mono.Data.Sqlite
+Imports Microsoft.Win32
+Imports selmevio.brataNo
+Imports selmevio.iPhone
+
+''' <summary>
+''' Calendar (C1), calendar sync (C2) and notes (N1) through the screens' own handlers, each on its
+''' own copy of the sample phone. Message boxes and dialogs are answered as they open.
+''' </summary>
+Public Class CalendarNotesTests
+
+    Private mPhone As String
+    Private ReadOnly mErrors As New List(Of Exception)
+
+    Shared Sub New()
+        ' MyPCSuite's shared phone is the copy StartTests names, whichever class runs first.
+        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(StartTests).TypeHandle)
+    End Sub
+
+    Public Sub New()
+        ' A handler that fails inside the message loop ends the test instead of opening a dialog.
+        AddHandler Application.ThreadException, Sub(s, e) mErrors.Add(e.Exception)
+    End Sub
+
+    ''' <summary>A phone on a fresh copy of the sample phone folder.</summary>
+    Private Function NewPhone() As iPhoneInterface
+        mPhone = Path.Combine(Path.GetTempPath(), "calendar-phone-" & Guid.NewGuid.ToString("N"))
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "phone"), mPhone)
+        Environment.SetEnvironmentVariable("SELMEVIO_PHONE", mPhone)
+        Return New iPhoneInterface
+    End Function
+
+    ''' <summary>Runs the call while a timer hands every window that opens meanwhile to answer.</summary>
+    Private Sub Answering(ByVal run As Action, ByVal answer As Action(Of Form))
+        Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                     If f.Visible AndAlso Not seen.Contains(f) Then
+                                         seen.Add(f)
+                                         answer(f)
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            run()
+        Finally
+            tmr.Stop()
+        End Try
+        If mErrors.Count > 0 Then Throw New Exception("In a handler", mErrors(0))
+    End Sub
+
+    ''' <summary>Message boxes get Yes (or OK).</summary>
+    Private Shared Sub Yes(ByVal f As Form)
+        f.DialogResult = If(f.GetType.Name.Contains("MessageBox"), DialogResult.Yes, DialogResult.OK)
+    End Sub
+
+    Private Shared Function Ctl(ByVal f As Form, ByVal sName As String) As Object
+        Return f.GetType.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f, Nothing)
+    End Function
+
+    Private Shared Function Run(ByVal f As Form, ByVal sName As String, ByVal ParamArray args() As Object) As Object
+        Dim m As MethodInfo = f.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        If args.Length < m.GetParameters.Length Then args = New Object() {Nothing, EventArgs.Empty}
+        Return m.Invoke(f, args)
+    End Function
+
+    Private Function Query(ByVal sDB As String, ByVal sSQL As String) As DataTable
+        Using cnn As New SqliteConnection("Data Source=" & mPhone & sDB)
+            cnn.Open()
+            Dim dt As New DataTable
+            dt.Load(New SqliteCommand(sSQL, cnn).ExecuteReader)
+            Return dt
+        End Using
+    End Function
+
+    Private Function Shown(ByVal f As Form) As Form
+        Answering(Sub() f.Show(), AddressOf Yes)
+        Return f
+    End Function
+
+    Private Const CalendarDB As String = "/var/root/Library/Calendar/Calendar.sqlitedb"
+    Private Const NotesDB As String = "/var/root/Library/Notes/notes.db"
+
+    <Fact>
+    Public Sub C1_Calendar_ListsShowsDetailsAddsEditsAndWritesBack()
+        Dim f As Form = Shown(New CalendarForm(NewPhone, MyPCSuite.MyResource))
+        Dim lvw As ListView = Ctl(f, "lvwList")
+        Assert.Equal(3, lvw.Items.Count)
+        Assert.Equal(3, CType(Ctl(f, "Calendar1"), MonthCalendar).BoldedDates.Length)
+        ' Team meeting repeats weekly with an alarm 15 minutes before.
+        lvw.SelectedItems.Clear()
+        lvw.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "Team meeting").Selected = True
+        Assert.Equal(2, Ctl(f, "cbo_Repeat").SelectedIndex)
+        Assert.Equal(2, Ctl(f, "cbo_Alert").SelectedIndex)
+
+        Run(f, "btn_add_Click")
+        Assert.Equal(4, lvw.Items.Count)
+        lvw.SelectedItems.Clear()
+        lvw.Items.Cast(Of ListViewItem).First(Function(i) CInt(i.Tag) = 4).Selected = True
+        Ctl(f, "txt_Title").Text = "Lunch"
+        Ctl(f, "txt_Starts").Text = "2027-03-04 12:00"
+        Ctl(f, "txt_Ends").Text = "2027-03-04 13:00"
+        Ctl(f, "cbo_Repeat").SelectedIndex = 4
+        Ctl(f, "cbo_Alert").SelectedIndex = 1
+        Answering(Sub() Run(f, "btn_update_Click"), AddressOf Yes)
+
+        Dim ev As DataRow = Query(CalendarDB, "select * from Event where ROWID = 4").Rows(0)
+        Assert.Equal("Lunch", ev("summary"))
+        Assert.Equal(CLng((#3/4/2027 12:00:00 PM# - #1/1/2001#).TotalSeconds), ev("start_date"))
+        Assert.Equal(3L, Query(CalendarDB, "select frequency from Recurrence where event_id = 4").Rows(0)(0))
+        Assert.Equal(-300L, Query(CalendarDB, "select trigger_interval from Alarm where entity_id = 4").Rows(0)(0))
+        Assert.Contains("Restart", File.ReadAllText(mPhone & ".log"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub C2_Sync_ChoosesOutlookWhenInstalled_AndSyncsBothWays()
+        Dim phone As iPhoneInterface = NewPhone()
+        ' Mono keeps the registry in files: Outlook's App Paths key goes to a fresh one.
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", mPhone & "-registry")
+        Environment.SetEnvironmentVariable("SELMEVIO_OUTLOOK", mPhone & "-outlook.xml")
+        Using dlg As New SyncCalendarForm(phone, MyPCSuite.MyResource)
+            Assert.Equal(3, dlg.IsSyncOutlook)
+        End Using
+        Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\App Paths\OUTLOOK.EXE").SetValue("", "OUTLOOK.EXE")
+        Using dlg As New SyncCalendarForm(phone, MyPCSuite.MyResource)
+            Assert.Equal(1, dlg.IsSyncOutlook)
+        End Using
+
+        Dim f As Form = Shown(New CalendarForm(phone, MyPCSuite.MyResource))
+        Assert.True(Run(f, "ConnectOutlook"))
+        Run(f, "SyncToOutlook")
+        Assert.True(Run(f, "ConnectOutlook"))
+        Run(f, "SyncToOutlook")
+        Dim outlook As Object = CreateObject("Outlook.Application").GetNamespace("MAPI").GetDefaultFolder(9)
+        Assert.Equal(3, outlook.Items.Count)
+        Assert.Contains(CType(outlook.Items, IEnumerable).Cast(Of Object), Function(i) i.Subject = "Dentist" AndAlso i.Start = #12/18/2026 3:30:00 PM#)
+
+        ' Outlook to the phone, into an emptied calendar, then written back.
+        Dim lvw As ListView = Ctl(f, "lvwList")
+        lvw.Items.Cast(Of ListViewItem).ToList.ForEach(Sub(i) i.Selected = True)
+        Answering(Sub() Run(f, "btn_delete_Click"), AddressOf Yes)
+        Assert.Equal(0, lvw.Items.Count)
+        Assert.True(Run(f, "ConnectOutlook"))
+        Answering(Sub() Run(f, "SynciPhone"), AddressOf Yes)
+        Assert.Equal(3, lvw.Items.Count)
+        Assert.Equal(819300600L, Query(CalendarDB, "select start_date from Event where summary = 'Dentist'").Rows(0)(0))
+        Answering(Sub() f.Close(), AddressOf Yes)
+    End Sub
+
+    <Fact>
+    Public Sub N1_Notes_AddsRenamesDeletesAndWritesBack()
+        Dim f As Form = Shown(New NotesForm(NewPhone, MyPCSuite.MyResource))
+        Dim lvw As ListView = Ctl(f, "lvwList")
+        Assert.Equal(New String() {"想法", "Shopping"}, lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+
+        Answering(Sub() Run(f, "btn_Add_Click"), Sub(d)
+                                                      If TypeOf d Is AddNoteForm Then
+                                                          CType(d, AddNoteForm).Title = "Trip"
+                                                          CType(d, AddNoteForm).Memo = "Tickets" & vbCrLf & "Hotel"
+                                                          Run(d, "btnOK_Click")
+                                                      End If
+                                                  End Sub)
+        Assert.Equal("Trip", lvw.Items(0).Text)
+        lvw.SelectedItems.Clear()
+        lvw.Items(1).Selected = True
+        Run(f, "lvwList_AfterLabelEdit", lvw, New LabelEditEventArgs(1, "Ideas"))
+        lvw.SelectedItems.Clear()
+        lvw.Items(2).Selected = True
+        Answering(Sub() Run(f, "btn_delete_Click"), AddressOf Yes)
+        Answering(Sub() Run(f, "btn_update_Click"), AddressOf Yes)
+
+        Dim notes As DataTable = Query(NotesDB, "select title, data from Note join note_bodies on note_id = Note.ROWID order by Note.ROWID")
+        Assert.Equal(New String() {"Ideas", "Trip"}, notes.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("title"))).ToArray)
+        Assert.Equal("<div>Tickets<br></div><div>Hotel</div>", notes.Rows(1)("data"))
+        f.Dispose()
+    End Sub
+
+End Class
