@@ -54,6 +54,7 @@ Partial Class PasswordInForm
         Me.btnOK.BackColor = System.Drawing.Color.Transparent
         Me.btnOK.Cursor = System.Windows.Forms.Cursors.Hand
         Me.btnOK.LabelTextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.btnOK.LabelTextColor = System.Drawing.Color.Black
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.TabIndex = 1
@@ -63,6 +64,7 @@ Partial Class PasswordInForm
         Me.btnCancel.BackColor = System.Drawing.Color.Transparent
         Me.btnCancel.Cursor = System.Windows.Forms.Cursors.Hand
         Me.btnCancel.LabelTextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.btnCancel.LabelTextColor = System.Drawing.Color.Black
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.TabIndex = 2

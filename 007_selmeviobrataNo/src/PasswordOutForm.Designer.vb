@@ -71,6 +71,7 @@ Partial Class PasswordOutForm
         Me.btnOK.BackColor = System.Drawing.Color.Transparent
         Me.btnOK.Cursor = System.Windows.Forms.Cursors.Hand
         Me.btnOK.LabelTextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.btnOK.LabelTextColor = System.Drawing.Color.Black
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.TabIndex = 2
@@ -80,6 +81,7 @@ Partial Class PasswordOutForm
         Me.btnCancel.BackColor = System.Drawing.Color.Transparent
         Me.btnCancel.Cursor = System.Windows.Forms.Cursors.Hand
         Me.btnCancel.LabelTextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.btnCancel.LabelTextColor = System.Drawing.Color.Black
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.TabIndex = 3
