@@ -445,6 +445,8 @@ jMyNextMyNext:
 						aItem = ao
 						If aItem IsNot Nothing Then
 							'begin manual
+							' Without a raise the remembered choice applies to this contact, not the one last shown.
+							conflictArgs.SrcData = cItem
 
 							If Not conflictArgs.DoNotBother Then
 								' HandleType is reset to SkipOne before each raise. A handler that

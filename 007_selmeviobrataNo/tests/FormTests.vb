@@ -48,11 +48,13 @@ Public Class DemoForm
 
     Public ReadOnly BtnOK As New ndPictureButton With {.Name = "btnOK", .Size = New Size(75, 25)}
     Public ReadOnly BtnCancel As New ndPictureButton With {.Name = "btnCancel", .Size = New Size(75, 25)}
+    Public ReadOnly Box As New TextBox With {.Name = "txtName"}
     Public ReadOnly NamesBeforeShow As New List(Of String)
 
     Protected Overrides Sub InitControls()
         Me.Controls.Add(BtnOK)
         Me.Controls.Add(BtnCancel)
+        Me.Controls.Add(Box)
         AddToControl(BtnCancel)
         AddToControl(BtnOK)
         Me.PressEscCanClose = True
@@ -129,6 +131,9 @@ Public Class FormTests
         f.Show()
         f.ControlsEnabled = False
         Assert.False(f.BtnOK.Enabled)
+        ' Text stays selectable: boxes turn read-only rather than disabled.
+        Assert.True(f.Box.ReadOnly)
+        Assert.True(f.Box.Enabled)
         ' A locked form refuses to close.
         f.Close()
         Assert.False(f.IsDisposed)

@@ -35,6 +35,37 @@ Public Class ShellTests
     End Sub
 
     <Fact>
+    Public Sub OutlookContacts_ConflictChoices_CreateNewSkipAndDoNotBother()
+        Environment.SetEnvironmentVariable("SELMEVIO_OUTLOOK", Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml"))
+        Call New OutLookSyncHelper().SaveOutlookContacts(New List(Of ContactDTO) From {Contact("Ann", "555")})
+
+        ' CreateNew with DoNotBother: asked once, then the same choice for the next Ann.
+        Dim asked As Integer = 0
+        Dim keep As New OutLookSyncHelper
+        AddHandler keep.OnDataConflict, Sub(s, e)
+                                             asked += 1
+                                             e.HandleType = ConflictHandleType.CreateNew
+                                             e.DoNotBother = True
+                                         End Sub
+        keep.SaveOutlookContacts(New List(Of ContactDTO) From {Contact("Ann", "666"), Contact("Ann", "777")})
+        Assert.Equal(1, asked)
+
+        ' A handler that leaves SkipOne is offered every match and nothing is written.
+        asked = 0
+        Dim skip As New OutLookSyncHelper
+        AddHandler skip.OnDataConflict, Sub(s, e) asked += 1
+        skip.SaveOutlookContacts(New List(Of ContactDTO) From {Contact("Ann", "888")})
+        Assert.Equal(3, asked)
+
+        Dim numbers As New List(Of String)
+        For Each c As ContactDTO In New OutLookSyncHelper().LoadOutlookContacts()
+            numbers.Add(c.PropertyList.Find(Function(p) p.NdProperty = 3).Value)
+        Next
+        numbers.Sort()
+        Assert.Equal({"555", "666", "777"}, numbers)
+    End Sub
+
+    <Fact>
     Public Sub CreateShortCut_PutsALinkToTheProgramOnTheDesktop()
         Dim desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         Dim link As String = Path.Combine(desktop, "selmevio test.lnk")
