@@ -97,6 +97,13 @@ Public Class StartTests
         Assert.False(Directory.Exists(mPhone & Daemon))
         Directory.CreateDirectory(mPhone & Daemon)
         File.WriteAllText(mPhone & Daemon & "Info.plist", sSample)
+
+        ' Without /Applications the phone isn't jailbroken: a message, False, no daemon form.
+        Directory.Move(mPhone & "/Applications", mPhone & "/Applications.off")
+        Dim jail = Opened(Sub() Assert.False(CheckTQServer(phone, MyPCSuite.MyResource)), Sub(f) f.Close())
+        Directory.Move(mPhone & "/Applications.off", mPhone & "/Applications")
+        Assert.DoesNotContain(jail, Function(f) TypeOf f Is TQServerInstallForm)
+        Assert.Single(jail)
     End Sub
 
 End Class
