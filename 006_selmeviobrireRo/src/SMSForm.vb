@@ -167,7 +167,8 @@ Public Class SMSForm
                 .Items.Clear()
             End With
             wbSMS.DocumentText = ""
-            wbSMS.Document.OpenNew(True)
+            ' Without a browser engine (Mono) the WebBrowser has no Document; the list still loads.
+            If wbSMS.Document IsNot Nothing Then wbSMS.Document.OpenNew(True)
 
             Dim strErrString As String = ""
             Dim strSQL As String = "SELECT address FROM [message] order by date desc"
