@@ -436,9 +436,9 @@ Public Class CallHistoryForm
                     ' Text format "@" keeps phone numbers as typed, including leading zeros.
                     .Range(.Cells(3, 2), .Cells(intIndex + Me.lvwList.Items.Count, 5)).NumberFormatLocal = "@"
                     For Each item As ListViewItem In Me.lvwList.Items
-                        ' The list's display text is parsed back into a date so that Excel stores
-                        ' a real date value.
-                        .Cells(intIndex, 1) = CDate(item.Text)
+                        ' The list's display text is parsed back into a date, in the format
+                        ' LoadList wrote it in, so that Excel stores a real date value.
+                        .Cells(intIndex, 1) = Date.ParseExact(item.Text, "yy/MM/dd HH:mm", Nothing)
                         .Cells(intIndex, 2) = item.SubItems(1).Text
                         .Cells(intIndex, 3) = item.SubItems(2).Text
                         .Cells(intIndex, 4) = item.SubItems(3).Text
