@@ -68,9 +68,9 @@ namespace selmevio.iPhoneExplorer
             this.ndBtnOK = new ndPictureButton(this.components);
             this.ndBtnCancel = new ndPictureButton(this.components);
             this.btn_close = new ndPictureButton(this.components);
-            this.ndBtnOK.BeginInit();
-            this.ndBtnCancel.BeginInit();
-            this.btn_close.BeginInit();
+            ((ISupportInitialize)this.ndBtnOK).BeginInit();
+            ((ISupportInitialize)this.ndBtnCancel).BeginInit();
+            ((ISupportInitialize)this.btn_close).BeginInit();
             base.SuspendLayout();
             this.txtShortCutName.Location = new Point(0x58, 0x37);
             this.txtShortCutName.Name = "txtShortCutName";
@@ -173,9 +173,9 @@ namespace selmevio.iPhoneExplorer
             base.StartPosition = FormStartPosition.CenterParent;
             this.Text = "添加快捷方式";
             base.TransparencyKey = Color.FromArgb(0xff, 0, 0xc6);
-            this.ndBtnOK.EndInit();
-            this.ndBtnCancel.EndInit();
-            this.btn_close.EndInit();
+            ((ISupportInitialize)this.ndBtnOK).EndInit();
+            ((ISupportInitialize)this.ndBtnCancel).EndInit();
+            ((ISupportInitialize)this.btn_close).EndInit();
             base.ResumeLayout(false);
             base.PerformLayout();
         }

@@ -24,9 +24,9 @@ namespace selmevio.iPhoneExplorer
         /// <summary>
         /// Shared connection to the phone, held here so every form uses the same instance.
         /// </summary>
-        public static iPhone.iPhoneInterface MyiPhone = null;
+        public static iPhone.iPhoneInterface MyiPhone = MyPCSuite.MyPhone;
 
-        public static brataNo.Resource iResource = new brataNo.Resource();
+        public static brataNo.Resource iResource = MyPCSuite.MyResource;
 
         /// <summary>
         /// 计算时间差（秒级别）

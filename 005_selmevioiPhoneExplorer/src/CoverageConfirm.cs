@@ -109,11 +109,11 @@ namespace selmevio.iPhoneExplorer
             this.btnNo = new ndPictureButton(this.components);
             this.btnCancel = new ndPictureButton(this.components);
             this.btn_close = new ndPictureButton(this.components);
-            this.btnYes.BeginInit();
-            this.btnYesAll.BeginInit();
-            this.btnNo.BeginInit();
-            this.btnCancel.BeginInit();
-            this.btn_close.BeginInit();
+            ((ISupportInitialize)this.btnYes).BeginInit();
+            ((ISupportInitialize)this.btnYesAll).BeginInit();
+            ((ISupportInitialize)this.btnNo).BeginInit();
+            ((ISupportInitialize)this.btnCancel).BeginInit();
+            ((ISupportInitialize)this.btn_close).BeginInit();
             base.SuspendLayout();
             this.lblInfo.AutoSize = true;
             this.lblInfo.BackColor = Color.Transparent;
@@ -238,11 +238,11 @@ namespace selmevio.iPhoneExplorer
             base.ndGuiPositionData = "185,70,39,73";
             base.StartPosition = FormStartPosition.CenterScreen;
             base.TransparencyKey = Color.FromArgb(0xff, 0, 0xc6);
-            this.btnYes.EndInit();
-            this.btnYesAll.EndInit();
-            this.btnNo.EndInit();
-            this.btnCancel.EndInit();
-            this.btn_close.EndInit();
+            ((ISupportInitialize)this.btnYes).EndInit();
+            ((ISupportInitialize)this.btnYesAll).EndInit();
+            ((ISupportInitialize)this.btnNo).EndInit();
+            ((ISupportInitialize)this.btnCancel).EndInit();
+            ((ISupportInitialize)this.btn_close).EndInit();
             base.ResumeLayout(false);
             base.PerformLayout();
         }

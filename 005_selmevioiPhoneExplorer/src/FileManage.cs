@@ -248,6 +248,7 @@ namespace selmevio.iPhoneExplorer
 
             prfReveseSelect.Tag = PublicClass.iResource.GetString("FileManage.RightContentMenu.ReSelect.Tag");
             prfReveseSelect.Text = PublicClass.iResource.GetString("FileManage.RightContentMenu.ReSelect.Text");
+            prfProperty.Text = PublicClass.iResource.GetString("FileManage.RightContentMenu.Property.Text");
 
             #endregion
             ndPictureButton1.LabelText = PublicClass.iResource.GetString("FileManage.Btn.Exit");
@@ -759,6 +760,7 @@ namespace selmevio.iPhoneExplorer
                     // The temp copy is named after the file alone, so two files with the same name
                     // from different folders map to the same temp path.
                     string localFile = PublicModule.gstrTempFolder + Path.GetFileName(filename.Name);
+                    PublicModule.CheckFolder();
 
                     this.pnlProgress.Visible = true;
                     // The shell is asked to open the file only when the download reports success.
@@ -2368,6 +2370,7 @@ namespace selmevio.iPhoneExplorer
         private System.Windows.Forms.ToolStripSeparator pfr2;
         private System.Windows.Forms.ToolStripMenuItem prfSelectAll;
         private System.Windows.Forms.ToolStripMenuItem prfReveseSelect;
+        private System.Windows.Forms.ToolStripMenuItem prfProperty;
         private System.Windows.Forms.ToolStripMenuItem prfFind;
         private System.Windows.Forms.ToolStripMenuItem pftcopypath;
         private System.Windows.Forms.ToolStripMenuItem tsmiFileMenuAddCutShort;
@@ -2430,6 +2433,7 @@ namespace selmevio.iPhoneExplorer
             this.pfr2 = new System.Windows.Forms.ToolStripSeparator();
             this.prfSelectAll = new System.Windows.Forms.ToolStripMenuItem();
             this.prfReveseSelect = new System.Windows.Forms.ToolStripMenuItem();
+            this.prfProperty = new System.Windows.Forms.ToolStripMenuItem();
             this.ndPictureButton1 = new selmevio.brataNo.ndPictureButton(this.components);
             this.btn_close = new selmevio.brataNo.ndPictureButton(this.components);
             this.btn_maximize = new selmevio.brataNo.ndPictureButton(this.components);
@@ -2648,7 +2652,8 @@ namespace selmevio.iPhoneExplorer
             this.prfRename,
             this.pfr2,
             this.prfSelectAll,
-            this.prfReveseSelect});
+            this.prfReveseSelect,
+            this.prfProperty});
             this.popupRemoteFile.Name = "popupTree";
             this.popupRemoteFile.Size = new System.Drawing.Size(153, 236);
             this.popupRemoteFile.Text = "Folder Operations";
@@ -2726,6 +2731,7 @@ namespace selmevio.iPhoneExplorer
             this.prfReveseSelect.Size = new System.Drawing.Size(152, 22);
             this.prfReveseSelect.Tag = "反向选定";
             this.prfReveseSelect.Text = "反向选定(&I)";
+            this.prfProperty.Name = "prfProperty";
             // 
             // ndPictureButton1
             // 

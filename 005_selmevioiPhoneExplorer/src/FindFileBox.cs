@@ -52,8 +52,8 @@ namespace selmevio.iPhoneExplorer
         public FindFileBox(string beginpath, iPhoneInterface myPhone, FileManage parentForm)
         {
             InitializeComponent();
-            this.BeginPath = beginpath;
             if (beginpath == "") beginpath = "/";
+            this.BeginPath = beginpath;
 
             this.myPhone = myPhone;
             this.openner = parentForm;
