@@ -20,7 +20,12 @@ Public Module Program
         Dim sName As String = IIf(args.Length > 0, args(0), "FileManage")
         Dim tScreen As Type = Type.GetType("selmevio.brireRo." & sName)
         If tScreen Is Nothing Then tScreen = Type.GetType("selmevio.iPhoneExplorer." & sName & ", selmevio.iPhoneExplorer", True)
-        If tScreen.GetConstructor(New Type() {GetType(iPhoneInterface), GetType(Resource)}) Is Nothing Then
+        If tScreen Is GetType(AddressSortPackForm) Then
+            ' The sort pack installs into the address book its caller downloads, and records the
+            ' version of the program whose py.dat it loads.
+            MyiPhone.DownFromPhone(MyiPhone.CommonFile.AddressBook_DB, gstrTempFolder & "AddressBook.sqlitedb")
+            Application.Run(New AddressSortPackForm(MyiPhone, iResource, New IniClass().GetIniSectionKey("Main", "Version", gstrAppFolder & "Update.ini")))
+        ElseIf tScreen.GetConstructor(New Type() {GetType(iPhoneInterface), GetType(Resource)}) Is Nothing Then
             Application.Run(CType(Activator.CreateInstance(tScreen), Form))
         Else
             Application.Run(CType(Activator.CreateInstance(tScreen, MyiPhone, iResource), Form))
