@@ -17,7 +17,7 @@ Public Module Program
         If MyiPhone.IsConnected Then CheckTQServer(MyiPhone, iResource)
 
         ' A screen of this program or of the file manager library, found by its class name.
-        Dim sName As String = IIf(args.Length > 0, args(0), "FileManage")
+        Dim sName As String = If(args.Length > 0, args(0), "FileManage")
         Dim tScreen As Type = Type.GetType("selmevio.brireRo." & sName)
         If tScreen Is Nothing Then tScreen = Type.GetType("selmevio.iPhoneExplorer." & sName & ", selmevio.iPhoneExplorer", True)
         If tScreen.GetConstructor(New Type() {GetType(iPhoneInterface), GetType(Resource)}) Is Nothing Then

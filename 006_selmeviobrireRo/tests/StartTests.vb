@@ -54,6 +54,9 @@ Public Class StartTests
         Dim forms = Opened(Sub() Program.Main(New String() {"ShutdownForm"}), Sub(f) f.Close())
 
         Assert.Equal(New String() {"ShutdownForm"}, forms.Select(Function(f) f.GetType.Name).ToArray)
+        ' No name: the file manager (behind its wait for the phone's Connect).
+        forms = Opened(Sub() Program.Main(New String() {}), Sub(f) If Not TypeOf f Is WaitForm Then f.Close())
+        Assert.Equal("FileManage", forms.Last.GetType.Name)
         Assert.True(Directory.Exists(gstrTempFolder.Replace("\", "/")))
         Assert.True(MyPCSuite.MyPhone.IsConnected)
     End Sub
