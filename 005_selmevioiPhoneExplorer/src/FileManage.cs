@@ -978,8 +978,9 @@ namespace selmevio.iPhoneExplorer
             else
             {
                 myPhone.Rename(oldFullName, newPath);
+                lvRemoteFile.Items[e.Item].Name = newPath;
                 // After a folder rename only the tree level is rebuilt; the list is left alone so
-                // the row keeps the label the user just typed.
+                // the row keeps the label the user just typed, and only its path is updated above.
                 if (myPhone.IsDirectory(newPath))
                 {
                     ShowiPhoneFiles(remoteFoldTree.SelectedNode, remoteFoldTree.SelectedNode.Name, false);

@@ -227,6 +227,7 @@ public class FileManageTests : IDisposable
         Call(fm, "lvRemoteFile_AfterLabelEdit", List, new LabelEditEventArgs(List.SelectedIndices[0], "renamed.txt"));
         Assert.True(File.Exists(Phone + "/var/root/Media/Docs/renamed.txt"));
         Assert.False(File.Exists(Phone + "/var/root/Media/Docs/old.txt"));
+        Assert.Equal("/var/root/Media/Docs/renamed.txt", List.SelectedItems[0].Name);
         File.Delete(Phone + "/var/root/Media/Docs/renamed.txt");
     }
 
