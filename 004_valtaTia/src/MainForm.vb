@@ -212,7 +212,9 @@ Public Class MainForm
     Private Sub FinishUpdate()
         Dim oIni As New IniClass
         oIni.SetIniSectionKey("Main", "ShowWhatIsNew", CStr(True), mstrIniFile)
-        If My.Computer.FileSystem.FileExists(mstrPcSuite) Then Process.Start(mstrPcSuite)
+        ' The started program finds its libraries beside the path it is given, so the path uses this
+        ' system's separator.
+        If My.Computer.FileSystem.FileExists(mstrPcSuite) Then Process.Start(mstrPcSuite.Replace("\"c, IO.Path.DirectorySeparatorChar))
         CloseForm()
     End Sub
 
