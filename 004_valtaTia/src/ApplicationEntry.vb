@@ -33,7 +33,7 @@ Module ApplicationEntry
                 Try
                     ShowWindowAsync(p.MainWindowHandle, WS_SHOWNORMAL)
                     SetForegroundWindow(p.MainWindowHandle)
-                Catch ex As DllNotFoundException
+                Catch ex As EntryPointNotFoundException
                     ' User32 is Windows only: the earlier copy is not brought forward.
                 End Try
                 Return
