@@ -54,6 +54,9 @@ Public Class StartTests
         Dim forms = Opened(Sub() Program.Main(New String() {"ShutdownForm"}), Sub(f) f.Close())
 
         Assert.Equal(New String() {"ShutdownForm"}, forms.Select(Function(f) f.GetType.Name).ToArray)
+        ' No name: the file manager (behind its wait for the phone's Connect).
+        forms = Opened(Sub() Program.Main(New String() {}), Sub(f) If Not TypeOf f Is WaitForm Then f.Close())
+        Assert.Equal("FileManage", forms.Last.GetType.Name)
         Assert.True(Directory.Exists(gstrTempFolder.Replace("\", "/")))
         Assert.True(MyPCSuite.MyPhone.IsConnected)
     End Sub
@@ -97,6 +100,13 @@ Public Class StartTests
         Assert.False(Directory.Exists(mPhone & Daemon))
         Directory.CreateDirectory(mPhone & Daemon)
         File.WriteAllText(mPhone & Daemon & "Info.plist", sSample)
+
+        ' Without /Applications the phone isn't jailbroken: a message, False, no daemon form.
+        Directory.Move(mPhone & "/Applications", mPhone & "/Applications.off")
+        Dim jail = Opened(Sub() Assert.False(CheckTQServer(phone, MyPCSuite.MyResource)), Sub(f) f.Close())
+        Directory.Move(mPhone & "/Applications.off", mPhone & "/Applications")
+        Assert.DoesNotContain(jail, Function(f) TypeOf f Is TQServerInstallForm)
+        Assert.Single(jail)
     End Sub
 
 End Class
