@@ -1,10 +1,11 @@
 Partial Public Class MainForm
 
     ''' <summary>
-    ''' Adds a backslash only when it is missing, so file names can be appended directly.
+    ''' Adds this system's separator only when it is missing, so file names can be appended directly
+    ''' and a started program finds its libraries beside the path it is given.
     ''' </summary>
     Private mstrAppFolder As String = My.Application.Info.DirectoryPath & _
-                                    IIf(My.Application.Info.DirectoryPath.EndsWith("\"), "", "\")
+                                    IIf(My.Application.Info.DirectoryPath.EndsWith(IO.Path.DirectorySeparatorChar), "", IO.Path.DirectorySeparatorChar)
     ''' <summary>
     ''' For example, C:\Suite becomes C:\Suite\iPhone PC Suite.exe.
     ''' </summary>
