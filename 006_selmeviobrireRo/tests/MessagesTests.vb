@@ -1,5 +1,6 @@
 Imports System.Data
 Imports System.Linq
+Imports Mono.Data.Sqlite
 Imports selmevio.brataNo
 Imports selmevio.iPhone
 
@@ -99,6 +100,31 @@ Public Class MessagesTests
         Assert.Contains("李四(13900139000)", Ctl(f, "txt_History").Text)
         Assert.Contains("LeeAnna(5559876)", Ctl(f, "txt_History").Text)
         Assert.Equal(New String() {"13900139000", "5559876"}, Query("SMS/sms.db", "select address from message where flags=3 and text='See you at 8' order by address").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SMS_NumbersWrittenDifferentlyShareOneConversation()
+        Dim phone As iPhoneInterface = NewPhone()
+        Using cnn = SQLiteClass.GetSQLiteConnection("Data Source=" & mPhone & Library & "SMS/sms.db;Version=3")
+            SQLiteClass.ExecuteNoQuery("insert into message(address, date, text, flags) values (@a, 1797500000, 'x', 2)", cnn, New SQLiteParameter() {New SQLiteParameter("@a", "+86 138-0013-8000")})
+        End Using
+        Dim f As New SMSForm(phone, MyPCSuite.MyResource)
+        Run(f, "")
+        Assert.Equal(New String() {"张三", "SmithJohn"}, Texts(Ctl(f, "lvwList")))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SendSMS_AnEmptyRecipientIsReportedFailedAndTheTextKept()
+        Dim f As New SendSMSForm(NewPhone(), MyPCSuite.MyResource)
+        Run(f, "")
+        Ctl(f, "txt_SMS").Text = "Retry me"
+        Ctl(f, "txt_To").Text = "5551234,"
+        Run(f, "btn_send_Click")
+        Assert.Contains(MyPCSuite.MyResource.GetString("SendSMS.SendFailure"), Ctl(f, "txt_History").Text)
+        Assert.Equal("Retry me", Ctl(f, "txt_SMS").Text)
+        Assert.Equal(1, Query("SMS/sms.db", "select * from message where text='Retry me'").Rows.Count)
         f.Close()
     End Sub
 
