@@ -16,16 +16,27 @@ Public Class StartTests
         Dim sPhone As String = Path.Combine(Path.GetTempPath(), "suite-phone-" & Guid.NewGuid.ToString("N"))
         My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "phone"), sPhone)
         Environment.SetEnvironmentVariable("SELMEVIO_PHONE", sPhone)
+        SharePhone()
         Return sPhone
     End Function
 
+    ''' <summary>
+    ''' The shared phone is made here, on this copy, whatever other tests name later; in a method of
+    ''' its own, so MyPCSuite isn't set up before the variable is.
+    ''' </summary>
+    <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+    Private Shared Sub SharePhone()
+        Assert.True(MyPCSuite.MyPhone.IsConnected)
+    End Sub
+
     ''' <summary>Runs the call; each window it opens is handed to onForm, which closes it.</summary>
     Private Shared Function Opened(ByVal run As Action, ByVal onForm As Action(Of Form)) As List(Of Form)
+        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim seen As New List(Of Form)
         Dim tmr As New Timer With {.Interval = 200}
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
-                                     If f.Visible AndAlso Not seen.Contains(f) Then
+                                     If f.Visible AndAlso Not seen.Contains(f) AndAlso Not before.Contains(f) Then
                                          seen.Add(f)
                                          onForm(f)
                                      End If
