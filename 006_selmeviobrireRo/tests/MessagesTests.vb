@@ -16,6 +16,9 @@ Public Class MessagesTests
     Shared Sub New()
         ' MyPCSuite's shared phone is the copy StartTests names, whichever class runs first.
         Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(StartTests).TypeHandle)
+        ' A temp folder of this run's own: other runs on the machine download into the shared one.
+        gstrTempFolder = Path.Combine(Path.GetTempPath(), "messages-" & Guid.NewGuid.ToString("N")) & "\"
+        CheckFolder()
     End Sub
 
     Private Function NewPhone() As iPhoneInterface
@@ -181,8 +184,11 @@ Public Class MessagesTests
         Dim f As New AddressSortPackForm(phone, MyPCSuite.MyResource, "1.0.0")
         Run(f, "btn_Install_Click")
         File.Delete(sTemp)
+        ' It closes itself on the completed upload; one left open would stand in later tests' way.
+        Dim sInfo As String = If(f.IsDisposed, Nothing, Ctl(f, "lbl_Info").Text)
+        f.Dispose()
 
-        Assert.True(f.IsDisposed)
+        Assert.True(sInfo Is Nothing, sInfo)
         Assert.Equal("ZHANG", Query("AddressBook/AddressBook.sqlitedb", "select LastSort from ABPerson where ROWID=1").Rows(0)(0).ToString.Trim)
         Assert.Equal("1.0.0", Query("AddressBook/AddressBook.sqlitedb", "select value from PinyinVersion").Rows(0)(0))
         Assert.Equal(4, Query("AddressBook/AddressBook.sqlitedb", "select * from sqlite_master where type='trigger'").Rows.Count)
