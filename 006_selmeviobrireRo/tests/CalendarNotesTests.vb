@@ -158,13 +158,19 @@ Public Class CalendarNotesTests
         Dim lvw As ListView = Ctl(f, "lvwList")
         Assert.Equal(New String() {"想法", "Shopping"}, lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
 
+        ' Saving a filled-in note asks nothing; any prompt is counted and answered.
+        Dim prompts As Integer = 0
         Answering(Sub() Run(f, "btn_Add_Click"), Sub(d)
                                                       If TypeOf d Is AddNoteForm Then
                                                           CType(d, AddNoteForm).Title = "Trip"
                                                           CType(d, AddNoteForm).Memo = "Tickets" & vbCrLf & "Hotel"
-                                                          Run(d, "btnOK_Click")
+                                                          d.BeginInvoke(Sub() Run(d, "btnOK_Click"))
+                                                      Else
+                                                          prompts += 1
+                                                          Yes(d)
                                                       End If
                                                   End Sub)
+        Assert.Equal(0, prompts)
         Assert.Equal("Trip", lvw.Items(0).Text)
         lvw.SelectedItems.Clear()
         lvw.Items(1).Selected = True
