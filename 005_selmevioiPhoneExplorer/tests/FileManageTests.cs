@@ -104,7 +104,7 @@ public class FileManageTests : IDisposable
     {
         fm.GotoiPhonePath("/var/root/Media/Docs");
         string local = Module("gstrTempFolder") + "a.txt";
-        if (Directory.Exists(Path.GetDirectoryName(local))) Directory.Delete(Path.GetDirectoryName(local), true);
+        if (File.Exists(local)) File.Delete(local);
         Select("a.txt");
         try { Call(fm, "lvRemoteFile_DoubleClick", List, EventArgs.Empty); } catch (TargetInvocationException) { } // no desktop to open it with
         Assert.Equal("hello", File.ReadAllText(local));
