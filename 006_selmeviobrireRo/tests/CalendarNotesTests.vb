@@ -10,6 +10,7 @@ Imports selmevio.iPhone
 ''' own copy of the sample phone. Message boxes and dialogs are answered as they open.
 ''' </summary>
 Public Class CalendarNotesTests
+    Implements IDisposable
 
     Private mPhone As String
     Private ReadOnly mErrors As New List(Of Exception)
@@ -21,7 +22,15 @@ Public Class CalendarNotesTests
 
     Public Sub New()
         ' A handler that fails inside the message loop ends the test instead of opening a dialog.
-        AddHandler Application.ThreadException, Sub(s, e) mErrors.Add(e.Exception)
+        AddHandler Application.ThreadException, AddressOf Failed
+    End Sub
+
+    Private Sub Failed(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        mErrors.Add(e.Exception)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, AddressOf Failed
     End Sub
 
     ''' <summary>A phone on a fresh copy of the sample phone folder.</summary>
