@@ -768,7 +768,8 @@ namespace selmevio.iPhoneExplorer
                     {
                         try
                         {
-                            Process.Start(localFile);
+                            // The shell is given this system's separators (the download path is built with backslashes).
+                            Process.Start(localFile.Replace('\\', Path.DirectorySeparatorChar));
                         }
                         catch
                         {//找不到能够打开文件的程序，打开一个notepad
