@@ -48,9 +48,9 @@ Public Class AddSMBThemeForm
         Dim SelectedPath As String
 
         SelectedPath = Item.Path
-        ' Append a backslash only when missing, so "C:\Themes\Blue" becomes "C:\Themes\Blue\"
+        ' Append the separator only when missing, so "C:\Themes\Blue" becomes "C:\Themes\Blue\"
         ' while a drive root such as "C:\" is left as is.
-        SelectedPath = SelectedPath & IIf(SelectedPath.EndsWith("\"), "", "\")
+        SelectedPath = SelectedPath & IIf(SelectedPath.EndsWith(IO.Path.DirectorySeparatorChar), "", IO.Path.DirectorySeparatorChar)
 
         Dim strThemeWallpaper As String = SelectedPath & "Wallpaper.png"
         Dim strThemeDock As String = SelectedPath & "Dock.png"

@@ -8,7 +8,7 @@ Public Class AppFormEx
     Private mstrPXL_AppPxl As String = "/private/var/root/Media/PXL/Dropoff/ndapp.pxl"
     Private mstrPXL_DB As String = "/private/var/root/Media/PXL/DB/"
     Private suffix As String = "&sign=YOUR_SIGN_KEY&return=fp"
-    Private postUrl As String = "http://updates.example/iphone/soft/api/softupdate.php?method=post"
+    Private postUrl As String = SiteUrl("SoftSite", "http://updates.example/") & "iphone/soft/api/softupdate.php?method=post"
     Private updated As String = CStr(False)
     Private MyiPhone As iPhoneInterface
     Private iResource As Resource

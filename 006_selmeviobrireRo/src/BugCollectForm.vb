@@ -45,7 +45,7 @@ Public Class BugCollectForm
     Protected Overrides Sub InitControls()
         ' This only checks that a network connection exists, not that the feedback site answers.
         If My.Computer.Network.IsAvailable Then
-            wbWebSite.Url = New System.Uri("http://feedback.example/iphone/soft/guestbook.php")
+            wbWebSite.Url = New System.Uri(SiteUrl("FeedbackSite", "http://feedback.example/") & "iphone/soft/guestbook.php")
         Else
             ' Offline, the notice is written into the browser locally instead of navigating
             ' anywhere.

@@ -193,6 +193,14 @@ Public Module PublicModule
         Return number
     End Function
 
+    ''' <summary>
+    ''' A site's base address: the key in Update.ini [Main] when it is set, else the given address.
+    ''' </summary>
+    Public Function SiteUrl(ByVal key As String, ByVal url As String) As String
+        Dim sUrl As String = New IniClass().GetIniSectionKey("Main", key, gstrAppFolder & "Update.ini")
+        Return IIf(sUrl.Length > 0, sUrl, url)
+    End Function
+
     Public Function NetworkIsAvailable() As Boolean
         Return My.Computer.Network.IsAvailable
     End Function

@@ -119,7 +119,7 @@ Partial Public Class RestoreForm
                 ' Only subfolders containing a Config.ini count as backups. Any other folder is
                 ' left out of the list.
                 If My.Computer.FileSystem.FileExists(istr & "Config.ini") Then
-                    Dim strs() As String = istr.Split(New Char() {"\"c})
+                    Dim strs() As String = istr.Split(New Char() {"\"c, IO.Path.DirectorySeparatorChar})
                     Dim str As String = strs(strs.Length - 2)
                     lvwList.Items.Add(str)
                 End If

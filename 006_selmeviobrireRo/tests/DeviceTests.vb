@@ -1,0 +1,253 @@
+Imports System.Drawing
+Imports System.Net
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+Imports selmevio.brataNo
+Imports selmevio.iPhone
+
+''' <summary>
+''' Backup (D1), restore (D2), packages (D3), themes (D4), shutdown (D5) and feedback (D6) through
+''' the screens' own handlers, each on its own copy of the sample phone; message boxes get Yes.
+''' The two sites are the stand-in in stubs/PackageSite, which Update.ini points at.
+''' </summary>
+Public Class DeviceTests
+
+    Private mPhone As String
+    Private ReadOnly mErrors As New List(Of Exception)
+    Private ReadOnly mApp As String = gstrAppFolder.Replace("\", "/")
+
+    Shared Sub New()
+        Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(StartTests).TypeHandle)
+    End Sub
+
+    Public Sub New()
+        AddHandler Application.ThreadException, Sub(s, e) mErrors.Add(e.Exception)
+    End Sub
+
+    Private Function NewPhone() As iPhoneInterface
+        mPhone = Path.Combine(Path.GetTempPath(), "device-phone-" & Guid.NewGuid.ToString("N"))
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "phone"), mPhone)
+        Environment.SetEnvironmentVariable("SELMEVIO_PHONE", mPhone)
+        Return New iPhoneInterface
+    End Function
+
+    ''' <summary>Runs the call while a timer answers every window that opens meanwhile.</summary>
+    Private Sub Answering(ByVal run As Action, Optional ByVal answer As Action(Of Form) = Nothing)
+        Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+                                     If f.Visible AndAlso Not seen.Contains(f) Then
+                                         seen.Add(f)
+                                         If answer Is Nothing Then Yes(f) Else answer(f)
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Try
+            run()
+        Finally
+            tmr.Stop()
+        End Try
+        If mErrors.Count > 0 Then Throw New Exception("In a handler", mErrors(0))
+    End Sub
+
+    Private Shared Sub Yes(ByVal f As Form)
+        f.DialogResult = If(f.GetType.Name.Contains("MessageBox"), DialogResult.Yes, DialogResult.OK)
+    End Sub
+
+    Private Shared Function Ctl(ByVal f As Form, ByVal sName As String) As Object
+        Return f.GetType.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f, Nothing)
+    End Function
+
+    Private Shared Function Run(ByVal f As Form, ByVal sName As String, ByVal ParamArray args() As Object) As Object
+        Dim m As MethodInfo = f.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        If args.Length < m.GetParameters.Length Then args = New Object() {Nothing, EventArgs.Empty}
+        Return m.Invoke(f, args)
+    End Function
+
+    Private Function Shown(ByVal f As Form) As Form
+        Answering(Sub() f.Show(), Sub(x) If x IsNot f Then Yes(x))
+        Return f
+    End Function
+
+    Private Function Texts(ByVal lvw As ListView) As String()
+        Return lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & If(i.SubItems.Count > 1, " " & i.SubItems(1).Text, "")).ToArray
+    End Function
+
+    ''' <summary>Starts the site stand-in and names it in Update.ini under both keys.</summary>
+    Private Function StartSite() As Process
+        Dim p As Process = Process.Start(New ProcessStartInfo("python3", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PackageSite", "site.py") & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim sUrl As String = p.StandardOutput.ReadLine
+        File.WriteAllText(mApp & "Update.ini", "[Main]" & vbCrLf & "ShowWhatIsNew=False" & vbCrLf & "SoftSite=" & sUrl & vbCrLf & "FeedbackSite=" & sUrl & vbCrLf)
+        Return p
+    End Function
+
+    <Fact>
+    Public Sub D1_Backup_SavesTheChosenItemsWithConfig_AndCancelRemovesThePartialBackup()
+        Dim phone = NewPhone()
+        Dim f As Form = Shown(New BackupForm(phone, MyPCSuite.MyResource))
+        For Each li As ListViewItem In Ctl(f, "lvwDefault").Items
+            li.Checked = li.Tag = "Note" OrElse li.Tag = "Photo"
+        Next
+        Dim sName As String = "bk-" & Guid.NewGuid.ToString("N")
+        Run(f, "btnStart_Click")
+        Ctl(f, "txt_Title").Text = sName
+        Answering(Sub() Run(f, "btnOK_Click"))
+
+        Dim sBackup As String = mApp & "Restore/" & sName & "/"
+        Assert.Equal(File.ReadAllBytes(mPhone & "/var/root/Library/Notes/notes.db"), File.ReadAllBytes(sBackup & "Notes/notes.db"))
+        Assert.True(File.Exists(sBackup & "DCIM/100APPLE/IMG_0002.THM"))
+        Dim ini As New IniClass
+        Assert.Equal("Notes", ini.GetIniSectionKey("Note", "backup", sBackup & "Config.ini"))
+        Assert.Equal("DCIM", ini.GetIniSectionKey("Photo", "backup", sBackup & "Config.ini"))
+        Assert.Equal("", ini.GetIniSectionKey("SMS", "backup", sBackup & "Config.ini"))
+
+        ' Abort during the first file: the partial folder goes.
+        Dim cancel As iPhoneInterface.DataTransEventEventHandler = Sub(n, s, t, sp, ByRef c) Run(f, "btnCancelCommand_Click")
+        AddHandler phone.DataTransEvent, cancel
+        Run(f, "btnStart_Click")
+        Ctl(f, "txt_Title").Text = sName & "-2"
+        Answering(Sub() Run(f, "btnOK_Click"))
+        RemoveHandler phone.DataTransEvent, cancel
+        Assert.False(Directory.Exists(mApp & "Restore/" & sName & "-2"))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub D2_Restore_PutsTheCheckedItemsBackAndRestarts_ThenDeletesTheBackup()
+        Dim phone = NewPhone()
+        Dim sName As String = "rs-" & Guid.NewGuid.ToString("N")
+        Dim sBackup As String = mApp & "Restore/" & sName & "/"
+        Dim sNotes As String = mPhone & "/var/root/Library/Notes/notes.db"
+        Directory.CreateDirectory(sBackup & "Notes")
+        Directory.CreateDirectory(sBackup & "Memo")
+        File.Copy(sNotes, sBackup & "Notes/notes.db")
+        File.WriteAllText(sBackup & "Memo/a.txt", "memo")
+        File.WriteAllText(sBackup & "Config.ini", "[Note]" & vbCrLf & "backup=Notes" & vbCrLf & "[Custom]" & vbCrLf & "Memo=/var/root/Memo" & vbCrLf)
+        File.WriteAllText(sNotes, "changed")
+
+        Dim f As Form = Shown(New RestoreForm(phone, MyPCSuite.MyResource))
+        Dim lvwList As ListView = Ctl(f, "lvwList")
+        lvwList.SelectedItems.Clear()
+        lvwList.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = sName).Selected = True
+        Assert.Equal(1, CType(Ctl(f, "lvwDefault"), ListView).CheckedItems.Count)
+        Assert.Equal(New String() {"/var/root/Memo"}, Texts(Ctl(f, "lvwCustom")))
+        Answering(Sub() Run(f, "btnStart_Click"))
+
+        Assert.Equal(File.ReadAllBytes(sBackup & "Notes/notes.db"), File.ReadAllBytes(sNotes))
+        Assert.Equal("memo", File.ReadAllText(mPhone & "/var/root/Memo/a.txt"))
+        Assert.Contains("Restart", File.ReadAllText(mPhone & ".log"))
+
+        Answering(Sub() Run(f, "mnuDel_Click"))
+        Assert.False(Directory.Exists(sBackup))
+        Assert.DoesNotContain(sName, Texts(lvwList))
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub D3_Apps_ListInstallUninstall_AndInstallFromThePackageSite()
+        Dim phone = NewPhone()
+        Dim site As Process = StartSite()
+        Try
+            Dim f As Form = Shown(New AppFormEx(phone, MyPCSuite.MyResource))
+            Dim lvwList As ListView = Ctl(f, "lvwList")
+            Assert.Equal(New String() {"Hello 1.0"}, Texts(lvwList))
+
+            ' What the page offers for what the form posts; following its links installs from the site.
+            Dim sPost As String = f.GetType.GetField("postUrl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
+            Dim sPage As String
+            Using wc As New WebClient
+                wc.Headers(HttpRequestHeader.ContentType) = "application/x-www-form-urlencoded"
+                sPage = wc.UploadString(sPost, Run(f, "GetPhoneData") & "&" & Run(f, "GetSoftInfo"))
+            End Using
+            ' The download first: after an update the form skips the next navigation (the page's reload).
+            For Each m As Match In Regex.Matches(sPage, "href=""([^""]*)""").Cast(Of Match).Reverse
+                Dim e As New WebBrowserNavigatingEventArgs(New Uri(New Uri(sPost), Net.WebUtility.HtmlDecode(m.Groups(1).Value)), "")
+                Answering(Sub() Run(f, "wbWebSite_Navigating", Nothing, e))
+                Assert.True(e.Cancel)
+            Next
+            Assert.Equal(New String() {"Hello 1.1", "Notes 1.0"}, Texts(lvwList).OrderBy(Function(s) s).ToArray)
+
+            ' Uninstall the selected one through the drop folder.
+            lvwList.SelectedItems.Clear()
+            lvwList.Items.Cast(Of ListViewItem).First(Function(i) i.Tag = "com.example.notes").Selected = True
+            Answering(Sub() Run(f, "btn_delete_Click"))
+            Assert.Equal(New String() {"Hello 1.1"}, Texts(lvwList))
+            Assert.False(File.Exists(mPhone & "/var/root/Media/PXL/DB/com.example.notes.plist"))
+            f.Close()
+        Finally
+            site.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub D4_Theme_PreviewsTheChosenFolderAndReturnsIt()
+        Dim sTheme As String = Path.Combine(Path.GetTempPath(), "theme-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(sTheme)
+        Using bmp As New Bitmap(32, 48)
+            bmp.Save(Path.Combine(sTheme, "Wallpaper.png"), Imaging.ImageFormat.Png)
+        End Using
+        Using bmp As New Bitmap(40, 10)
+            bmp.Save(Path.Combine(sTheme, "Dock.png"), Imaging.ImageFormat.Png)
+        End Using
+        Dim f As Form = Shown(New AddSMBThemeForm(MyPCSuite.MyPhone, MyPCSuite.MyResource))
+        Dim tvw As TreeView = Ctl(f, "tvwPC")
+        Dim node As TreeNode = tvw.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "/")
+        For Each sPart As String In sTheme.Trim("/"c).Split("/"c)
+            node.Expand()
+            node = node.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = sPart)
+        Next
+        tvw.SelectedNode = node
+        Assert.Equal(New Size(32, 48), CType(Ctl(f, "pnl_Wallpaper"), Control).BackgroundImage.Size)
+        Assert.Equal(New Size(40, 10), CType(Ctl(f, "pic_Dock"), PictureBox).Image.Size)
+        Run(f, "btn_OK_Click")
+        Assert.Equal(DialogResult.OK, f.DialogResult)
+        Assert.Equal(sTheme, CType(f, AddSMBThemeForm).SelectedPath)
+    End Sub
+
+    <Fact>
+    Public Sub D5_Shutdown_ButtonsFollowThePhone_RebootAndTwoStepShutdown()
+        Dim phone = NewPhone()
+        Dim f As Form = Shown(New ShutdownForm(phone, MyPCSuite.MyResource))
+        Dim btn As Control = Ctl(f, "btn_reboot")
+        Dim WaitFor = Sub(state As Boolean)
+                          Dim t As DateTime = Now.AddSeconds(10)
+                          Do While btn.Enabled <> state AndAlso Now < t
+                              Application.DoEvents()
+                              Threading.Thread.Sleep(50)
+                          Loop
+                          Assert.Equal(state, btn.Enabled)
+                      End Sub
+        Directory.Move(mPhone, mPhone & "-off")
+        WaitFor(False)
+        Directory.Move(mPhone & "-off", mPhone)
+        WaitFor(True)
+        Run(f, "btn_reboot_Click")
+        Assert.False(f.Visible)
+        Assert.Contains("Reboot", File.ReadAllText(mPhone & ".log"))
+
+        f = Shown(New ShutdownForm(phone, MyPCSuite.MyResource))
+        Run(f, "btn_shutdown_Click")
+        Assert.True(CType(Ctl(f, "pnl_Shutdown"), Control).Visible)
+        Assert.DoesNotContain("Shutdown", File.ReadAllText(mPhone & ".log"))
+        Run(f, "btn_shutdown_Confirm_Click")
+        Assert.Contains("Shutdown", File.ReadAllText(mPhone & ".log"))
+        Assert.False(phone.IsConnected)
+    End Sub
+
+    <Fact>
+    Public Sub D6_Feedback_OpensWithItsTexts_OnTheSiteTheSettingsName()
+        ' The page itself shows in a WebBrowser (Windows only); its address comes from Update.ini.
+        File.WriteAllText(mApp & "Update.ini", "[Main]" & vbCrLf & "ShowWhatIsNew=False" & vbCrLf)
+        Assert.Equal("http://feedback.example/", SiteUrl("FeedbackSite", "http://feedback.example/"))
+        File.AppendAllText(mApp & "Update.ini", "FeedbackSite=http://localhost:1/" & vbCrLf)
+        Assert.Equal("http://localhost:1/", SiteUrl("FeedbackSite", "http://feedback.example/"))
+
+        Dim f As Form = Shown(New BugCollectForm(MyPCSuite.MyPhone, MyPCSuite.MyResource))
+        Assert.Equal(MyPCSuite.MyResource.GetString("BugCollect.Text"), f.Text)
+        Run(f, "btn_exit_Click")
+        Assert.False(f.Visible)
+    End Sub
+
+End Class
