@@ -10,6 +10,7 @@ Imports selmevio.iPhone
 ''' own copy of the sample phone. Message boxes and dialogs are answered as they open.
 ''' </summary>
 Public Class CalendarNotesTests
+    Implements IDisposable
 
     Private mPhone As String
     Private ReadOnly mErrors As New List(Of Exception)
@@ -21,7 +22,15 @@ Public Class CalendarNotesTests
 
     Public Sub New()
         ' A handler that fails inside the message loop ends the test instead of opening a dialog.
-        AddHandler Application.ThreadException, Sub(s, e) mErrors.Add(e.Exception)
+        AddHandler Application.ThreadException, AddressOf Failed
+    End Sub
+
+    Private Sub Failed(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        mErrors.Add(e.Exception)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, AddressOf Failed
     End Sub
 
     ''' <summary>A phone on a fresh copy of the sample phone folder.</summary>
@@ -158,13 +167,19 @@ Public Class CalendarNotesTests
         Dim lvw As ListView = Ctl(f, "lvwList")
         Assert.Equal(New String() {"想法", "Shopping"}, lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
 
+        ' Saving a filled-in note asks nothing; any prompt is counted and answered.
+        Dim prompts As Integer = 0
         Answering(Sub() Run(f, "btn_Add_Click"), Sub(d)
                                                       If TypeOf d Is AddNoteForm Then
                                                           CType(d, AddNoteForm).Title = "Trip"
                                                           CType(d, AddNoteForm).Memo = "Tickets" & vbCrLf & "Hotel"
-                                                          Run(d, "btnOK_Click")
+                                                          d.BeginInvoke(Sub() Run(d, "btnOK_Click"))
+                                                      Else
+                                                          prompts += 1
+                                                          Yes(d)
                                                       End If
                                                   End Sub)
+        Assert.Equal(0, prompts)
         Assert.Equal("Trip", lvw.Items(0).Text)
         lvw.SelectedItems.Clear()
         lvw.Items(1).Selected = True
