@@ -670,7 +670,8 @@ Public Class GuiBaseForm
     ''' <summary>
     ''' The buttons are placed right to left from Width - 10 at y = 0, in the order close, maximize,
     ''' minimize, and a hidden button takes no space. Example: Width 402 with 19 px buttons gives x
-    ''' = 373, 354 and 335.
+    ''' = 373, 354 and 335. As with a window's control box, maximize and minimize show only beside
+    ''' the close box, so a form that draws its own caption buttons keeps them uncovered.
     ''' </summary>
     Private Sub SetButtonLoacation()
         Dim diwei As New Point
@@ -684,7 +685,7 @@ Public Class GuiBaseForm
         Else
             Me.btn_close.Visible = False
         End If
-        If Me.MaximizeBox = True Then
+        If Me.m_bCloseBox AndAlso Me.MaximizeBox = True Then
             zuobiao = zuobiao - Me.btn_maximize.Width
             diwei = New Point(zuobiao, 0)
             Me.btn_maximize.Location = diwei
@@ -692,7 +693,7 @@ Public Class GuiBaseForm
         Else
             Me.btn_maximize.Visible = False
         End If
-        If MinimizeBox Then
+        If Me.m_bCloseBox AndAlso MinimizeBox Then
             zuobiao = zuobiao - Me.btn_minimize.Width
             diwei = New Point(zuobiao, 0)
             Me.btn_minimize.Location = diwei

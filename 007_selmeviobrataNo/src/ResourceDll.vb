@@ -43,6 +43,9 @@ Namespace Global.ResourceDll
                     Using g As Graphics = Graphics.FromImage(bmp)
                         g.Clear(IIf(size.Width > 19, Color.White, Color.Silver))
                     End Using
+                    ' BitmapRegion cuts away the corner colour, so the waiting window's corner pixel
+                    ' differs and the rest of the window keeps its shape.
+                    If LCase(name) = "watting_wm" Then bmp.SetPixel(0, 0, Color.Transparent)
                     mImages(name) = bmp
                 End If
                 Return mImages(name)

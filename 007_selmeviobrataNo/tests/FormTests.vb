@@ -81,6 +81,13 @@ Public Class FormTests
             Assert.Contains("btnOK", f.NamesBeforeShow)
             Assert.Equal(New Point(313, 263), f.BtnCancel.Location)
             Assert.Equal(New Point(235, 263), f.BtnOK.Location)
+            ' The base caption buttons stay hidden until the close box is asked for, so a screen's own
+            ' caption buttons stay uncovered; with it they line up from the right edge.
+            Assert.False(Find(f, "btn_maximize").Visible)
+            f.CloseBox = True
+            Assert.True(Find(f, "btn_maximize").Visible)
+            Assert.Equal(New Point(352, 0), Find(f, "btn_maximize").Location)
+            f.CloseBox = False
 
             Using bmp As New Bitmap(400, 300)
                 f.DrawToBitmap(bmp, New Rectangle(0, 0, 400, 300))
