@@ -392,7 +392,7 @@ Partial Public Class RestoreForm
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
         Dim strRestorePath As String = mstrRestorePath & lvwList.SelectedItems(0).Text
         If My.Computer.FileSystem.DirectoryExists(strRestorePath) Then
-            System.Diagnostics.Process.Start(strRestorePath)
+            System.Diagnostics.Process.Start(strRestorePath.Replace("\", IO.Path.DirectorySeparatorChar))
         End If
     End Sub
 
