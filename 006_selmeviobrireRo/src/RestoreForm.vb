@@ -119,7 +119,7 @@ Partial Public Class RestoreForm
                 ' Only subfolders containing a Config.ini count as backups. Any other folder is
                 ' left out of the list.
                 If My.Computer.FileSystem.FileExists(istr & "Config.ini") Then
-                    Dim strs() As String = istr.Split(New Char() {"\"c})
+                    Dim strs() As String = istr.Split(New Char() {"\"c, IO.Path.DirectorySeparatorChar})
                     Dim str As String = strs(strs.Length - 2)
                     lvwList.Items.Add(str)
                 End If
@@ -392,7 +392,7 @@ Partial Public Class RestoreForm
     Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
         Dim strRestorePath As String = mstrRestorePath & lvwList.SelectedItems(0).Text
         If My.Computer.FileSystem.DirectoryExists(strRestorePath) Then
-            System.Diagnostics.Process.Start(strRestorePath)
+            System.Diagnostics.Process.Start(strRestorePath.Replace("\", IO.Path.DirectorySeparatorChar))
         End If
     End Sub
 
