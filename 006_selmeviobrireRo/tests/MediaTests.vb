@@ -80,8 +80,8 @@ Public Class MediaTests
         Return f.GetType.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f, Nothing)
     End Function
 
-    Private Shared Sub Run(ByVal f As Form, ByVal sName As String)
-        f.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty})
+    Private Shared Sub Run(ByVal f As Form, ByVal sName As String, Optional ByVal e As EventArgs = Nothing)
+        f.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, If(e, EventArgs.Empty)})
     End Sub
 
     Private Function Shown(ByVal f As Form) As Form
@@ -193,6 +193,23 @@ Public Class MediaTests
     End Sub
 
     <Fact>
+    Public Sub R1_Ringtones_RenameAndDeleteRewriteThePlist()
+        Dim f As Form = Shown(New RingtonesForm(NewPhone, Res))
+        Dim lvw As ListView = Ctl(f, "lvwList")
+        Dim sPlist As String = mPhone & "/var/root/Media/iTunes_Control/iTunes/Ringtones.plist"
+        lvw.Items(0).Selected = True
+        Run(f, "lvwList_AfterLabelEdit", New LabelEditEventArgs(0, "Bell"))
+        Assert.Contains("<string>Bell</string>", File.ReadAllText(sPlist))
+        Assert.Contains("<string>6B518DFFD89D4693B50D19ACC806FAF4</string>", File.ReadAllText(sPlist))
+
+        Answering(Sub() Run(f, "btn_delete_Click"), Pick(""))
+        Assert.Empty(lvw.Items)
+        Assert.DoesNotContain("0001.m4r", File.ReadAllText(sPlist))
+        Assert.False(File.Exists(mPhone & "/var/root/Media/iTunes_Control/Ringtones/0001.m4r"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub R2_UISounds_ReplacesTheChosenSystemSoundOnThePhone()
         File.WriteAllText(mTemp & "/click.caf", "new sound")
         Dim f As Form = Shown(New UISoundsForm(NewPhone, Res))
@@ -235,6 +252,24 @@ Public Class MediaTests
         Assert.Equal("NO.001.htm", sPages(0))
         Dim sText As String = String.Join("", sPages.Select(Function(s) File.ReadAllText(sBook & s)))
         Assert.True(sText.IndexOf("tortoise") < sText.IndexOf("clocks struck"))
+        f.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub E1_EBook_ReflowJoinsWrappedLinesAndIndentsParagraphs()
+        File.WriteAllText(mTemp & "/Wrap.txt", "A line that" & vbCrLf & "wraps here." & vbCrLf & "Next one" & vbCrLf & "too." & vbCrLf)
+        Dim f As Form = Shown(New EBookForm(NewPhone, Res))
+        Run(f, "btnNext_Click")
+        Answering(Sub() Run(f, "btn_add_Click"), Pick(mTemp & "/Wrap.txt"))
+        Run(f, "btnNext_Click")
+        Ctl(f, "chkSplit").Checked = False
+        Ctl(f, "chkAutoReset").Checked = True
+        Ctl(f, "chkTabs").Checked = True
+        Run(f, "btnNext_Click")
+        Run(f, "btnNext_Click")
+
+        Dim sPage As String = File.ReadAllText(mPhone & "/var/root/Media/EBooks/Wrap/NO.001.htm")
+        Assert.Contains("A line thatwraps here.<br /><br />" & ChrW(&H3000) & ChrW(&H3000) & "Next onetoo.", sPage)
         f.Dispose()
     End Sub
 
