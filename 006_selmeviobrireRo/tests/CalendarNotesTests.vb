@@ -1,5 +1,4 @@
 Imports System.Data
-Imports System.Reflection
 Imports Mono.Data.Sqlite
 Imports Microsoft.Win32
 Imports selmevio.brataNo
@@ -35,47 +34,13 @@ Public Class CalendarNotesTests
 
     ''' <summary>A phone on a fresh copy of the sample phone folder.</summary>
     Private Function NewPhone() As iPhoneInterface
-        mPhone = Path.Combine(Path.GetTempPath(), "calendar-phone-" & Guid.NewGuid.ToString("N"))
-        My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "phone"), mPhone)
-        Environment.SetEnvironmentVariable("SELMEVIO_PHONE", mPhone)
+        mPhone = CopyPhone(TempName("calendar-phone-"))
         Return New iPhoneInterface
     End Function
 
-    ''' <summary>Runs the call while a timer hands every window that opens meanwhile to answer.</summary>
     Private Sub Answering(ByVal run As Action, ByVal answer As Action(Of Form))
-        Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                     If f.Visible AndAlso Not seen.Contains(f) Then
-                                         seen.Add(f)
-                                         answer(f)
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-        Try
-            run()
-        Finally
-            tmr.Stop()
-        End Try
-        If mErrors.Count > 0 Then Throw New Exception("In a handler", mErrors(0))
+        FormDriver.Answering(run, answer, mErrors)
     End Sub
-
-    ''' <summary>Message boxes get Yes (or OK).</summary>
-    Private Shared Sub Yes(ByVal f As Form)
-        f.DialogResult = If(f.GetType.Name.Contains("MessageBox"), DialogResult.Yes, DialogResult.OK)
-    End Sub
-
-    Private Shared Function Ctl(ByVal f As Form, ByVal sName As String) As Object
-        Return f.GetType.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f, Nothing)
-    End Function
-
-    Private Shared Function Run(ByVal f As Form, ByVal sName As String, ByVal ParamArray args() As Object) As Object
-        Dim m As MethodInfo = f.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        If args.Length < m.GetParameters.Length Then args = New Object() {Nothing, EventArgs.Empty}
-        Return m.Invoke(f, args)
-    End Function
 
     Private Function Query(ByVal sDB As String, ByVal sSQL As String) As DataTable
         Using cnn As New SqliteConnection("Data Source=" & mPhone & sDB)

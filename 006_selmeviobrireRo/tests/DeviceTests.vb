@@ -25,46 +25,14 @@ Public Class DeviceTests
     End Sub
 
     Private Function NewPhone() As iPhoneInterface
-        mPhone = Path.Combine(Path.GetTempPath(), "device-phone-" & Guid.NewGuid.ToString("N"))
-        My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "phone"), mPhone)
-        Environment.SetEnvironmentVariable("SELMEVIO_PHONE", mPhone)
+        mPhone = CopyPhone(TempName("device-phone-"))
         Return New iPhoneInterface
     End Function
 
-    ''' <summary>Runs the call while a timer answers every window that opens meanwhile.</summary>
+    ''' <summary>Windows that open meanwhile get Yes unless answer is given.</summary>
     Private Sub Answering(ByVal run As Action, Optional ByVal answer As Action(Of Form) = Nothing)
-        Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                     If f.Visible AndAlso Not seen.Contains(f) Then
-                                         seen.Add(f)
-                                         If answer Is Nothing Then Yes(f) Else answer(f)
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-        Try
-            run()
-        Finally
-            tmr.Stop()
-        End Try
-        If mErrors.Count > 0 Then Throw New Exception("In a handler", mErrors(0))
+        FormDriver.Answering(run, answer, mErrors)
     End Sub
-
-    Private Shared Sub Yes(ByVal f As Form)
-        f.DialogResult = If(f.GetType.Name.Contains("MessageBox"), DialogResult.Yes, DialogResult.OK)
-    End Sub
-
-    Private Shared Function Ctl(ByVal f As Form, ByVal sName As String) As Object
-        Return f.GetType.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f, Nothing)
-    End Function
-
-    Private Shared Function Run(ByVal f As Form, ByVal sName As String, ByVal ParamArray args() As Object) As Object
-        Dim m As MethodInfo = f.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        If args.Length < m.GetParameters.Length Then args = New Object() {Nothing, EventArgs.Empty}
-        Return m.Invoke(f, args)
-    End Function
 
     Private Function Shown(ByVal f As Form) As Form
         Answering(Sub() f.Show(), Sub(x) If x IsNot f Then Yes(x))

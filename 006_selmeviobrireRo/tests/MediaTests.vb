@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Reflection
 Imports selmevio.brataNo
 Imports selmevio.iPhone
 
@@ -32,36 +31,13 @@ Public Class MediaTests
 
     Private Function NewPhone() As iPhoneInterface
         Res()   ' MyPCSuite takes its phone before SELMEVIO_PHONE names this one
-        mPhone = mTemp & "/phone"
-        My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "phone"), mPhone)
-        Environment.SetEnvironmentVariable("SELMEVIO_PHONE", mPhone)
+        mPhone = CopyPhone(mTemp & "/phone")
         Return New iPhoneInterface
     End Function
 
-    ''' <summary>Runs the call while a timer hands every window that opens meanwhile to answer.</summary>
     Private Sub Answering(ByVal run As Action, ByVal answer As Action(Of Form))
-        Dim seen As New List(Of Form)(Application.OpenForms.Cast(Of Form))
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-                                     If f.Visible AndAlso Not seen.Contains(f) Then
-                                         seen.Add(f)
-                                         answer(f)
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-        Try
-            run()
-        Finally
-            tmr.Stop()
-        End Try
-        If mErrors.Count > 0 Then Throw New Exception("In a handler", mErrors(0))
+        FormDriver.Answering(run, answer, mErrors)
     End Sub
-
-    Private Shared Function All(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) New Control() {x}.Concat(All(x)))
-    End Function
 
     ''' <summary>A file dialog gets the file typed in and Open; a message box gets Yes; others stay.</summary>
     Private Shared Function Pick(ByVal sFile As String) As Action(Of Form)
@@ -75,14 +51,6 @@ Public Class MediaTests
                    End If
                End Sub
     End Function
-
-    Private Shared Function Ctl(ByVal f As Form, ByVal sName As String) As Object
-        Return f.GetType.GetProperty(sName, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f, Nothing)
-    End Function
-
-    Private Shared Sub Run(ByVal f As Form, ByVal sName As String, Optional ByVal e As EventArgs = Nothing)
-        f.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, If(e, EventArgs.Empty)})
-    End Sub
 
     Private Function Shown(ByVal f As Form) As Form
         Answering(Sub() f.Show(), Pick(""))
@@ -198,7 +166,7 @@ Public Class MediaTests
         Dim lvw As ListView = Ctl(f, "lvwList")
         Dim sPlist As String = mPhone & "/var/root/Media/iTunes_Control/iTunes/Ringtones.plist"
         lvw.Items(0).Selected = True
-        Run(f, "lvwList_AfterLabelEdit", New LabelEditEventArgs(0, "Bell"))
+        Run(f, "lvwList_AfterLabelEdit", Nothing, New LabelEditEventArgs(0, "Bell"))
         Assert.Contains("<string>Bell</string>", File.ReadAllText(sPlist))
         Assert.Contains("<string>6B518DFFD89D4693B50D19ACC806FAF4</string>", File.ReadAllText(sPlist))
 

@@ -22,9 +22,7 @@ Public Class MessagesTests
     End Sub
 
     Private Function NewPhone() As iPhoneInterface
-        mPhone = Path.Combine(Path.GetTempPath(), "messages-phone-" & Guid.NewGuid.ToString("N"))
-        My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "phone"), mPhone)
-        Environment.SetEnvironmentVariable("SELMEVIO_PHONE", mPhone)
+        mPhone = CopyPhone(TempName("messages-phone-"))
         Return New iPhoneInterface
     End Function
 
@@ -34,12 +32,12 @@ Public Class MessagesTests
         AddHandler tmr.Tick, Sub()
                                  For Each d As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
                                      If d.GetType.Assembly IsNot GetType(Form).Assembly OrElse Not d.Visible Then Continue For
-                                     Dim box = Controls(d).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList)
+                                     Dim box = All(d).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList)
                                      If box IsNot Nothing Then
                                          box.Text = sFile
                                          d.AcceptButton.PerformClick()
                                      Else
-                                         Controls(d).OfType(Of Button).FirstOrDefault?.PerformClick()
+                                         All(d).OfType(Of Button).FirstOrDefault?.PerformClick()
                                      End If
                                  Next
                              End Sub
@@ -52,14 +50,6 @@ Public Class MessagesTests
             tmr.Stop()
         End Try
     End Sub
-
-    Private Shared Function Controls(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) New Control() {x}.Concat(Controls(x)))
-    End Function
-
-    Private Shared Function Ctl(ByVal f As Form, ByVal sName As String) As Object
-        Return f.GetType.GetProperty(sName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f, Nothing)
-    End Function
 
     Private Function Query(ByVal sDb As String, ByVal sSQL As String) As DataTable
         Using cnn = SQLiteClass.GetSQLiteConnection("Data Source=" & mPhone & Library & sDb & ";Version=3")

@@ -8,14 +8,12 @@ Imports selmevio.brataNo
 ''' </summary>
 Public Class StartTests
 
-    Private Shared ReadOnly mPhone As String = CopyPhone()
+    Private Shared ReadOnly mPhone As String = SharedPhone()
     Private ReadOnly mApp As String = gstrAppFolder.Replace("\", "/")
     Private Const Daemon As String = "/var/root/Media/ndDaemon/"
 
-    Private Shared Function CopyPhone() As String
-        Dim sPhone As String = Path.Combine(Path.GetTempPath(), "suite-phone-" & Guid.NewGuid.ToString("N"))
-        My.Computer.FileSystem.CopyDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "phone"), sPhone)
-        Environment.SetEnvironmentVariable("SELMEVIO_PHONE", sPhone)
+    Private Shared Function SharedPhone() As String
+        Dim sPhone As String = CopyPhone(TempName("suite-phone-"))
         SharePhone()
         Return sPhone
     End Function
@@ -29,30 +27,9 @@ Public Class StartTests
         Assert.True(MyPCSuite.MyPhone.IsConnected)
     End Sub
 
-    ''' <summary>Runs the call; each window it opens is handed to onForm, which closes it.</summary>
+    ''' <summary>Runs the call; each window it opens is handed to onForm, which closes it (looked for every 200 ms).</summary>
     Private Shared Function Opened(ByVal run As Action, ByVal onForm As Action(Of Form)) As List(Of Form)
-        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
-        Dim seen As New List(Of Form)
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
-                                     If f.Visible AndAlso Not seen.Contains(f) AndAlso Not before.Contains(f) Then
-                                         seen.Add(f)
-                                         onForm(f)
-                                     End If
-                                 Next
-                             End Sub
-        tmr.Start()
-        Try
-            run()
-        Finally
-            tmr.Stop()
-        End Try
-        Return seen
-    End Function
-
-    Private Shared Function Ctl(ByVal f As Form, ByVal sName As String) As Object
-        Return f.GetType.GetProperty(sName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f, Nothing)
+        Return Answering(run, onForm, Nothing, 200)
     End Function
 
     Private Function ReadInfo() As String
