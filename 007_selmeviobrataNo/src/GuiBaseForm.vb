@@ -492,11 +492,6 @@ Public Class GuiBaseForm
     Private startPoint As Point
 
     ''' <summary>
-    ''' Drags toward the top or left leave theRectangle with negative width or height, and these
-    ''' cases flip it back. Example: X = 500, Y = 300, W = -200, H = -150 gives Left 300, Top 150,
-    ''' Width 200, Height 150.
-    ''' </summary>
-    ''' <summary>
     ''' Starts an edge resize when (x, y), in client coordinates, lies in one of the zones whose
     ''' cursors OnMouseMove shows. theRectangle is anchored at the corner opposite the dragged edge.
     ''' </summary>
@@ -556,6 +551,11 @@ Public Class GuiBaseForm
         isDrag = False
     End Sub
 
+    ''' <summary>
+    ''' Drags toward the top or left leave theRectangle with negative width or height, and these
+    ''' cases flip it back. Example: X = 500, Y = 300, W = -200, H = -150 gives Left 300, Top 150,
+    ''' Width 200, Height 150.
+    ''' </summary>
     Private Sub ResizeWindow()
         Select Case direction
             Case ResizeDirection.Top, ResizeDirection.TopLeft

@@ -26,9 +26,10 @@ Partial Public Class SpellClass
                 Dim parts() As String = line.Split(","c)
                 If parts.Length = 2 AndAlso Not line.StartsWith("'") Then
                     Dim b() As Byte = enc.GetBytes(parts(0).Trim(""""c))
-                    Dim n As Integer = syllables.IndexOf(parts(1).Trim(""""c)) + 1
+                    Dim syllable As String = parts(1).Trim(""""c)
+                    Dim n As Integer = syllables.IndexOf(syllable) + 1
                     If n = 0 Then
-                        syllables.Add(parts(1).Trim(""""c))
+                        syllables.Add(syllable)
                         n = syllables.Count
                     End If
                     _spellCodeIndex(b(0) - 129, b(1) - 64) = n

@@ -8,7 +8,7 @@ Public Class ndPictureBox
     Private m_GuiPositionData As ndGuiPositionStructure
 
     ''' <summary>
-    ''' Exposes the position data only as text, and there is no setter here.
+    ''' Exposes the position data as text; the setter reads the same text form.
     ''' </summary>
     Public Property ndGuiPositionData() As String
         Get
