@@ -1,5 +1,4 @@
 Imports System.Data
-Imports Mono.Data.Sqlite
 Imports Microsoft.Win32
 Imports selmevio.brataNo
 Imports selmevio.iPhone
@@ -9,52 +8,11 @@ Imports selmevio.iPhone
 ''' own copy of the sample phone. Message boxes and dialogs are answered as they open.
 ''' </summary>
 Public Class CalendarNotesTests
-    Implements IDisposable
-
-    Private mPhone As String
-    Private ReadOnly mErrors As New List(Of Exception)
 
     Shared Sub New()
         ' MyPCSuite's shared phone is the copy StartTests names, whichever class runs first.
         Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(StartTests).TypeHandle)
     End Sub
-
-    Public Sub New()
-        ' A handler that fails inside the message loop ends the test instead of opening a dialog.
-        AddHandler Application.ThreadException, AddressOf Failed
-    End Sub
-
-    Private Sub Failed(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
-        mErrors.Add(e.Exception)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        RemoveHandler Application.ThreadException, AddressOf Failed
-    End Sub
-
-    ''' <summary>A phone on a fresh copy of the sample phone folder.</summary>
-    Private Function NewPhone() As iPhoneInterface
-        mPhone = CopyPhone(TempName("calendar-phone-"))
-        Return New iPhoneInterface
-    End Function
-
-    Private Sub Answering(ByVal run As Action, ByVal answer As Action(Of Form))
-        FormDriver.Answering(run, answer, mErrors)
-    End Sub
-
-    Private Function Query(ByVal sDB As String, ByVal sSQL As String) As DataTable
-        Using cnn As New SqliteConnection("Data Source=" & mPhone & sDB)
-            cnn.Open()
-            Dim dt As New DataTable
-            dt.Load(New SqliteCommand(sSQL, cnn).ExecuteReader)
-            Return dt
-        End Using
-    End Function
-
-    Private Function Shown(ByVal f As Form) As Form
-        Answering(Sub() f.Show(), AddressOf Yes)
-        Return f
-    End Function
 
     Private Const CalendarDB As String = "/var/root/Library/Calendar/Calendar.sqlitedb"
     Private Const NotesDB As String = "/var/root/Library/Notes/notes.db"
@@ -80,14 +38,14 @@ Public Class CalendarNotesTests
         Ctl(f, "txt_Ends").Text = "2027-03-04 13:00"
         Ctl(f, "cbo_Repeat").SelectedIndex = 4
         Ctl(f, "cbo_Alert").SelectedIndex = 1
-        Answering(Sub() Run(f, "btn_update_Click"), AddressOf Yes)
+        Answering(Sub() Run(f, "btn_update_Click"))
 
         Dim ev As DataRow = Query(CalendarDB, "select * from Event where ROWID = 4").Rows(0)
         Assert.Equal("Lunch", ev("summary"))
         Assert.Equal(CLng((#3/4/2027 12:00:00 PM# - #1/1/2001#).TotalSeconds), ev("start_date"))
         Assert.Equal(3L, Query(CalendarDB, "select frequency from Recurrence where event_id = 4").Rows(0)(0))
         Assert.Equal(-300L, Query(CalendarDB, "select trigger_interval from Alarm where entity_id = 4").Rows(0)(0))
-        Assert.Contains("Restart", File.ReadAllText(mPhone & ".log"))
+        Assert.Contains("Restart", File.ReadAllText(PhoneFolder & ".log"))
         f.Dispose()
     End Sub
 
@@ -95,8 +53,8 @@ Public Class CalendarNotesTests
     Public Sub C2_Sync_ChoosesOutlookWhenInstalled_AndSyncsBothWays()
         Dim phone As iPhoneInterface = NewPhone()
         ' Mono keeps the registry in files: Outlook's App Paths key goes to a fresh one.
-        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", mPhone & "-registry")
-        Environment.SetEnvironmentVariable("SELMEVIO_OUTLOOK", mPhone & "-outlook.xml")
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", PhoneFolder & "-registry")
+        Environment.SetEnvironmentVariable("SELMEVIO_OUTLOOK", PhoneFolder & "-outlook.xml")
         Using dlg As New SyncCalendarForm(phone, MyPCSuite.MyResource)
             Assert.Equal(3, dlg.IsSyncOutlook)
         End Using
@@ -117,13 +75,13 @@ Public Class CalendarNotesTests
         ' Outlook to the phone, into an emptied calendar, then written back.
         Dim lvw As ListView = Ctl(f, "lvwList")
         lvw.Items.Cast(Of ListViewItem).ToList.ForEach(Sub(i) i.Selected = True)
-        Answering(Sub() Run(f, "btn_delete_Click"), AddressOf Yes)
+        Answering(Sub() Run(f, "btn_delete_Click"))
         Assert.Equal(0, lvw.Items.Count)
         Assert.True(Run(f, "ConnectOutlook"))
-        Answering(Sub() Run(f, "SynciPhone"), AddressOf Yes)
+        Answering(Sub() Run(f, "SynciPhone"))
         Assert.Equal(3, lvw.Items.Count)
         Assert.Equal(819300600L, Query(CalendarDB, "select start_date from Event where summary = 'Dentist'").Rows(0)(0))
-        Answering(Sub() f.Close(), AddressOf Yes)
+        Answering(Sub() f.Close())
     End Sub
 
     <Fact>
@@ -151,8 +109,8 @@ Public Class CalendarNotesTests
         Run(f, "lvwList_AfterLabelEdit", lvw, New LabelEditEventArgs(1, "Ideas"))
         lvw.SelectedItems.Clear()
         lvw.Items(2).Selected = True
-        Answering(Sub() Run(f, "btn_delete_Click"), AddressOf Yes)
-        Answering(Sub() Run(f, "btn_update_Click"), AddressOf Yes)
+        Answering(Sub() Run(f, "btn_delete_Click"))
+        Answering(Sub() Run(f, "btn_update_Click"))
 
         Dim notes As DataTable = Query(NotesDB, "select title, data from Note join note_bodies on note_id = Note.ROWID order by Note.ROWID")
         Assert.Equal(New String() {"Ideas", "Trip"}, notes.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("title"))).ToArray)

@@ -12,36 +12,11 @@ Imports selmevio.iPhone
 ''' </summary>
 Public Class DeviceTests
 
-    Private mPhone As String
-    Private ReadOnly mErrors As New List(Of Exception)
     Private ReadOnly mApp As String = gstrAppFolder.Replace("\", "/")
 
     Shared Sub New()
         Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(StartTests).TypeHandle)
     End Sub
-
-    Public Sub New()
-        AddHandler Application.ThreadException, Sub(s, e) mErrors.Add(e.Exception)
-    End Sub
-
-    Private Function NewPhone() As iPhoneInterface
-        mPhone = CopyPhone(TempName("device-phone-"))
-        Return New iPhoneInterface
-    End Function
-
-    ''' <summary>Windows that open meanwhile get Yes unless answer is given.</summary>
-    Private Sub Answering(ByVal run As Action, Optional ByVal answer As Action(Of Form) = Nothing)
-        FormDriver.Answering(run, answer, mErrors)
-    End Sub
-
-    Private Function Shown(ByVal f As Form) As Form
-        Answering(Sub() f.Show(), Sub(x) If x IsNot f Then Yes(x))
-        Return f
-    End Function
-
-    Private Function Texts(ByVal lvw As ListView) As String()
-        Return lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & If(i.SubItems.Count > 1, " " & i.SubItems(1).Text, "")).ToArray
-    End Function
 
     ''' <summary>Starts the site stand-in and names it in Update.ini under both keys.</summary>
     Private Function StartSite() As Process
@@ -64,7 +39,7 @@ Public Class DeviceTests
         Answering(Sub() Run(f, "btnOK_Click"))
 
         Dim sBackup As String = mApp & "Restore/" & sName & "/"
-        Assert.Equal(File.ReadAllBytes(mPhone & "/var/root/Library/Notes/notes.db"), File.ReadAllBytes(sBackup & "Notes/notes.db"))
+        Assert.Equal(File.ReadAllBytes(PhoneFolder & "/var/root/Library/Notes/notes.db"), File.ReadAllBytes(sBackup & "Notes/notes.db"))
         Assert.True(File.Exists(sBackup & "DCIM/100APPLE/IMG_0002.THM"))
         Dim ini As New IniClass
         Assert.Equal("Notes", ini.GetIniSectionKey("Note", "backup", sBackup & "Config.ini"))
@@ -87,7 +62,7 @@ Public Class DeviceTests
         Dim phone = NewPhone()
         Dim sName As String = "rs-" & Guid.NewGuid.ToString("N")
         Dim sBackup As String = mApp & "Restore/" & sName & "/"
-        Dim sNotes As String = mPhone & "/var/root/Library/Notes/notes.db"
+        Dim sNotes As String = PhoneFolder & "/var/root/Library/Notes/notes.db"
         Directory.CreateDirectory(sBackup & "Notes")
         Directory.CreateDirectory(sBackup & "Memo")
         File.Copy(sNotes, sBackup & "Notes/notes.db")
@@ -104,8 +79,8 @@ Public Class DeviceTests
         Answering(Sub() Run(f, "btnStart_Click"))
 
         Assert.Equal(File.ReadAllBytes(sBackup & "Notes/notes.db"), File.ReadAllBytes(sNotes))
-        Assert.Equal("memo", File.ReadAllText(mPhone & "/var/root/Memo/a.txt"))
-        Assert.Contains("Restart", File.ReadAllText(mPhone & ".log"))
+        Assert.Equal("memo", File.ReadAllText(PhoneFolder & "/var/root/Memo/a.txt"))
+        Assert.Contains("Restart", File.ReadAllText(PhoneFolder & ".log"))
 
         Answering(Sub() Run(f, "mnuDel_Click"))
         Assert.False(Directory.Exists(sBackup))
@@ -120,7 +95,7 @@ Public Class DeviceTests
         Try
             Dim f As Form = Shown(New AppFormEx(phone, MyPCSuite.MyResource))
             Dim lvwList As ListView = Ctl(f, "lvwList")
-            Assert.Equal(New String() {"Hello 1.0"}, Texts(lvwList))
+            Assert.Equal(New String() {"Hello 1.0"}, Texts(lvwList, 0, 1))
 
             ' What the page offers for what the form posts; following its links installs from the site.
             Dim sPost As String = f.GetType.GetField("postUrl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
@@ -135,14 +110,14 @@ Public Class DeviceTests
                 Answering(Sub() Run(f, "wbWebSite_Navigating", Nothing, e))
                 Assert.True(e.Cancel)
             Next
-            Assert.Equal(New String() {"Hello 1.1", "Notes 1.0"}, Texts(lvwList).OrderBy(Function(s) s).ToArray)
+            Assert.Equal(New String() {"Hello 1.1", "Notes 1.0"}, Texts(lvwList, 0, 1).OrderBy(Function(s) s).ToArray)
 
             ' Uninstall the selected one through the drop folder.
             lvwList.SelectedItems.Clear()
             lvwList.Items.Cast(Of ListViewItem).First(Function(i) i.Tag = "com.example.notes").Selected = True
             Answering(Sub() Run(f, "btn_delete_Click"))
-            Assert.Equal(New String() {"Hello 1.1"}, Texts(lvwList))
-            Assert.False(File.Exists(mPhone & "/var/root/Media/PXL/DB/com.example.notes.plist"))
+            Assert.Equal(New String() {"Hello 1.1"}, Texts(lvwList, 0, 1))
+            Assert.False(File.Exists(PhoneFolder & "/var/root/Media/PXL/DB/com.example.notes.plist"))
             f.Close()
         Finally
             site.Kill()
@@ -187,20 +162,20 @@ Public Class DeviceTests
                           Loop
                           Assert.Equal(state, btn.Enabled)
                       End Sub
-        Directory.Move(mPhone, mPhone & "-off")
+        Directory.Move(PhoneFolder, PhoneFolder & "-off")
         WaitFor(False)
-        Directory.Move(mPhone & "-off", mPhone)
+        Directory.Move(PhoneFolder & "-off", PhoneFolder)
         WaitFor(True)
         Run(f, "btn_reboot_Click")
         Assert.False(f.Visible)
-        Assert.Contains("Reboot", File.ReadAllText(mPhone & ".log"))
+        Assert.Contains("Reboot", File.ReadAllText(PhoneFolder & ".log"))
 
         f = Shown(New ShutdownForm(phone, MyPCSuite.MyResource))
         Run(f, "btn_shutdown_Click")
         Assert.True(CType(Ctl(f, "pnl_Shutdown"), Control).Visible)
-        Assert.DoesNotContain("Shutdown", File.ReadAllText(mPhone & ".log"))
+        Assert.DoesNotContain("Shutdown", File.ReadAllText(PhoneFolder & ".log"))
         Run(f, "btn_shutdown_Confirm_Click")
-        Assert.Contains("Shutdown", File.ReadAllText(mPhone & ".log"))
+        Assert.Contains("Shutdown", File.ReadAllText(PhoneFolder & ".log"))
         Assert.False(phone.IsConnected)
     End Sub
 

@@ -1,10 +1,22 @@
+Imports System.Data
 Imports System.Reflection
+Imports Mono.Data.Sqlite
+Imports selmevio.iPhone
 
 ''' <summary>
 ''' What the screen tests share: copies of the sample phone, a timer that answers the windows a call
 ''' opens, and reaching a form's controls and handlers by name.
 ''' </summary>
 Friend Module FormDriver
+
+    ''' <summary>The folder of the phone NewPhone made last.</summary>
+    Friend PhoneFolder As String
+    Private ReadOnly Errors As New List(Of Exception)
+
+    Sub New()
+        ' A handler that fails inside the message loop fails Answering instead of opening a dialog.
+        AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception)
+    End Sub
 
     ''' <summary>A temp path of its own, starting with sPrefix.</summary>
     Function TempName(ByVal sPrefix As String) As String
@@ -18,11 +30,28 @@ Friend Module FormDriver
         Return sPhone
     End Function
 
+    ''' <summary>A phone on a fresh copy of the sample phone folder, which PhoneFolder then names.</summary>
+    Function NewPhone() As iPhoneInterface
+        PhoneFolder = CopyPhone(TempName("phone-"))
+        Return New iPhoneInterface
+    End Function
+
+    ''' <summary>Runs the query on the database at sDB in the folder of the phone NewPhone made last.</summary>
+    Function Query(ByVal sDB As String, ByVal sSQL As String) As DataTable
+        Using cnn As New SqliteConnection("Data Source=" & PhoneFolder & sDB)
+            cnn.Open()
+            Dim dt As New DataTable
+            dt.Load(New SqliteCommand(sSQL, cnn).ExecuteReader)
+            Return dt
+        End Using
+    End Function
+
     ''' <summary>
     ''' Runs the call while a timer hands every window that opens meanwhile to answer (Yes when none
-    ''' is given); windows open before are passed over. A handler's exception caught in errors fails it.
+    ''' is given); windows open before are passed over. A handler's exception in the message loop fails it.
     ''' </summary>
-    Function Answering(ByVal run As Action, Optional ByVal answer As Action(Of Form) = Nothing, Optional ByVal errors As List(Of Exception) = Nothing, Optional ByVal iInterval As Integer = 100) As List(Of Form)
+    Function Answering(ByVal run As Action, Optional ByVal answer As Action(Of Form) = Nothing, Optional ByVal iInterval As Integer = 100) As List(Of Form)
+        Errors.Clear()
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim seen As New List(Of Form)
         Dim tmr As New Timer With {.Interval = iInterval}
@@ -40,8 +69,27 @@ Friend Module FormDriver
         Finally
             tmr.Stop()
         End Try
-        If errors IsNot Nothing AndAlso errors.Count > 0 Then Throw New Exception("In a handler", errors(0))
+        If Errors.Count > 0 Then Throw New Exception("In a handler", Errors(0))
         Return seen
+    End Function
+
+    ''' <summary>Shows f; the windows that open meanwhile are handed to answer (Yes when none is given).</summary>
+    Function Shown(ByVal f As Form, Optional ByVal answer As Action(Of Form) = Nothing) As Form
+        Answering(Sub() f.Show(), Sub(x) If x IsNot f Then If answer Is Nothing Then Yes(x) Else answer(x))
+        Return f
+    End Function
+
+    ''' <summary>A file dialog gets sFile typed in and its accept button; a message box gets Yes; other windows stay.</summary>
+    Function Pick(ByVal sFile As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim cboName = All(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                   If cboName IsNot Nothing Then
+                       cboName.Text = sFile
+                       f.AcceptButton.PerformClick()
+                   ElseIf f.GetType.Name.Contains("MessageBox") Then
+                       f.DialogResult = DialogResult.Yes
+                   End If
+               End Sub
     End Function
 
     ''' <summary>Message boxes get Yes (or OK).</summary>
@@ -58,6 +106,12 @@ Friend Module FormDriver
         Dim m As MethodInfo = f.GetType.GetMethod(sName, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
         If args.Length < m.GetParameters.Length Then args = New Object() {Nothing, EventArgs.Empty}
         Return m.Invoke(f, args)
+    End Function
+
+    ''' <summary>The items' texts in the given columns (the first when none is named), joined by a space.</summary>
+    Function Texts(ByVal lvw As ListView, ByVal ParamArray iColumns() As Integer) As String()
+        If iColumns.Length = 0 Then iColumns = New Integer() {0}
+        Return lvw.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(" ", iColumns.Select(Function(c) i.SubItems(c).Text))).ToArray
     End Function
 
     ''' <summary>All the controls within c, at any depth.</summary>

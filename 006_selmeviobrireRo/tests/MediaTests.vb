@@ -8,8 +8,6 @@ Imports selmevio.iPhone
 ''' </summary>
 Public Class MediaTests
 
-    Private mPhone As String
-    Private ReadOnly mErrors As New List(Of Exception)
     Private ReadOnly mTemp As String = Path.Combine(Path.GetTempPath(), "media-" & Guid.NewGuid.ToString("N"))
     Private Const Camera As String = "/var/root/Media/DCIM/100APPLE"
 
@@ -20,41 +18,12 @@ Public Class MediaTests
 
     Public Sub New()
         Directory.CreateDirectory(mTemp)
-        AddHandler Application.ThreadException, Sub(s, e) mErrors.Add(e.Exception)
     End Sub
 
     ''' <summary>The shared language resource; the test host is not the program, so its pack is named.</summary>
     Private Shared Function Res() As Resource
         MyPCSuite.MyResource.LoadLanguagePackAuto(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "LangPack"), "")
         Return MyPCSuite.MyResource
-    End Function
-
-    Private Function NewPhone() As iPhoneInterface
-        Res()   ' MyPCSuite takes its phone before SELMEVIO_PHONE names this one
-        mPhone = CopyPhone(mTemp & "/phone")
-        Return New iPhoneInterface
-    End Function
-
-    Private Sub Answering(ByVal run As Action, ByVal answer As Action(Of Form))
-        FormDriver.Answering(run, answer, mErrors)
-    End Sub
-
-    ''' <summary>A file dialog gets the file typed in and Open; a message box gets Yes; others stay.</summary>
-    Private Shared Function Pick(ByVal sFile As String) As Action(Of Form)
-        Return Sub(f)
-                   Dim cboName = All(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                   If cboName IsNot Nothing Then
-                       cboName.Text = sFile
-                       All(f).OfType(Of Button).First(Function(b) b.Text.Contains("Open")).PerformClick()
-                   ElseIf f.GetType.Name.Contains("MessageBox") Then
-                       f.DialogResult = DialogResult.Yes
-                   End If
-               End Sub
-    End Function
-
-    Private Function Shown(ByVal f As Form) As Form
-        Answering(Sub() f.Show(), Pick(""))
-        Return f
     End Function
 
     <Fact>
@@ -98,16 +67,16 @@ Public Class MediaTests
     <Fact>
     Public Sub P1_PhotoDown_DeleteOnly_RemovesThePosterImageWithTheLastPhoto()
         Dim f As Form = Shown(New PhotoDownForm(NewPhone, Res))
-        Directory.CreateDirectory(mPhone & "/var/root/Media/DCIM/.MISC")
-        File.WriteAllText(mPhone & "/var/root/Media/DCIM/.MISC/PosterImage.jpg", "x")
+        Directory.CreateDirectory(PhoneFolder & "/var/root/Media/DCIM/.MISC")
+        File.WriteAllText(PhoneFolder & "/var/root/Media/DCIM/.MISC/PosterImage.jpg", "x")
         Run(f, "btnNext_Click")
         Run(f, "btnNext_Click")
         Ctl(f, "chkOnlyDelete").Checked = True
         Ctl(f, "txtPicSavePath").Text = mTemp & "/none"
         Run(f, "btnNext_Click")
 
-        Assert.Empty(Directory.GetFiles(mPhone & Camera))
-        Assert.False(File.Exists(mPhone & "/var/root/Media/DCIM/.MISC/PosterImage.jpg"))
+        Assert.Empty(Directory.GetFiles(PhoneFolder & Camera))
+        Assert.False(File.Exists(PhoneFolder & "/var/root/Media/DCIM/.MISC/PosterImage.jpg"))
         Assert.False(Directory.Exists(mTemp & "/none"))
         f.Dispose()
     End Sub
@@ -127,10 +96,10 @@ Public Class MediaTests
         Run(f, "btnNext_Click")
 
         For Each sName As String In {"IMG_0003", "IMG_0004"}
-            Assert.True(File.Exists(mPhone & Camera & "/" & sName & ".THM"))
-            Assert.Equal(File.ReadAllBytes(mTemp & "/pics/a.jpg"), File.ReadAllBytes(mPhone & Camera & "/" & sName & ".JPG"))
+            Assert.True(File.Exists(PhoneFolder & Camera & "/" & sName & ".THM"))
+            Assert.Equal(File.ReadAllBytes(mTemp & "/pics/a.jpg"), File.ReadAllBytes(PhoneFolder & Camera & "/" & sName & ".JPG"))
         Next
-        Using poster As Image = Image.FromFile(mPhone & "/var/root/Media/DCIM/.MISC/PosterImage.jpg")
+        Using poster As Image = Image.FromFile(PhoneFolder & "/var/root/Media/DCIM/.MISC/PosterImage.jpg")
             Assert.Equal(New Size(55, 55), poster.Size)
         End Using
         f.Dispose()
@@ -152,9 +121,9 @@ Public Class MediaTests
         Answering(Sub() Run(f, "btn_add_Click"), Pick(mTemp & "/tone.mp3"))
 
         Assert.Equal(2, lvw.Items.Count)
-        Dim bytes As Byte() = File.ReadAllBytes(mPhone & "/var/root/Media/iTunes_Control/Ringtones/0002.m4r")
+        Dim bytes As Byte() = File.ReadAllBytes(PhoneFolder & "/var/root/Media/iTunes_Control/Ringtones/0002.m4r")
         Assert.Equal("ftyp", System.Text.Encoding.ASCII.GetString(bytes, 4, 4))
-        Dim sPlist As String = File.ReadAllText(mPhone & "/var/root/Media/iTunes_Control/iTunes/Ringtones.plist")
+        Dim sPlist As String = File.ReadAllText(PhoneFolder & "/var/root/Media/iTunes_Control/iTunes/Ringtones.plist")
         Assert.Matches("<key>0002.m4r</key>\s*<dict>\s*<key>GUID</key>\s*<string>[0-9A-F]{32}</string>\s*<key>Name</key>\s*<string>tone</string>", sPlist)
         Assert.Contains("<string>Chime</string>", sPlist)
         f.Dispose()
@@ -164,7 +133,7 @@ Public Class MediaTests
     Public Sub R1_Ringtones_RenameAndDeleteRewriteThePlist()
         Dim f As Form = Shown(New RingtonesForm(NewPhone, Res))
         Dim lvw As ListView = Ctl(f, "lvwList")
-        Dim sPlist As String = mPhone & "/var/root/Media/iTunes_Control/iTunes/Ringtones.plist"
+        Dim sPlist As String = PhoneFolder & "/var/root/Media/iTunes_Control/iTunes/Ringtones.plist"
         lvw.Items(0).Selected = True
         Run(f, "lvwList_AfterLabelEdit", Nothing, New LabelEditEventArgs(0, "Bell"))
         Assert.Contains("<string>Bell</string>", File.ReadAllText(sPlist))
@@ -173,7 +142,7 @@ Public Class MediaTests
         Answering(Sub() Run(f, "btn_delete_Click"), Pick(""))
         Assert.Empty(lvw.Items)
         Assert.DoesNotContain("0001.m4r", File.ReadAllText(sPlist))
-        Assert.False(File.Exists(mPhone & "/var/root/Media/iTunes_Control/Ringtones/0001.m4r"))
+        Assert.False(File.Exists(PhoneFolder & "/var/root/Media/iTunes_Control/Ringtones/0001.m4r"))
         f.Dispose()
     End Sub
 
@@ -186,7 +155,7 @@ Public Class MediaTests
         Answering(Sub() Run(f, "lvwList_Click"), Pick(mTemp & "/click.caf"))
         Answering(Sub() Run(f, "btnOK_Click"), Pick(""))
 
-        Assert.Equal("new sound", File.ReadAllText(mPhone & "/System/Library/Audio/UISounds/lock.caf"))
+        Assert.Equal("new sound", File.ReadAllText(PhoneFolder & "/System/Library/Audio/UISounds/lock.caf"))
         Assert.False(CType(Ctl(f, "pnlSounds"), Control).Visible)
         f.Dispose()
     End Sub
@@ -214,7 +183,7 @@ Public Class MediaTests
         Ctl(f, "cbo_Type").SelectedIndex = 1
         Run(f, "btnNext_Click")
 
-        Dim sBook As String = mPhone & "/var/root/Media/EBooks/" & Ctl(f, "cbo_Type").Text & "/Race/"
+        Dim sBook As String = PhoneFolder & "/var/root/Media/EBooks/" & Ctl(f, "cbo_Type").Text & "/Race/"
         Dim sPages As String() = Directory.GetFiles(sBook).Select(AddressOf Path.GetFileName).OrderBy(Function(s) s).ToArray
         Assert.True(sPages.Length > 2)
         Assert.Equal("NO.001.htm", sPages(0))
@@ -236,7 +205,7 @@ Public Class MediaTests
         Run(f, "btnNext_Click")
         Run(f, "btnNext_Click")
 
-        Dim sPage As String = File.ReadAllText(mPhone & "/var/root/Media/EBooks/Wrap/NO.001.htm")
+        Dim sPage As String = File.ReadAllText(PhoneFolder & "/var/root/Media/EBooks/Wrap/NO.001.htm")
         Assert.Contains("A line thatwraps here.<br /><br />" & ChrW(&H3000) & ChrW(&H3000) & "Next onetoo.", sPage)
         f.Dispose()
     End Sub

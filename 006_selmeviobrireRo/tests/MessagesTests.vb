@@ -10,7 +10,6 @@ Imports selmevio.iPhone
 ''' </summary>
 Public Class MessagesTests
 
-    Private mPhone As String
     Private Const Library As String = "/var/root/Library/"
 
     Shared Sub New()
@@ -21,89 +20,49 @@ Public Class MessagesTests
         CheckFolder()
     End Sub
 
-    Private Function NewPhone() As iPhoneInterface
-        mPhone = CopyPhone(TempName("messages-phone-"))
-        Return New iPhoneInterface
-    End Function
-
-    ''' <summary>Shows the form and runs its handler; message boxes are answered with their first button (Yes or OK), file dialogs with sFile.</summary>
-    Private Shared Sub Run(ByVal f As Form, ByVal sHandler As String, Optional ByVal sFile As String = "")
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 For Each d As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
-                                     If d.GetType.Assembly IsNot GetType(Form).Assembly OrElse Not d.Visible Then Continue For
-                                     Dim box = All(d).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList)
-                                     If box IsNot Nothing Then
-                                         box.Text = sFile
-                                         d.AcceptButton.PerformClick()
-                                     Else
-                                         All(d).OfType(Of Button).FirstOrDefault?.PerformClick()
-                                     End If
-                                 Next
-                             End Sub
-        If Not f.Visible Then f.Show()
-        Application.DoEvents()
-        tmr.Start()
-        Try
-            If sHandler <> "" Then f.GetType.GetMethod(sHandler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty})
-        Finally
-            tmr.Stop()
-        End Try
-    End Sub
-
-    Private Function Query(ByVal sDb As String, ByVal sSQL As String) As DataTable
-        Using cnn = SQLiteClass.GetSQLiteConnection("Data Source=" & mPhone & Library & sDb & ";Version=3")
-            Return SQLiteClass.ExecuteSQL(sSQL, cnn)
-        End Using
-    End Function
-
-    Private Shared Function Texts(ByVal lvw As ListView, Optional ByVal iColumn As Integer = 0) As String()
-        Return lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(iColumn).Text).ToArray
-    End Function
-
     <Fact>
     Public Sub M1_SMS_ListsNamedConversationsDeletesOneAndWritesBack()
         Dim f As New SMSForm(NewPhone(), MyPCSuite.MyResource)
-        Run(f, "")
+        Shown(f)
         Dim lvw As ListView = Ctl(f, "lvwList")
         Assert.Equal(New String() {"SmithJohn", "张三"}, Texts(lvw))
 
         lvw.Items(0).Selected = False
         lvw.Items(1).Selected = True
-        Run(f, "btn_delete_Click")
+        Answering(Sub() Run(f, "btn_delete_Click"))
         Assert.Equal(New String() {"SmithJohn"}, Texts(lvw))
-        Assert.Equal(2, Query("SMS/sms.db", "select * from message where address='13800138000'").Rows.Count)
+        Assert.Equal(2, Query(Library & "SMS/sms.db", "select * from message where address='13800138000'").Rows.Count)
 
-        Run(f, "btn_update_Click")
+        Answering(Sub() Run(f, "btn_update_Click"))
         f.Close()
-        Assert.Equal(0, Query("SMS/sms.db", "select * from message where address='13800138000'").Rows.Count)
-        Assert.Equal(1, Query("SMS/sms.db", "select * from message where address='5551234'").Rows.Count)
+        Assert.Equal(0, Query(Library & "SMS/sms.db", "select * from message where address='13800138000'").Rows.Count)
+        Assert.Equal(1, Query(Library & "SMS/sms.db", "select * from message where address='5551234'").Rows.Count)
     End Sub
 
     <Fact>
     Public Sub M2_SendSMS_SendsToTwoNumbersThroughTheDaemonSpool()
         Dim f As New SendSMSForm(NewPhone(), MyPCSuite.MyResource)
-        Run(f, "")
+        Shown(f)
         Ctl(f, "txt_SMS").Text = "See you at 8"
         Ctl(f, "txt_To").Text = "13900139000,5559876"
         Assert.Equal("李四,LeeAnna", f.Text)
 
-        Run(f, "btn_send_Click")
+        Answering(Sub() Run(f, "btn_send_Click"))
         Assert.True(f.IsSendSMS)
         Assert.Contains("李四(13900139000)", Ctl(f, "txt_History").Text)
         Assert.Contains("LeeAnna(5559876)", Ctl(f, "txt_History").Text)
-        Assert.Equal(New String() {"13900139000", "5559876"}, Query("SMS/sms.db", "select address from message where flags=3 and text='See you at 8' order by address").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray)
+        Assert.Equal(New String() {"13900139000", "5559876"}, Query(Library & "SMS/sms.db", "select address from message where flags=3 and text='See you at 8' order by address").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray)
         f.Close()
     End Sub
 
     <Fact>
     Public Sub SMS_NumbersWrittenDifferentlyShareOneConversation()
         Dim phone As iPhoneInterface = NewPhone()
-        Using cnn = SQLiteClass.GetSQLiteConnection("Data Source=" & mPhone & Library & "SMS/sms.db;Version=3")
+        Using cnn = SQLiteClass.GetSQLiteConnection("Data Source=" & PhoneFolder & Library & "SMS/sms.db;Version=3")
             SQLiteClass.ExecuteNoQuery("insert into message(address, date, text, flags) values (@a, 1797500000, 'x', 2)", cnn, New SQLiteParameter() {New SQLiteParameter("@a", "+86 138-0013-8000")})
         End Using
         Dim f As New SMSForm(phone, MyPCSuite.MyResource)
-        Run(f, "")
+        Shown(f)
         Assert.Equal(New String() {"张三", "SmithJohn"}, Texts(Ctl(f, "lvwList")))
         f.Close()
     End Sub
@@ -111,13 +70,13 @@ Public Class MessagesTests
     <Fact>
     Public Sub SendSMS_AnEmptyRecipientIsReportedFailedAndTheTextKept()
         Dim f As New SendSMSForm(NewPhone(), MyPCSuite.MyResource)
-        Run(f, "")
+        Shown(f)
         Ctl(f, "txt_SMS").Text = "Retry me"
         Ctl(f, "txt_To").Text = "5551234,"
-        Run(f, "btn_send_Click")
+        Answering(Sub() Run(f, "btn_send_Click"))
         Assert.Contains(MyPCSuite.MyResource.GetString("SendSMS.SendFailure"), Ctl(f, "txt_History").Text)
         Assert.Equal("Retry me", Ctl(f, "txt_SMS").Text)
-        Assert.Equal(1, Query("SMS/sms.db", "select * from message where text='Retry me'").Rows.Count)
+        Assert.Equal(1, Query(Library & "SMS/sms.db", "select * from message where text='Retry me'").Rows.Count)
         f.Close()
     End Sub
 
@@ -125,22 +84,22 @@ Public Class MessagesTests
     Public Sub M3_PhoneNumberChoose_GroupsFindsByPinyinInitialsAndReturnsNumbers()
         Dim f As New PhoneNumberChooseForm(NewPhone(), MyPCSuite.MyResource)
         f.Numbers = "5551234"
-        Run(f, "")
+        Shown(f)
         Dim lvw As ListView = Ctl(f, "lvwList")
         Assert.Equal("S", lvw.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "5551234").Group.Name)
         Assert.Equal(New String() {"5551234"}, Texts(Ctl(f, "lvwSelect"), 1))
 
         Ctl(f, "txt_Search").Text = "zs"
         Assert.Equal("13800138000", lvw.SelectedItems(0).SubItems(1).Text)
-        Run(f, "btn_add_Click")
-        Run(f, "btn_OK_Click")
+        Answering(Sub() Run(f, "btn_add_Click"))
+        Answering(Sub() Run(f, "btn_OK_Click"))
         Assert.Equal("5551234,13800138000", f.Numbers)
     End Sub
 
     <Fact>
     Public Sub M4_CallHistory_FiltersDeletesWritesBackAndExports()
         Dim f As New CallHistoryForm(NewPhone(), MyPCSuite.MyResource)
-        Run(f, "")
+        Shown(f)
         Dim lvw As ListView = Ctl(f, "lvwList")
         Assert.Equal(New String() {"", "SmithJohn", "李四", "张三"}, Texts(lvw, 2))
         Dim tvw As TreeView = Ctl(f, "tvwFilter")
@@ -148,16 +107,16 @@ Public Class MessagesTests
         Assert.Equal(New String() {"13800138000"}, Texts(lvw, 1))
 
         lvw.Items(0).Selected = True
-        Run(f, "btn_delete_Click")
-        Run(f, "btn_update_Click")
-        Assert.Equal(3, Query("CallHistory/call_history.db", "select * from call").Rows.Count)
+        Answering(Sub() Run(f, "btn_delete_Click"))
+        Answering(Sub() Run(f, "btn_update_Click"))
+        Assert.Equal(3, Query(Library & "CallHistory/call_history.db", "select * from call").Rows.Count)
 
         tvw.SelectedNode = tvw.Nodes(0)
         Dim sFile As String = Path.Combine(Path.GetTempPath(), "calls-" & Guid.NewGuid.ToString("N"))
-        Run(f, "btn_export2excel_Click", sFile & ".xls")
+        Answering(Sub() Run(f, "btn_export2excel_Click"), Pick(sFile & ".xls"))
         Assert.True(New FileInfo(sFile & ".xls").Length > 0)
         Try
-            Run(f, "btn_export2txt_Click", sFile & ".txt")
+            Answering(Sub() Run(f, "btn_export2txt_Click"), Pick(sFile & ".txt"))
         Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is ComponentModel.Win32Exception
             ' No program here to open the written .txt with.
         End Try
@@ -172,16 +131,17 @@ Public Class MessagesTests
         ' Its caller hands it the address book downloaded to the temp folder.
         phone.DownFromPhone(phone.CommonFile.AddressBook_DB, sTemp)
         Dim f As New AddressSortPackForm(phone, MyPCSuite.MyResource, "1.0.0")
-        Run(f, "btn_Install_Click")
+        Shown(f)
+        Answering(Sub() Run(f, "btn_Install_Click"))
         File.Delete(sTemp)
         ' It closes itself on the completed upload; one left open would stand in later tests' way.
         Dim sInfo As String = If(f.IsDisposed, Nothing, Ctl(f, "lbl_Info").Text)
         f.Dispose()
 
         Assert.True(sInfo Is Nothing, sInfo)
-        Assert.Equal("ZHANG", Query("AddressBook/AddressBook.sqlitedb", "select LastSort from ABPerson where ROWID=1").Rows(0)(0).ToString.Trim)
-        Assert.Equal("1.0.0", Query("AddressBook/AddressBook.sqlitedb", "select value from PinyinVersion").Rows(0)(0))
-        Assert.Equal(4, Query("AddressBook/AddressBook.sqlitedb", "select * from sqlite_master where type='trigger'").Rows.Count)
+        Assert.Equal("ZHANG", Query(Library & "AddressBook/AddressBook.sqlitedb", "select LastSort from ABPerson where ROWID=1").Rows(0)(0).ToString.Trim)
+        Assert.Equal("1.0.0", Query(Library & "AddressBook/AddressBook.sqlitedb", "select value from PinyinVersion").Rows(0)(0))
+        Assert.Equal(4, Query(Library & "AddressBook/AddressBook.sqlitedb", "select * from sqlite_master where type='trigger'").Rows.Count)
     End Sub
 
 End Class

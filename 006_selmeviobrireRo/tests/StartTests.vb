@@ -29,7 +29,7 @@ Public Class StartTests
 
     ''' <summary>Runs the call; each window it opens is handed to onForm, which closes it (looked for every 200 ms).</summary>
     Private Shared Function Opened(ByVal run As Action, ByVal onForm As Action(Of Form)) As List(Of Form)
-        Return Answering(run, onForm, Nothing, 200)
+        Return Answering(run, onForm, 200)
     End Function
 
     Private Function ReadInfo() As String
