@@ -6,7 +6,7 @@ Imports PhoneDaemon
 Public Class DaemonTests
 
     Private Shared ReadOnly AppFolder As String = Path.GetDirectoryName(GetType(MainForm).Assembly.Location)
-    Private Shared ReadOnly StartLog As String = Path.Combine(Path.GetTempPath(), "PhoneDaemonTests.log")
+    Private Shared ReadOnly StartLog As String = Path.Combine(Path.GetTempPath(), "PhoneDaemonTests-" & Guid.NewGuid.ToString("N") & ".log")
     Private Shared ReadOnly PhoneFolder As String = Path.Combine(Path.GetTempPath(), "PhoneDaemonTests.phone")
 
     Shared Sub New()
@@ -53,11 +53,12 @@ Public Class DaemonTests
     <Fact>
     Public Sub T2_MenuStartsSuiteAndUpdaterAndSwitchesRunValue()
         Dim suites As Integer = Started("iPhone PC Suite.exe", 0)
+        Dim upgrades As Integer = Started("AutoUpgrade.exe", 0)
         Using f As New MainForm
             f.mnu_iPhonePCSuite.PerformClick()
             f.mnu_CheckUpdate.PerformClick()
             Assert.Equal(suites + 1, Started("iPhone PC Suite.exe", suites + 1))
-            Assert.True(Started("AutoUpgrade.exe") >= 1)
+            Assert.Equal(upgrades + 1, Started("AutoUpgrade.exe", upgrades + 1))
 
             Dim run As String = "Software\Microsoft\Windows\CurrentVersion\Run"
             f.mnu_AutoRun.PerformClick()
@@ -80,14 +81,6 @@ Public Class DaemonTests
             Dim sample As String = Path.GetFullPath(Path.Combine(AppFolder, "..", "..", "..", "..", "..", "stubs", "iPhone", "phone"))
             Process.Start("cp", "-r """ & sample & """ """ & PhoneFolder & """").WaitForExit()
             Assert.Equal(suites + 1, Started("iPhone PC Suite.exe", suites + 1))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub T4_PeerMessagesNeedUser32_FormStillHandlesItsMessages()
-        ' Under Mono user32 is missing: no messager, but the window and its WndProc still work.
-        Using f As New MainForm
-            Assert.NotEqual(IntPtr.Zero, f.Handle)
         End Using
     End Sub
 

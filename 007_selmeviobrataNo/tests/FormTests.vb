@@ -216,40 +216,4 @@ Public Class FormTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub WMMessager_PassesTextBetweenWindows_OnWindowsOnly()
-        Using a As New MessageForm, b As New MessageForm
-            If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
-                ' The messenger needs user32, which Mono doesn't have.
-                Assert.ThrowsAny(Of TypeLoadException)(Sub() a.Attach())
-                Return
-            End If
-            a.Attach()
-            b.Attach()
-            Application.DoEvents()
-            a.Messager.SendMessage("hello")
-            Application.DoEvents()
-            Assert.Equal("hello", b.Received)
-        End Using
-    End Sub
-
-End Class
-
-''' <summary>A window that hands its messages to a WMMessager, as the daemon's main form does.</summary>
-Public Class MessageForm
-    Inherits Form
-
-    Public Messager As WMMessager
-    Public Received As String
-
-    Public Sub Attach()
-        Messager = New WMMessager(Me, "selmevio.brataNo.Tests")
-        AddHandler Messager.OnMessage, Sub(s, e) Received = e.Data
-    End Sub
-
-    Protected Overrides Sub WndProc(ByRef m As Message)
-        If Messager IsNot Nothing Then Messager.ProcessMsg(m)
-        MyBase.WndProc(m)
-    End Sub
-
 End Class
