@@ -188,7 +188,7 @@ Public Class MediaTests
         Assert.True(sPages.Length > 2)
         Assert.Equal("NO.001.htm", sPages(0))
         Dim sText As String = String.Join("", sPages.Select(Function(s) File.ReadAllText(sBook & s)))
-        Assert.True(sText.IndexOf("tortoise") < sText.IndexOf("clocks struck"))
+        Assert.InRange(sText.IndexOf("tortoise"), 0, sText.IndexOf("clocks struck"))
         f.Dispose()
     End Sub
 
