@@ -1,6 +1,9 @@
 Imports System.Drawing
 Imports System.Net
 Imports System.Reflection
+Imports System.Runtime.Remoting
+Imports System.Runtime.Remoting.Messaging
+Imports System.Runtime.Remoting.Proxies
 Imports System.Text.RegularExpressions
 Imports selmevio.brataNo
 Imports selmevio.iPhone
@@ -182,15 +185,43 @@ Public Class DeviceTests
     <Fact>
     Public Sub D6_Feedback_OpensWithItsTexts_OnTheSiteTheSettingsName()
         ' The page itself shows in a WebBrowser (Windows only); its address comes from Update.ini.
-        File.WriteAllText(mApp & "Update.ini", "[Main]" & vbCrLf & "ShowWhatIsNew=False" & vbCrLf)
-        Assert.Equal("http://feedback.example/", SiteUrl("FeedbackSite", "http://feedback.example/"))
-        File.AppendAllText(mApp & "Update.ini", "FeedbackSite=http://localhost:1/" & vbCrLf)
-        Assert.Equal("http://localhost:1/", SiteUrl("FeedbackSite", "http://feedback.example/"))
-
+        File.WriteAllText(mApp & "Update.ini", "[Main]" & vbCrLf & "ShowWhatIsNew=False" & vbCrLf & "FeedbackSite=http://localhost:1/" & vbCrLf)
         Dim f As Form = Shown(New BugCollectForm(MyPCSuite.MyPhone, MyPCSuite.MyResource))
+        ' Mono's WebBrowser forgets the address it has no engine for: the screen's start runs again on one that keeps it.
+        Dim wb As WebBrowser = Ctl(f, "wbWebSite")
+        Dim host As FieldInfo = GetType(WebBrowserBase).GetField("webHost", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim engine As New PageEngine, nullEngine As Object = host.GetValue(wb)
+        host.SetValue(wb, engine.GetTransparentProxy)
+        Run(f, "InitControls")
+        host.SetValue(wb, nullEngine)
+        Assert.Equal("http://localhost:1/iphone/soft/guestbook.php", engine.Address)
         Assert.Equal(MyPCSuite.MyResource.GetString("BugCollect.Text"), f.Text)
         Run(f, "btn_exit_Click")
         Assert.False(f.Visible)
     End Sub
+
+    ''' <summary>A page engine for Mono's WebBrowser, as any interface it is asked for; it keeps the address it is sent to.</summary>
+    Private Class PageEngine
+        Inherits RealProxy
+        Implements IRemotingTypeInfo
+
+        Public Address As String
+
+        Public Sub New()
+            MyBase.New(GetType(MarshalByRefObject))
+        End Sub
+
+        Public Overrides Function Invoke(ByVal msg As IMessage) As IMessage
+            Dim c As IMethodCallMessage = msg
+            If c.MethodName = "Go" Then Address = c.Args(0)
+            Return New ReturnMessage(If(c.MethodName = "get_Navigation", GetTransparentProxy(), Nothing), Nothing, 0, c.LogicalCallContext, c)
+        End Function
+
+        Public Function CanCastTo(ByVal t As Type, ByVal o As Object) As Boolean Implements IRemotingTypeInfo.CanCastTo
+            Return True
+        End Function
+
+        Public Property TypeName As String Implements IRemotingTypeInfo.TypeName
+    End Class
 
 End Class
