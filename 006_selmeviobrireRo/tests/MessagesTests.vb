@@ -1,6 +1,8 @@
 Imports System.Data
 Imports System.Linq
 Imports Mono.Data.Sqlite
+Imports NPOI.HSSF.UserModel
+Imports NPOI.SS.UserModel
 Imports selmevio.brataNo
 Imports selmevio.iPhone
 
@@ -114,7 +116,12 @@ Public Class MessagesTests
         tvw.SelectedNode = tvw.Nodes(0)
         Dim sFile As String = Path.Combine(Path.GetTempPath(), "calls-" & Guid.NewGuid.ToString("N"))
         Answering(Sub() Run(f, "btn_export2excel_Click"), Pick(sFile & ".xls"))
-        Assert.True(New FileInfo(sFile & ".xls").Length > 0)
+        Using xls As New FileStream(sFile & ".xls", FileMode.Open)
+            Dim sheet As ISheet = New HSSFWorkbook(xls).GetSheetAt(0)
+            Assert.Equal(MyPCSuite.MyResource.GetString("CallHistory.Report.Title"), sheet.GetRow(0).GetCell(0).StringCellValue)
+            Assert.Equal(Date.ParseExact(lvw.Items(0).Text, "yy/MM/dd HH:mm", Nothing), sheet.GetRow(2).GetCell(0).DateCellValue)
+            Assert.Equal(Texts(lvw, 1, 2), Enumerable.Range(2, lvw.Items.Count).Select(Function(r) sheet.GetRow(r).GetCell(1).StringCellValue & " " & sheet.GetRow(r).GetCell(2).StringCellValue))
+        End Using
         Try
             Answering(Sub() Run(f, "btn_export2txt_Click"), Pick(sFile & ".txt"))
         Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is ComponentModel.Win32Exception
