@@ -106,7 +106,8 @@ public class FileManageTests : IDisposable
         string local = Module("gstrTempFolder") + "a.txt";
         if (File.Exists(local)) File.Delete(local);
         Select("a.txt");
-        try { Call(fm, "lvRemoteFile_DoubleClick", List, EventArgs.Empty); } catch (TargetInvocationException) { } // no desktop to open it with
+        try { Call(fm, "lvRemoteFile_DoubleClick", List, EventArgs.Empty); }
+        catch (TargetInvocationException e) when (e.InnerException is System.ComponentModel.Win32Exception) { } // no desktop to open it with
         Assert.Equal("hello", File.ReadAllText(local));
         Select("Sub");
         Call(fm, "lvRemoteFile_DoubleClick", List, EventArgs.Empty);
