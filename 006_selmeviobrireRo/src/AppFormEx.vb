@@ -219,7 +219,7 @@ Public Class AppFormEx
 
             ' 下载图片
             If MyiPhone.DownFromPhone(mstrPXL_DB & itlist.Tag & ".png", gstrTempFolder & "app.png") Then
-                picIcon.Load(gstrTempFolder & "app.png")
+                picIcon.Load((gstrTempFolder & "app.png").Replace("\"c, IO.Path.DirectorySeparatorChar))
             End If
 
             ' 获取介绍文字

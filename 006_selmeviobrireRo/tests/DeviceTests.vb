@@ -121,6 +121,9 @@ Public Class DeviceTests
             Dim f As Form = Shown(New AppFormEx(phone, MyPCSuite.MyResource))
             Dim lvwList As ListView = Ctl(f, "lvwList")
             Assert.Equal(New String() {"Hello 1.0"}, Texts(lvwList))
+            ' The selected package's icon, from PXL/DB/<bundle id>.png.
+            Dim picIcon As PictureBox = Ctl(f, "picIcon")
+            Assert.Equal(Color.FromArgb(30, 120, 220).ToArgb, CType(picIcon.Image, Bitmap).GetPixel(0, 0).ToArgb)
 
             ' What the page offers for what the form posts; following its links installs from the site.
             Dim sPost As String = f.GetType.GetField("postUrl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
@@ -140,9 +143,11 @@ Public Class DeviceTests
             ' Uninstall the selected one through the drop folder.
             lvwList.SelectedItems.Clear()
             lvwList.Items.Cast(Of ListViewItem).First(Function(i) i.Tag = "com.example.notes").Selected = True
+            Assert.Equal(Color.FromArgb(240, 190, 40).ToArgb, CType(picIcon.Image, Bitmap).GetPixel(0, 0).ToArgb)
             Answering(Sub() Run(f, "btn_delete_Click"))
             Assert.Equal(New String() {"Hello 1.1"}, Texts(lvwList))
             Assert.False(File.Exists(mPhone & "/var/root/Media/PXL/DB/com.example.notes.plist"))
+            Assert.False(File.Exists(mPhone & "/var/root/Media/PXL/DB/com.example.notes.png"))
             f.Close()
         Finally
             site.Kill()

@@ -522,6 +522,7 @@ Namespace selmevio.iPhone
                         WriteLog("PXL install failed: the package names no CFBundleIdentifier")
                     Else
                         File.WriteAllText(Path.Combine(database, bundle & ".plist"), info, Encoding.UTF8)
+                        SaveIcon(package, Path.Combine(database, bundle & ".png"))
                         WriteLog("PXL install " & bundle)
                     End If
                 Else
@@ -565,6 +566,18 @@ Namespace selmevio.iPhone
                 Return File.ReadAllText(package)
             End Try
         End Function
+
+        ''' <summary>Keeps the package's icon.png (the shallowest in the zip) as icon; a package without one leaves none.</summary>
+        Private Shared Sub SaveIcon(ByVal package As String, ByVal icon As String)
+            File.Delete(icon)
+            Try
+                Using archive As ZipArchive = ZipFile.OpenRead(package)
+                    Dim entry As ZipArchiveEntry = archive.Entries.OrderBy(Function(e) e.FullName.Count(Function(c) c = "/"c)).FirstOrDefault(Function(e) String.Equals(e.Name, "icon.png", StringComparison.OrdinalIgnoreCase))
+                    If entry IsNot Nothing Then entry.ExtractToFile(icon)
+                End Using
+            Catch ex As InvalidDataException
+            End Try
+        End Sub
 
         ''' <summary>The string that follows a key in a plist, or "".</summary>
         Private Shared Function PlistValue(ByVal plist As String, ByVal key As String) As String
