@@ -54,9 +54,9 @@ Public Class AddNoteForm
             .Multiselect = False
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Using sr As New System.IO.StreamReader(.FileName, Common.CheckEncoding(.FileName))
-                    ' Keeps only the text after the last backslash; with no backslash InStrRev
+                    ' Keeps only the text after the last path separator; with none InStrRev
                     ' gives 0 and the whole name is kept.
-                    Dim strFileName As String = Mid(.FileName, InStrRev(.FileName, "\") + 1)
+                    Dim strFileName As String = Mid(.FileName, InStrRev(.FileName, IO.Path.DirectorySeparatorChar) + 1)
                     ' Cuts at the last dot, e.g. "memo.v1.txt" gives the title "memo.v1"; a name
                     ' like ".txt" gives an empty title.
                     If strFileName.LastIndexOf(".") >= 0 Then

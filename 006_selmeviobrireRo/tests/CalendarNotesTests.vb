@@ -90,16 +90,21 @@ Public Class CalendarNotesTests
         Dim lvw As ListView = Ctl(f, "lvwList")
         Assert.Equal(New String() {"想法", "Shopping"}, lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
 
-        ' Saving a filled-in note asks nothing; any prompt is counted and answered.
+        ' A note loaded from Trip.txt takes the file's name as its title; saving it asks nothing,
+        ' and any prompt is counted and answered.
+        Dim sFile As String = TempName("note-") & "/Trip.txt"
+        Directory.CreateDirectory(Path.GetDirectoryName(sFile))
+        File.WriteAllText(sFile, "Tickets" & vbCrLf & "Hotel")
         Dim prompts As Integer = 0
         Answering(Sub() Run(f, "btn_Add_Click"), Sub(d)
                                                       If TypeOf d Is AddNoteForm Then
-                                                          CType(d, AddNoteForm).Title = "Trip"
-                                                          CType(d, AddNoteForm).Memo = "Tickets" & vbCrLf & "Hotel"
-                                                          d.BeginInvoke(Sub() Run(d, "btnOK_Click"))
+                                                          d.BeginInvoke(Sub()
+                                                                            Run(d, "btn_Load_Click")
+                                                                            Run(d, "btnOK_Click")
+                                                                        End Sub)
                                                       Else
-                                                          prompts += 1
-                                                          Yes(d)
+                                                          If d.GetType.Name.Contains("MessageBox") Then prompts += 1
+                                                          Pick(sFile)(d)
                                                       End If
                                                   End Sub)
         Assert.Equal(0, prompts)
