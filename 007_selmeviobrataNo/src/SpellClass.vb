@@ -12,7 +12,9 @@ Partial Public Class SpellClass
 
     ''' <summary>
     ''' Fills the tables from py.dat, which is built into this assembly: one line "字","PINYIN"
-    ''' for each GB2312 character. Syllables are numbered from 1 in the order they first appear.
+    ''' for each GB2312 character. Its rows of Latin letters and digits serve the address book's
+    ''' sort triggers and are passed over, since MakeSpellCode keeps those single bytes as they are.
+    ''' Syllables are numbered from 1 in the order they first appear.
     ''' Row 0xA2 holds numbered symbols (roman numerals, circled and bracketed numbers), each
     ''' spelled as its number.
     ''' </summary>
@@ -24,7 +26,7 @@ Partial Public Class SpellClass
             Dim line As String = sr.ReadLine()
             Do While line IsNot Nothing
                 Dim parts() As String = line.Split(","c)
-                If parts.Length = 2 AndAlso Not line.StartsWith("'") Then
+                If parts.Length = 2 AndAlso Not line.StartsWith("'") AndAlso AscW(line(1)) > 127 Then
                     Dim b() As Byte = enc.GetBytes(parts(0).Trim(""""c))
                     Dim syllable As String = parts(1).Trim(""""c)
                     Dim n As Integer = syllables.IndexOf(syllable) + 1
