@@ -121,6 +121,8 @@ Public Class PhoneNumberChooseForm
             listGroup.Add(Chr(i), New List(Of KeyValuePair(Of Integer, PairObject)))
         Next
 
+        ' Only the first load picks the contacts of Numbers; a re-sort leaves the chosen list as it is.
+        Dim blnFirstLoad As Boolean = Me.lvwList.Items.Count = 0
         Me.lvwList.Items.Clear()
         avar = ""
         lName = ""
@@ -188,7 +190,7 @@ Public Class PhoneNumberChooseForm
                 ' Pre-selects contacts whose formatted number occurs anywhere inside Numbers, so
                 ' Numbers must be set before the form loads. The length check matters because
                 ' IndexOf of an empty string returns 0 and would match every contact.
-                If (mstrNumbers.IndexOf(str) >= 0 AndAlso str.Length > 0) Then
+                If blnFirstLoad AndAlso (mstrNumbers.IndexOf(str) >= 0 AndAlso str.Length > 0) Then
                     lvwSelect.Items.Add(listItem.Clone)
                 End If
             Next

@@ -133,6 +133,8 @@ Public Class MessagesTests
         Ctl(f, "txt_Search").Text = "zs"
         Assert.Equal("13800138000", lvw.SelectedItems(0).SubItems(1).Text)
         Run(f, "btn_add_Click")
+        Run(f, "btn_Sort_Click")
+        Assert.Equal("J", lvw.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "5551234").Group.Name)
         Run(f, "btn_OK_Click")
         Assert.Equal("5551234,13800138000", f.Numbers)
     End Sub
