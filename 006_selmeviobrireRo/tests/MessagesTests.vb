@@ -81,6 +81,26 @@ Public Class MessagesTests
     End Sub
 
     <Fact>
+    Public Sub SMS_ExportShowsEveryMessagesTimeAsADate()
+        Dim phone As iPhoneInterface = NewPhone()
+        ' The export formats one row per conversation ahead; a fourth message lies past them.
+        Using cnn = SQLiteClass.GetSQLiteConnection("Data Source=" & mPhone & Library & "SMS/sms.db;Version=3")
+            SQLiteClass.ExecuteNoQuery("insert into message(address, date, text, flags) values ('5551234', 1797500000, 'x', 2)", cnn)
+        End Using
+        Dim f As New SMSForm(phone, MyPCSuite.MyResource)
+        Dim sFile As String = TempName("sms-") & ".xls"
+        Run(f, "btn_export_Click", sFile)
+        f.Close()
+        Using fs As New FileStream(sFile, FileMode.Open)
+            Dim sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(fs).GetSheetAt(0)
+            Assert.Equal(4, sheet.LastRowNum)
+            For r As Integer = 1 To 4
+                Assert.True(NPOI.SS.UserModel.DateUtil.IsCellDateFormatted(sheet.GetRow(r).GetCell(3)), "row " & r + 1)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub M2_SendSMS_SendsToTwoNumbersThroughTheDaemonSpool()
         Dim f As New SendSMSForm(NewPhone(), MyPCSuite.MyResource)
         Run(f, "")

@@ -68,6 +68,8 @@ Namespace Excel
                     cell.SetCellType(CellType.Blank)
                 ElseIf TypeOf value Is Date Then
                     cell.SetCellValue(CDate(value))
+                    ' As in Excel, a date put in a General cell takes a date format, with the time when it has one.
+                    If cell.CellStyle.DataFormat = 0 Then cell.CellStyle = DateStyle(If(CDate(value).TimeOfDay.Ticks = 0, 14S, 22S))
                 ElseIf TypeOf value Is Boolean Then
                     cell.SetCellValue(CBool(value))
                 ElseIf TypeOf value Is String OrElse Not IsNumeric(value) Then
@@ -101,6 +103,17 @@ Namespace Excel
                 Book.Write(fs)
             End Using
         End Sub
+
+        Private ReadOnly mDateStyles As New Dictionary(Of Short, ICellStyle)
+
+        ''' <summary>One style per built-in date format (14 the date, 22 the date and time), shared by its cells.</summary>
+        Private Function DateStyle(ByVal format As Short) As ICellStyle
+            If Not mDateStyles.ContainsKey(format) Then
+                mDateStyles(format) = Book.CreateCellStyle()
+                mDateStyles(format).DataFormat = format
+            End If
+            Return mDateStyles(format)
+        End Function
 
         Friend Function GetRow(ByVal row As Integer) As IRow
             Return If(Sheet.GetRow(row - 1), Sheet.CreateRow(row - 1))
