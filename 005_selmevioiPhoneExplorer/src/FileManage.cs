@@ -92,6 +92,9 @@ namespace selmevio.iPhoneExplorer
 
         private void DoChmod()
         {
+            // The code names no mode: 755 (everyone reads and enters, the owner writes), PropertyManage's own example.
+            string result = "";
+            myPhone.SetAttribute(ChmodFileList, "755", ref result);
         }
         #region 构造方法及变量
 

@@ -184,6 +184,7 @@ public class FileManageTests : IDisposable
         Assert.Equal("jpg", File.ReadAllText(Phone + "/var/root/Media/Docs/Pics/p.jpg"));
         Assert.Equal("hello", File.ReadAllText(Phone + "/var/root/Media/Docs/a.txt"));
         Assert.Contains("Pics", Rows);
+        Assert.Equal("/var/root/Media/Docs/Pics/p.jpg 755", MyPCSuite.MyPhone.GetAttribute("/var/root/Media/Docs/Pics/p.jpg"));
         When<CoverageConfirm>(f => Call(f, "btnYesAll_Click", null, EventArgs.Empty));
         Call(fm, "lvRemoteFile_DragDrop", List, drop);
         Assert.Equal("new a", File.ReadAllText(Phone + "/var/root/Media/Docs/a.txt"));
