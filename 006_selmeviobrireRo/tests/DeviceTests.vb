@@ -1,6 +1,9 @@
 Imports System.Drawing
 Imports System.Net
 Imports System.Reflection
+Imports System.Runtime.Remoting
+Imports System.Runtime.Remoting.Messaging
+Imports System.Runtime.Remoting.Proxies
 Imports System.Text.RegularExpressions
 Imports selmevio.brataNo
 Imports selmevio.iPhone
@@ -96,6 +99,9 @@ Public Class DeviceTests
             Dim f As Form = Shown(New AppFormEx(phone, MyPCSuite.MyResource))
             Dim lvwList As ListView = Ctl(f, "lvwList")
             Assert.Equal(New String() {"Hello 1.0"}, Texts(lvwList, 0, 1))
+            ' The selected package's icon, from PXL/DB/<bundle id>.png.
+            Dim picIcon As PictureBox = Ctl(f, "picIcon")
+            Assert.Equal(Color.FromArgb(30, 120, 220).ToArgb, CType(picIcon.Image, Bitmap).GetPixel(0, 0).ToArgb)
 
             ' What the page offers for what the form posts; following its links installs from the site.
             Dim sPost As String = f.GetType.GetField("postUrl", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
@@ -115,9 +121,11 @@ Public Class DeviceTests
             ' Uninstall the selected one through the drop folder.
             lvwList.SelectedItems.Clear()
             lvwList.Items.Cast(Of ListViewItem).First(Function(i) i.Tag = "com.example.notes").Selected = True
+            Assert.Equal(Color.FromArgb(240, 190, 40).ToArgb, CType(picIcon.Image, Bitmap).GetPixel(0, 0).ToArgb)
             Answering(Sub() Run(f, "btn_delete_Click"))
             Assert.Equal(New String() {"Hello 1.1"}, Texts(lvwList, 0, 1))
             Assert.False(File.Exists(PhoneFolder & "/var/root/Media/PXL/DB/com.example.notes.plist"))
+            Assert.False(File.Exists(PhoneFolder & "/var/root/Media/PXL/DB/com.example.notes.png"))
             f.Close()
         Finally
             site.Kill()
@@ -182,15 +190,43 @@ Public Class DeviceTests
     <Fact>
     Public Sub D6_Feedback_OpensWithItsTexts_OnTheSiteTheSettingsName()
         ' The page itself shows in a WebBrowser (Windows only); its address comes from Update.ini.
-        File.WriteAllText(mApp & "Update.ini", "[Main]" & vbCrLf & "ShowWhatIsNew=False" & vbCrLf)
-        Assert.Equal("http://feedback.example/", SiteUrl("FeedbackSite", "http://feedback.example/"))
-        File.AppendAllText(mApp & "Update.ini", "FeedbackSite=http://localhost:1/" & vbCrLf)
-        Assert.Equal("http://localhost:1/", SiteUrl("FeedbackSite", "http://feedback.example/"))
-
+        File.WriteAllText(mApp & "Update.ini", "[Main]" & vbCrLf & "ShowWhatIsNew=False" & vbCrLf & "FeedbackSite=http://localhost:1/" & vbCrLf)
         Dim f As Form = Shown(New BugCollectForm(MyPCSuite.MyPhone, MyPCSuite.MyResource))
+        ' Mono's WebBrowser forgets the address it has no engine for: the screen's start runs again on one that keeps it.
+        Dim wb As WebBrowser = Ctl(f, "wbWebSite")
+        Dim host As FieldInfo = GetType(WebBrowserBase).GetField("webHost", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim engine As New PageEngine, nullEngine As Object = host.GetValue(wb)
+        host.SetValue(wb, engine.GetTransparentProxy)
+        Run(f, "InitControls")
+        host.SetValue(wb, nullEngine)
+        Assert.Equal("http://localhost:1/iphone/soft/guestbook.php", engine.Address)
         Assert.Equal(MyPCSuite.MyResource.GetString("BugCollect.Text"), f.Text)
         Run(f, "btn_exit_Click")
         Assert.False(f.Visible)
     End Sub
+
+    ''' <summary>A page engine for Mono's WebBrowser, as any interface it is asked for; it keeps the address it is sent to.</summary>
+    Private Class PageEngine
+        Inherits RealProxy
+        Implements IRemotingTypeInfo
+
+        Public Address As String
+
+        Public Sub New()
+            MyBase.New(GetType(MarshalByRefObject))
+        End Sub
+
+        Public Overrides Function Invoke(ByVal msg As IMessage) As IMessage
+            Dim c As IMethodCallMessage = msg
+            If c.MethodName = "Go" Then Address = c.Args(0)
+            Return New ReturnMessage(If(c.MethodName = "get_Navigation", GetTransparentProxy(), Nothing), Nothing, 0, c.LogicalCallContext, c)
+        End Function
+
+        Public Function CanCastTo(ByVal t As Type, ByVal o As Object) As Boolean Implements IRemotingTypeInfo.CanCastTo
+            Return True
+        End Function
+
+        Public Property TypeName As String Implements IRemotingTypeInfo.TypeName
+    End Class
 
 End Class
