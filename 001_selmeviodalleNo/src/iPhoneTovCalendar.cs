@@ -57,6 +57,7 @@ namespace selmevio.dalleNo
         /// </summary>
         void exportiPhoneToVcalendar(string savePath, DataTable dt)
         {
+            if (mconAddress.State != ConnectionState.Open) mconAddress.Open();
             vCalendar calendar = new vCalendar();
             ArrayList nodes = calendar.alVCalendar;
             nodes.Add(new VNode("BEGIN", "VCALENDAR"));

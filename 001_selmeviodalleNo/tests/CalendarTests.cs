@@ -43,10 +43,11 @@ public class CalendarTests
         "insert into Alarm(trigger_date,type,entity_type,entity_id,trigger_interval) values(-2147483648,0,2,1,-900);" +
         "insert into Alarm(trigger_date,type,entity_type,entity_id,trigger_interval) values(-2147483648,0,2,1,-86400);";
 
-    static string Export(SqliteConnection conn)
+    // The program hands its open connection in; another caller may give only the connection string.
+    static string Export(SqliteConnection conn, bool byConnectionString = false)
     {
         string file = Path.GetTempFileName() + ".ics";
-        var calendar = new iPhoneTovCalendar { MconAddress = conn };
+        var calendar = byConnectionString ? new iPhoneTovCalendar(conn.ConnectionString) : new iPhoneTovCalendar { MconAddress = conn };
         calendar.ExportIphoneToVcalendar(file, Query(conn, "select * from Event"));
         return file;
     }
@@ -54,7 +55,7 @@ public class CalendarTests
     [Fact]
     public void V1_ExportWritesEventsRulesAndAlarms()
     {
-        string text = File.ReadAllText(Export(NewDb(Sample)));
+        string text = File.ReadAllText(Export(NewDb(Sample), true));
         string unfolded = text.Replace("\r\n ", "");
         Assert.StartsWith("BEGIN:VCALENDAR\r\nVERSION:2.0\r\n", text);
         Assert.Contains("SUMMARY:Meet\\, plan\\; go\r\n", unfolded);
