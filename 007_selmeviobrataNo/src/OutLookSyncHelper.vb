@@ -73,10 +73,9 @@ Public Class OutLookSyncHelper
 			cp.Department = oItem.Department
 			cp.JobTitle = oItem.JobTitle
 			cp.Note = oItem.Body
-			' Outlook reports an unset date as 1 January 4501. The birthday is left unset only
-			' when the date's text form equals this string. The anniversary check below works the
-			' same way.
-			If oItem.Birthday.ToString <> "4501-1-1 0:00:00" Then
+			' Outlook reports an unset date as 1 January 4501, and the birthday is then left unset.
+			' The anniversary check below works the same way.
+			If oItem.Birthday <> #1/1/4501# Then
 				cp.Birthday = oItem.Birthday
 			End If
 			cp.CreationTime = oItem.CreationTime
@@ -85,7 +84,7 @@ Public Class OutLookSyncHelper
 
 			'Property
 			'12
-			If oItem.Anniversary.ToString <> "4501-1-1 0:00:00" Then
+			If oItem.Anniversary <> #1/1/4501# Then
 				Dim pp As New PropertyDTO
 				pp.NdProperty = 12
 				pp.LabelText = Me.oLabelToiLabel("Anniversary")
@@ -522,7 +521,7 @@ jMyNextMyNext:
 				For Each dtoProperty As PropertyDTO In cItem.PropertyList
 					If dtoProperty.NdProperty = 12 Then
 						'anniversary
-						If dtoProperty.LabelText.ToLower = "anniversary" Then
+						If dtoProperty.LabelText.ToLower = "_$!<anniversary>!$_" Then
 							' Convert.ToDateTime throws if the value cannot be parsed as a date in
 							' the current culture. Any other label under 12 is appended to the
 							' body as "label : value".
@@ -677,7 +676,7 @@ jMyNextMyNext:
 		pDto.JobTitle = item.JobTitle
 		pDto.Note = item.Body
 		' Same unset-date test as in LoadContact.
-		If item.Birthday.ToString <> "4501-1-1 0:00:00" Then
+		If item.Birthday <> #1/1/4501# Then
 			pDto.Birthday = item.Birthday
 		End If
 		pDto.CreationTime = item.CreationTime
@@ -686,7 +685,7 @@ jMyNextMyNext:
 
 		'Property
 		'12
-		If item.Anniversary.ToString <> "4501-1-1 0:00:00" Then
+		If item.Anniversary <> #1/1/4501# Then
 			Dim pp As New PropertyDTO
 			pp.NdProperty = 12
 			pp.LabelText = Me.oLabelToiLabel("Anniversary")

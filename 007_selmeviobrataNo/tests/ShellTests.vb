@@ -66,6 +66,33 @@ Public Class ShellTests
     End Sub
 
     <Fact>
+    Public Sub OutlookContacts_NoDateStaysUnset_AndResavingKeepsTheNotes()
+        Environment.SetEnvironmentVariable("SELMEVIO_OUTLOOK", Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml"))
+        Dim ann As ContactDTO = Contact("Ann", "555")
+        ann.PropertyList.Add(New PropertyDTO With {.NdProperty = 12, .LabelText = "_$!<Anniversary>!$_", .Value = #5/20/2001#.ToString})
+        Call New OutLookSyncHelper().SaveOutlookContacts(New List(Of ContactDTO) From {ann, Contact("Bob", "777")})
+
+        ' Outlook's "no date" (4501-01-01) gives no birthday and no anniversary, in any culture.
+        Dim loaded As List(Of ContactDTO) = New OutLookSyncHelper().LoadOutlookContacts()
+        Dim bob As ContactDTO = loaded.Find(Function(c) c.Person.FirstName = "Bob")
+        Assert.Null(bob.Person.Birthday)
+        Assert.DoesNotContain(bob.PropertyList, Function(p) p.NdProperty = 12)
+        Dim anniversary As PropertyDTO = loaded.Find(Function(c) c.Person.FirstName = "Ann").PropertyList.Find(Function(p) p.NdProperty = 12)
+        Assert.Equal(#5/20/2001#, CDate(anniversary.Value))
+
+        ' Covering each contact with itself as loaded leaves every note as it was.
+        Dim again As New OutLookSyncHelper
+        AddHandler again.OnDataConflict, Sub(s, e)
+                                              Assert.Null(e.TagData.Person.Birthday)
+                                              e.HandleType = ConflictHandleType.CoverOne
+                                          End Sub
+        again.SaveOutlookContacts(loaded)
+        For Each c As ContactDTO In New OutLookSyncHelper().LoadOutlookContacts()
+            Assert.Equal(loaded.Find(Function(l) l.Person.FirstName = c.Person.FirstName).Person.Note, c.Person.Note)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub CreateShortCut_PutsALinkToTheProgramOnTheDesktop()
         Dim desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
         Dim link As String = Path.Combine(desktop, "selmevio test.lnk")
