@@ -1,6 +1,6 @@
 Imports selmevio.iPhone
 Imports selmevio.brataNo
-Imports Mono.Data.Sqlite
+Imports Finisar.SQLite
 Imports System.IO
 Imports System.Text
 

@@ -1,4 +1,4 @@
-Imports Mono.Data.Sqlite
+Imports Finisar.SQLite
 Imports selmevio.brataNo
 Imports selmevio.dalleNo
 

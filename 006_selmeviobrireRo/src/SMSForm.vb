@@ -1,5 +1,5 @@
 Imports selmevio.iPhone
-Imports Mono.Data.Sqlite
+Imports Finisar.SQLite
 Imports selmevio.brataNo
 
 ''' <summary>

@@ -2,7 +2,7 @@ Imports System.Text
 Imports System.IO
 Imports selmevio.brataNo
 Imports selmevio.iPhone
-Imports Mono.Data.Sqlite
+Imports Finisar.SQLite
 
 ''' <summary>
 ''' Sends a message through the connected phone by dropping a request file into a phone folder, then
