@@ -8,8 +8,6 @@ namespace selmevio.altaVex
     /// </summary>
     public enum PackFormat
     {
-        RGB565_LE,
-        RGB565_BE
     }
 
     /// <summary>
@@ -17,10 +15,6 @@ namespace selmevio.altaVex
     /// </summary>
     public enum EventTypes
     {
-        Progress,
-        Completed,
-        Canceled,
-        Failed
     }
 
     /// <summary>
@@ -28,9 +22,6 @@ namespace selmevio.altaVex
     /// </summary>
     public enum Quility
     {
-        Low,
-        Normal,
-        High
     }
 
     /// <summary>
@@ -38,9 +29,7 @@ namespace selmevio.altaVex
     /// </summary>
     public enum ConverterType
     {
-        FFmpeg,
-        Mencoder,
-        MP4Creator
+        FFmpeg
     }
 
     /// <summary>
@@ -48,10 +37,7 @@ namespace selmevio.altaVex
     /// </summary>
     public enum MhsdIndex
     {
-        Default,
-        ImageList,
-        AlbumList,
-        FileList
+        Default
     }
 
     /// <summary>
@@ -59,9 +45,6 @@ namespace selmevio.altaVex
     /// </summary>
     public enum CFPropertyListMutabilityOptions
     {
-        Immutable = 0,
-        MutableContainers = 1,
-        MutableContainersAndLeaves = 2
     }
 
     public delegate void ProgressEventHandler(object sender, ProgressEventArgs e);

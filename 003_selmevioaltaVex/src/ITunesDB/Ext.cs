@@ -4,17 +4,10 @@
 namespace selmevio.altaVex.ITunesDB.Ext
 {
     /// <summary>
-    /// MediaInfo's stream kinds, in the library's order.
+    /// MediaInfo's stream kinds.
     /// </summary>
     public enum StreamKind
     {
-        General,
-        Video,
-        Audio,
-        Text,
-        Chapters,
-        Image,
-        Menu
     }
 
     /// <summary>
@@ -23,13 +16,7 @@ namespace selmevio.altaVex.ITunesDB.Ext
     public enum InfoKind
     {
         Name,
-        Text,
-        Measure,
-        Options,
-        NameText,
-        MeasureText,
-        Info,
-        HowTo
+        Text
     }
 
     /// <summary>
@@ -37,10 +24,6 @@ namespace selmevio.altaVex.ITunesDB.Ext
     /// </summary>
     public enum MhodType
     {
-        Default = 0,
-        AlbumName = 1,
-        ThumbnailContainer = 2,
-        FileName = 3,
-        FullResolutionContainer = 5
+        Default = 0
     }
 }
