@@ -34,7 +34,7 @@ namespace selmevio.iPhoneExplorer
             btnCancel.LabelText = PublicClass.iResource.GetString("FindFile.Btn.Cancel");
         }
         /// <summary>
-        /// Folder the walk starts from, as passed in by the owner.
+        /// Folder the walk starts from: the owner's path, or "/" when the owner passes an empty one.
         /// </summary>
         private string BeginPath = string.Empty;
         internal iPhoneInterface myPhone;
