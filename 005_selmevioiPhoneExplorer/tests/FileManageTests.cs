@@ -332,7 +332,7 @@ public class FileManageTests : IDisposable
             Call(f, "btnOK_Click", null, EventArgs.Empty);
         });
         ((ToolStripItem)Get(fm, "prfProperty")).PerformClick();
-        Assert.Equal("2file(s)", shown);
+        Assert.Equal("2\u00a0file(s)", shown);
         Assert.Equal("/var/root/Media/Docs/a.txt 600", MyPCSuite.MyPhone.GetAttribute("/var/root/Media/Docs/a.txt"));
         Assert.Equal("/var/root/Media/Docs/Sub/c.txt 600", MyPCSuite.MyPhone.GetAttribute("/var/root/Media/Docs/Sub/c.txt"));
     }
