@@ -31,23 +31,13 @@ Public Module Program
         Else
             frmScreen = CType(Activator.CreateInstance(tScreen, MyiPhone, iResource), Form)
         End If
-        ' A screen that opens the next window and closes itself (PhotoChooseForm) leaves the
-        ' program running until its last window is closed.
-        Dim ctx As New ApplicationContext()
-        Dim onClosed As FormClosedEventHandler = Nothing
-        onClosed = Sub(sender As Object, e As FormClosedEventArgs)
-                       For Each frm As Form In Application.OpenForms
-                           If frm IsNot sender AndAlso frm.Visible Then
-                               RemoveHandler frm.FormClosed, onClosed
-                               AddHandler frm.FormClosed, onClosed
-                               Return
-                           End If
-                       Next
-                       ctx.ExitThread()
-                   End Sub
-        AddHandler frmScreen.FormClosed, onClosed
+        ' The program runs until no window of it is left: a screen that opens the next window and
+        ' closes itself (PhotoChooseForm) leaves it running, one that closes while it opens ends it.
+        Dim onIdle As EventHandler = Sub() If Not Application.OpenForms.Cast(Of Form).Any(Function(f) f.Visible) Then Application.ExitThread()
+        AddHandler Application.Idle, onIdle
         frmScreen.Show()
-        Application.Run(ctx)
+        Application.Run()
+        RemoveHandler Application.Idle, onIdle
     End Sub
 
 End Module

@@ -47,6 +47,23 @@ Public Class StartTests
         Assert.Equal("FileManage", forms.Last.GetType.Name)
         Assert.True(Directory.Exists(gstrTempFolder.Replace("\", "/")))
         Assert.True(MyPCSuite.MyPhone.IsConnected)
+
+        ' Disconnected, the screen closes itself while it opens: the start ends with it, or the watchdog ends it.
+        Dim bHung As Boolean = False
+        Dim watchdog As New Timer With {.Interval = 10000}
+        AddHandler watchdog.Tick, Sub()
+                                      bHung = True
+                                      Application.ExitThread()
+                                  End Sub
+        Directory.Move(mPhone, mPhone & "-off")
+        Try
+            watchdog.Start()
+            Opened(Sub() Program.Main(New String() {"SMSForm"}), AddressOf Yes)
+        Finally
+            watchdog.Dispose()
+            Directory.Move(mPhone & "-off", mPhone)
+        End Try
+        Assert.False(bHung)
     End Sub
 
     <Fact>
