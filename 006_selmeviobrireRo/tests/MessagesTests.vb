@@ -42,6 +42,27 @@ Public Class MessagesTests
     End Sub
 
     <Fact>
+    Public Sub SMS_ExportShowsEveryMessagesTimeAsADate()
+        Dim phone As iPhoneInterface = NewPhone()
+        ' The export formats one row per conversation ahead; a fourth message lies past them.
+        Using cnn = SQLiteClass.GetSQLiteConnection("Data Source=" & PhoneFolder & Library & "SMS/sms.db;Version=3")
+            SQLiteClass.ExecuteNoQuery("insert into message(address, date, text, flags) values ('5551234', 1797500000, 'x', 2)", cnn)
+        End Using
+        Dim f As New SMSForm(phone, MyPCSuite.MyResource)
+        Dim sFile As String = TempName("sms-") & ".xls"
+        Shown(f)
+        Answering(Sub() Run(f, "btn_export_Click"), Pick(sFile))
+        f.Close()
+        Using fs As New FileStream(sFile, FileMode.Open)
+            Dim sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(fs).GetSheetAt(0)
+            Assert.Equal(4, sheet.LastRowNum)
+            For r As Integer = 1 To 4
+                Assert.True(NPOI.SS.UserModel.DateUtil.IsCellDateFormatted(sheet.GetRow(r).GetCell(3)), "row " & r + 1)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub M2_SendSMS_SendsToTwoNumbersThroughTheDaemonSpool()
         Dim f As New SendSMSForm(NewPhone(), MyPCSuite.MyResource)
         Shown(f)
@@ -94,6 +115,8 @@ Public Class MessagesTests
         Ctl(f, "txt_Search").Text = "zs"
         Assert.Equal("13800138000", lvw.SelectedItems(0).SubItems(1).Text)
         Answering(Sub() Run(f, "btn_add_Click"))
+        Answering(Sub() Run(f, "btn_Sort_Click"))
+        Assert.Equal("J", lvw.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "5551234").Group.Name)
         Answering(Sub() Run(f, "btn_OK_Click"))
         Assert.Equal("5551234,13800138000", f.Numbers)
     End Sub
@@ -147,6 +170,7 @@ Public Class MessagesTests
 
         Assert.True(sInfo Is Nothing, sInfo)
         Assert.Equal("ZHANG", Query(Library & "AddressBook/AddressBook.sqlitedb", "select LastSort from ABPerson where ROWID=1").Rows(0)(0).ToString.Trim)
+        Assert.Equal("JOH SMI", Query(Library & "AddressBook/AddressBook.sqlitedb", "select FirstSort || ' ' || LastSort from ABPerson where ROWID=4").Rows(0)(0))
         Assert.Equal("1.0.0", Query(Library & "AddressBook/AddressBook.sqlitedb", "select value from PinyinVersion").Rows(0)(0))
         Assert.Equal(4, Query(Library & "AddressBook/AddressBook.sqlitedb", "select * from sqlite_master where type='trigger'").Rows.Count)
     End Sub
