@@ -88,7 +88,7 @@ Public Class CalendarNotesTests
     Public Sub N1_Notes_AddsRenamesDeletesAndWritesBack()
         Dim f As Form = Shown(New NotesForm(NewPhone, MyPCSuite.MyResource))
         Dim lvw As ListView = Ctl(f, "lvwList")
-        Assert.Equal(New String() {"想法", "Shopping"}, lvw.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        Assert.Equal(New String() {"想法", "Shopping"}, Texts(lvw))
 
         ' A note loaded from Trip.txt takes the file's name as its title; saving it asks nothing,
         ' and any prompt is counted and answered.

@@ -134,7 +134,7 @@ Public Class DeviceTests
 
     <Fact>
     Public Sub D4_Theme_PreviewsTheChosenFolderAndReturnsIt()
-        Dim sTheme As String = Path.Combine(Path.GetTempPath(), "theme-" & Guid.NewGuid.ToString("N"))
+        Dim sTheme As String = TempName("theme-")
         Directory.CreateDirectory(sTheme)
         Using bmp As New Bitmap(32, 48)
             bmp.Save(Path.Combine(sTheme, "Wallpaper.png"), Imaging.ImageFormat.Png)

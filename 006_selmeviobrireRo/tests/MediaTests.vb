@@ -8,7 +8,7 @@ Imports selmevio.iPhone
 ''' </summary>
 Public Class MediaTests
 
-    Private ReadOnly mTemp As String = Path.Combine(Path.GetTempPath(), "media-" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly mTemp As String = TempName("media-")
     Private Const Camera As String = "/var/root/Media/DCIM/100APPLE"
 
     Shared Sub New()

@@ -18,7 +18,7 @@ Public Class MessagesTests
         ' MyPCSuite's shared phone is the copy StartTests names, whichever class runs first.
         Runtime.CompilerServices.RuntimeHelpers.RunClassConstructor(GetType(StartTests).TypeHandle)
         ' A temp folder of this run's own: other runs on the machine download into the shared one.
-        gstrTempFolder = Path.Combine(Path.GetTempPath(), "messages-" & Guid.NewGuid.ToString("N")) & "\"
+        gstrTempFolder = TempName("messages-") & "\"
         CheckFolder()
     End Sub
 
@@ -137,7 +137,7 @@ Public Class MessagesTests
         Assert.Equal(3, Query(Library & "CallHistory/call_history.db", "select * from call").Rows.Count)
 
         tvw.SelectedNode = tvw.Nodes(0)
-        Dim sFile As String = Path.Combine(Path.GetTempPath(), "calls-" & Guid.NewGuid.ToString("N"))
+        Dim sFile As String = TempName("calls-")
         Answering(Sub() Run(f, "btn_export2excel_Click"), Pick(sFile & ".xls"))
         Using xls As New FileStream(sFile & ".xls", FileMode.Open)
             Dim sheet As ISheet = New HSSFWorkbook(xls).GetSheetAt(0)
