@@ -25,23 +25,14 @@ Namespace ExpTreeLib
             Desktop
         End Enum
 
-        Private mStartDir As StartDir = StartDir.Desktop
-
         Public Event ExpTreeNodeSelected(ByVal SelPath As String, ByVal Item As CShItem)
 
         Public Sub New()
             LoadRoots()
         End Sub
 
-        Public Property StartUpDirectory() As StartDir
-            Get
-                Return mStartDir
-            End Get
-            Set(ByVal value As StartDir)
-                mStartDir = value
-                LoadRoots()
-            End Set
-        End Property
+        ''' <summary>Where the tree starts; the desktop is its one choice, loaded as the tree is made.</summary>
+        Public Property StartUpDirectory As StartDir
 
         Public ReadOnly Property SelectedItem() As CShItem
             Get

@@ -58,7 +58,6 @@ Namespace selmevio.iPhone
         Private ReadOnly m_modes As New Dictionary(Of String, String)
         Private ReadOnly m_lock As New Object
         Private m_connectHandlers As iPhoneConnectEventHandler
-        Private m_disconnectHandlers As iPhoneConnectEventHandler
         Private m_poweredOff As Boolean
         Private m_lastState As Boolean
         Private m_watch As Timer
@@ -99,22 +98,7 @@ Namespace selmevio.iPhone
             End RaiseEvent
         End Event
 
-        Public Custom Event Disconnect As iPhoneConnectEventHandler
-            AddHandler(ByVal value As iPhoneConnectEventHandler)
-                SyncLock m_lock
-                    m_disconnectHandlers = CType([Delegate].Combine(m_disconnectHandlers, value), iPhoneConnectEventHandler)
-                End SyncLock
-            End AddHandler
-            RemoveHandler(ByVal value As iPhoneConnectEventHandler)
-                SyncLock m_lock
-                    m_disconnectHandlers = CType([Delegate].Remove(m_disconnectHandlers, value), iPhoneConnectEventHandler)
-                End SyncLock
-            End RemoveHandler
-            RaiseEvent(ByVal sender As Object, ByVal e As NotificationMessage)
-                Dim handlers As iPhoneConnectEventHandler = m_disconnectHandlers
-                If handlers IsNot Nothing Then handlers(sender, e)
-            End RaiseEvent
-        End Event
+        Public Event Disconnect As iPhoneConnectEventHandler
 
         Private Shared Function HasHandler(ByVal list As [Delegate], ByVal value As [Delegate]) As Boolean
             If list Is Nothing Then Return False
@@ -253,8 +237,9 @@ Namespace selmevio.iPhone
 
         Public Function GetFiles(ByVal path As String) As String()
             Try
-                If Not IsDirectory(path) Then Return New String() {}
-                Return Directory.GetFiles(LocalPath(path)).Select(Function(f) IO.Path.GetFileName(f)).ToArray()
+                Dim p As String = LocalPath(path)
+                If Not IsConnected OrElse Not Directory.Exists(p) Then Return New String() {}
+                Return Directory.GetFiles(p).Select(Function(f) IO.Path.GetFileName(f)).ToArray()
             Catch ex As Exception
                 Return New String() {}
             End Try
@@ -262,8 +247,9 @@ Namespace selmevio.iPhone
 
         Public Function GetDirectories(ByVal path As String) As String()
             Try
-                If Not IsDirectory(path) Then Return New String() {}
-                Return Directory.GetDirectories(LocalPath(path)).Select(Function(f) IO.Path.GetFileName(f)).ToArray()
+                Dim p As String = LocalPath(path)
+                If Not IsConnected OrElse Not Directory.Exists(p) Then Return New String() {}
+                Return Directory.GetDirectories(p).Select(Function(f) IO.Path.GetFileName(f)).ToArray()
             Catch ex As Exception
                 Return New String() {}
             End Try
