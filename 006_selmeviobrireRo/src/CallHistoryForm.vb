@@ -12,8 +12,8 @@ Public Class CallHistoryForm
     Private mstrCallTempDB As String = PublicModule.gstrTempFolder & "call_history.db"
     Private mstrCallBackup As String = PublicModule.gstrBackupFolder & "call_history.db"
     Private mstrAddressTempDB As String = PublicModule.gstrTempFolder & "AddressBook.sqlitedb"
-    Private mcnnSQLite As Mono.Data.Sqlite.SQLiteConnection = Nothing
-    Private mcnnAddress As Mono.Data.Sqlite.SQLiteConnection = Nothing
+    Private mcnnSQLite As Finisar.SQLite.SQLiteConnection = Nothing
+    Private mcnnAddress As Finisar.SQLite.SQLiteConnection = Nothing
 
     Private MyiPhone As iPhoneInterface
     Private iResource As Resource
@@ -541,7 +541,7 @@ Public Class CallHistoryForm
                 ' The delete and reload share one connection, so the reload sees the deleted rows
                 ' before Commit. Nothing deleted means rollback. Only the local copy changes;
                 ' btn_update writes it to the phone.
-                Dim tranSql As Mono.Data.Sqlite.SQLiteTransaction = mcnnSQLite.BeginTransaction
+                Dim tranSql As Finisar.SQLite.SQLiteTransaction = mcnnSQLite.BeginTransaction
                 If SQLiteClass.ExecuteNoQuery(strSQL, mcnnSQLite, Nothing, tranSql, "") > 0 Then
                     If Me.tvwFilter.SelectedNode IsNot Nothing Then
                         LoadList(Val(tvwFilter.SelectedNode.Name))

@@ -26,7 +26,7 @@ Public Class NotesForm
     ''' </summary>
     Private mstrNotesTempDB As String = PublicModule.gstrTempFolder & "notes.db"
     Private mstrNotesBackup As String = PublicModule.gstrBackupFolder & "notes.db"
-    Private mcnnSQLite As Mono.Data.Sqlite.SQLiteConnection = Nothing
+    Private mcnnSQLite As Finisar.SQLite.SQLiteConnection = Nothing
     Private mobjWebBrowser As New WebBrowser
     Private MyiPhone As selmevio.iPhone.iPhoneInterface
     Private iResource As selmevio.brataNo.Resource
@@ -235,7 +235,7 @@ Public Class NotesForm
             Dim strError As String = ""
             ' The first selected item is taken to be the one being edited.
             Dim strSQL As String = "update note set title='" & SQLiteClass.ReplaceSQL(e.Label) & "' where ROWID=" & Me.lvwList.SelectedItems(0).Tag
-            Dim objTrans As Mono.Data.Sqlite.SQLiteTransaction
+            Dim objTrans As Finisar.SQLite.SQLiteTransaction
             objTrans = mcnnSQLite.BeginTransaction
             If SQLiteClass.ExecuteNoQuery(strSQL, mcnnSQLite, Nothing, objTrans, strError) > 0 Then
                 ' A rename changes only the local database, so it marks the database for copying
@@ -324,7 +324,7 @@ Public Class NotesForm
                 Dim strSQL As String
 
                 strSQL = "delete from Note where ROWID in (" & strIDs & ")"
-                Dim objTrans As Mono.Data.Sqlite.SQLiteTransaction
+                Dim objTrans As Finisar.SQLite.SQLiteTransaction
                 objTrans = mcnnSQLite.BeginTransaction
                 If SQLiteClass.ExecuteNoQuery(strSQL, mcnnSQLite, Nothing, objTrans, strError) > 0 Then
                     mblnHasAddOrDel = True
@@ -357,7 +357,7 @@ Public Class NotesForm
             strSQL = "update note_bodies set data='" & SQLiteClass.ReplaceSQL(Text2Html(txtNotes.Text)) & "' where note_id=" & objItem.Tag
 
 
-            Dim objTrans As Mono.Data.Sqlite.SQLiteTransaction = mcnnSQLite.BeginTransaction
+            Dim objTrans As Finisar.SQLite.SQLiteTransaction = mcnnSQLite.BeginTransaction
             If SQLiteClass.ExecuteNoQuery(strSQL, mcnnSQLite, Nothing, objTrans, strError) > 0 Then
                 strSQL = "update note set title='" & SQLiteClass.ReplaceSQL(txt_Title.Text) & "' where ROWID=" & objItem.Tag
                 ' Body and title are written in one transaction; if either update matches no row,
@@ -491,7 +491,7 @@ Public Class NotesForm
             Dim strMemo As String = AddNoteFormInstance.Memo
             Dim strError As String
             Dim strSQL As String
-            Dim objTrans As Mono.Data.Sqlite.SQLiteTransaction
+            Dim objTrans As Finisar.SQLite.SQLiteTransaction
             objTrans = mcnnSQLite.BeginTransaction()
             ' Seconds from the same base that lvwList_SelectedIndexChanged adds back; one day
             ' after the base is stored as 86400.

@@ -9,7 +9,7 @@ Public Class PhoneNumberChooseForm
     ''' is downloaded only when the file is missing.
     ''' </summary>
     Private mstrAddressTempDB As String = PublicModule.gstrTempFolder & "AddressBook.sqlitedb"
-    Private mcnnSQLite As Mono.Data.Sqlite.SQLiteConnection = Nothing
+    Private mcnnSQLite As Finisar.SQLite.SQLiteConnection = Nothing
     Private MyiPhone As iPhone.iPhoneInterface
     Private iResource As brataNo.Resource
 #End Region

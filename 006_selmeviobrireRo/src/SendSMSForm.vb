@@ -22,7 +22,7 @@ Public Class SendSMSForm
     ''' </summary>
     Private mstrSendSmsPath As String = "/var/root/Media/ndDaemon/sms/"
     Private mstrAddressTempDB As String = gstrTempFolder & "AddressBook.sqlitedb"
-    Private mcnnAddress As Mono.Data.Sqlite.SQLiteConnection = Nothing
+    Private mcnnAddress As Finisar.SQLite.SQLiteConnection = Nothing
 
 
     Dim emptyNumber As String = String.Empty
