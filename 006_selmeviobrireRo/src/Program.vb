@@ -14,7 +14,7 @@ Public Module Program
 
         CheckFolder()
         CheckWhatIsNew(iResource)
-        If MyiPhone.IsConnected Then CheckTQServer(MyiPhone, iResource)
+        CheckTQServer(MyiPhone, iResource)
 
         ' A screen of this program or of the file manager library, found by its class name.
         Dim sName As String = If(args.Length > 0, args(0), "FileManage")
