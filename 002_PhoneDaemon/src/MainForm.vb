@@ -50,7 +50,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
-        MyiPhone = selmevio.brataNo.MyPCSuite.MyPhone
+        MyiPhone = New selmevio.iPhone.iPhoneInterface
         AddHandler MyiPhone.Connect, AddressOf MyiPhone_Connect
 
         Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(mstrAutoRun)
