@@ -10,10 +10,10 @@ Public Class MainForm
     Private mblnForceCodesUpdate As Boolean = False
 
     ''' <summary>
-    ''' Adds a trailing backslash only when it is missing, so "C:\App" becomes "C:\App\" and later
-    ''' concatenations form valid paths.
+    ''' Adds this system's separator only when it is missing, so "C:\App" becomes "C:\App\", later
+    ''' concatenations form valid paths and a started program finds its libraries beside the path it is given.
     ''' </summary>
-    Private mstrAppFolder As String = My.Application.Info.DirectoryPath & IIf(My.Application.Info.DirectoryPath.EndsWith("\"), "", "\")
+    Private mstrAppFolder As String = My.Application.Info.DirectoryPath & IIf(My.Application.Info.DirectoryPath.EndsWith(IO.Path.DirectorySeparatorChar), "", IO.Path.DirectorySeparatorChar)
     ''' <summary>
     ''' Same rule as the program folder; the subfolder name already ends in a backslash.
     ''' </summary>
@@ -212,9 +212,7 @@ Public Class MainForm
     Private Sub FinishUpdate()
         Dim oIni As New IniClass
         oIni.SetIniSectionKey("Main", "ShowWhatIsNew", CStr(True), mstrIniFile)
-        ' The started program finds its libraries beside the path it is given, so the path uses this
-        ' system's separator.
-        If My.Computer.FileSystem.FileExists(mstrPcSuite) Then Process.Start(mstrPcSuite.Replace("\"c, IO.Path.DirectorySeparatorChar))
+        If My.Computer.FileSystem.FileExists(mstrPcSuite) Then Process.Start(mstrPcSuite)
         CloseForm()
     End Sub
 
