@@ -39,8 +39,7 @@ Public Class IniClass
                 Loop
                 If last >= 0 Then lines.Insert(last + 1, lpKeyName & "=" & lpString)
             End If
-            Dim enc As System.Text.Encoding = IIf(File.Exists(lpFileName), Common.CheckEncoding(lpFileName), System.Text.Encoding.Default)
-            File.WriteAllLines(lpFileName, lines.ToArray, enc)
+            File.WriteAllLines(lpFileName, lines.ToArray, Common.CheckEncoding(lpFileName))
             Return 1
         Catch ex As Exception
             Return 0
