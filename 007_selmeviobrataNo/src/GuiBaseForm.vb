@@ -492,31 +492,45 @@ Public Class GuiBaseForm
     Private startPoint As Point
 
     ''' <summary>
+    ''' The resize zone that (x, y), in client coordinates, lies in, or Nothing.
+    ''' </summary>
+    Private Function ResizeZoneAt(ByVal x As Integer, ByVal y As Integer) As ResizeDirection?
+        ' The corner zone is the larger of radius/2 and the border width, but never under
+        ' 10 px. Radius 30 with border 4 gives 15. Radius 8 with border 4 gives 10. The
+        ' straight edges use only the border width.
+        Dim w As Integer = CInt(IIf(m_radius / 2 > m_resizeActiveBorderWidth, m_radius / 2, m_resizeActiveBorderWidth))
+        w = CInt(IIf(w < 10, 10, w))
+
+        ' Corners are tested before edges, so a point inside both gets the diagonal
+        ' cursor.
+        If x < w AndAlso y < w Then
+            Return ResizeDirection.TopLeft
+        ElseIf x < w AndAlso y > Me.Height - w AndAlso y < Me.Height Then
+            Return ResizeDirection.BottomLeft
+        ElseIf x > Me.Width - w AndAlso x < Me.Width AndAlso y < w Then
+            Return ResizeDirection.TopRight
+        ElseIf x > Me.Width - w AndAlso x < Me.Width AndAlso y > Me.Height - w AndAlso y < Me.Height Then
+            Return ResizeDirection.BottomRight
+        ElseIf x < m_resizeActiveBorderWidth Then
+            Return ResizeDirection.Left
+        ElseIf x > Me.Width - m_resizeActiveBorderWidth AndAlso x < Me.Width Then
+            Return ResizeDirection.Right
+        ElseIf y < m_resizeActiveBorderWidth Then
+            Return ResizeDirection.Top
+        ElseIf y > Me.Height - m_resizeActiveBorderWidth AndAlso y < Me.Height Then
+            Return ResizeDirection.Bottom
+        End If
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' Starts an edge resize when (x, y), in client coordinates, lies in one of the zones whose
     ''' cursors OnMouseMove shows. theRectangle is anchored at the corner opposite the dragged edge.
     ''' </summary>
     Private Sub BeginResize(ByVal x As Integer, ByVal y As Integer)
-        Dim w As Integer = CInt(IIf(m_radius / 2 > m_resizeActiveBorderWidth, m_radius / 2, m_resizeActiveBorderWidth))
-        w = CInt(IIf(w < 10, 10, w))
-        If x < w AndAlso y < w Then
-            direction = ResizeDirection.TopLeft
-        ElseIf x < w AndAlso y > Me.Height - w Then
-            direction = ResizeDirection.BottomLeft
-        ElseIf x > Me.Width - w AndAlso y < w Then
-            direction = ResizeDirection.TopRight
-        ElseIf x > Me.Width - w AndAlso y > Me.Height - w Then
-            direction = ResizeDirection.BottomRight
-        ElseIf x < m_resizeActiveBorderWidth Then
-            direction = ResizeDirection.Left
-        ElseIf x > Me.Width - m_resizeActiveBorderWidth Then
-            direction = ResizeDirection.Right
-        ElseIf y < m_resizeActiveBorderWidth Then
-            direction = ResizeDirection.Top
-        ElseIf y > Me.Height - m_resizeActiveBorderWidth Then
-            direction = ResizeDirection.Bottom
-        Else
-            Exit Sub
-        End If
+        Dim zone As ResizeDirection? = ResizeZoneAt(x, y)
+        If Not zone.HasValue Then Exit Sub
+        direction = zone.Value
         Dim b As Rectangle = Me.Bounds
         Select Case direction
             Case ResizeDirection.Top, ResizeDirection.TopLeft
@@ -757,37 +771,18 @@ Public Class GuiBaseForm
             Resizing(e.X, e.Y)
         Else
             If m_resizeable Then
-                Dim w As Integer
-                Dim x As Integer = e.X
-                Dim y As Integer = e.Y
-
-                ' The corner zone is the larger of radius/2 and the border width, but never under
-                ' 10 px. Radius 30 with border 4 gives 15. Radius 8 with border 4 gives 10. The
-                ' straight edges use only the border width.
-                w = CInt(IIf(m_radius / 2 > m_resizeActiveBorderWidth, m_radius / 2, m_resizeActiveBorderWidth))
-                w = CInt(IIf(w < 10, 10, w))
-
-                ' Corners are tested before edges, so a point inside both gets the diagonal
-                ' cursor.
-                If x < w AndAlso y < w Then
-                    Me.Cursor = Cursors.SizeNWSE
-                ElseIf x < w AndAlso y > Me.Height - w AndAlso y < Me.Height Then
-                    Me.Cursor = Cursors.SizeNESW
-                ElseIf x > Me.Width - w AndAlso x < Me.Width AndAlso y < w Then
-                    Me.Cursor = Cursors.SizeNESW
-                ElseIf x > Me.Width - w AndAlso x < Me.Width AndAlso y > Me.Height - w AndAlso y < Me.Height Then
-                    Me.Cursor = Cursors.SizeNWSE
-                ElseIf x < m_resizeActiveBorderWidth Then
-                    Me.Cursor = Cursors.SizeWE
-                ElseIf x > Me.Width - m_resizeActiveBorderWidth AndAlso x < Me.Width Then
-                    Me.Cursor = Cursors.SizeWE
-                ElseIf y < m_resizeActiveBorderWidth Then
-                    Me.Cursor = Cursors.SizeNS
-                ElseIf y > Me.Height - m_resizeActiveBorderWidth AndAlso y < Me.Height Then
-                    Me.Cursor = Cursors.SizeNS
-                Else
-                    Me.Cursor = Cursors.Default
-                End If
+                Select Case ResizeZoneAt(e.X, e.Y)
+                    Case ResizeDirection.TopLeft, ResizeDirection.BottomRight
+                        Me.Cursor = Cursors.SizeNWSE
+                    Case ResizeDirection.BottomLeft, ResizeDirection.TopRight
+                        Me.Cursor = Cursors.SizeNESW
+                    Case ResizeDirection.Left, ResizeDirection.Right
+                        Me.Cursor = Cursors.SizeWE
+                    Case ResizeDirection.Top, ResizeDirection.Bottom
+                        Me.Cursor = Cursors.SizeNS
+                    Case Else
+                        Me.Cursor = Cursors.Default
+                End Select
 
             End If
         End If
