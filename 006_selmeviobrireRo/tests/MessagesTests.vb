@@ -59,6 +59,9 @@ Public Class MessagesTests
             For r As Integer = 1 To 4
                 Assert.True(NPOI.SS.UserModel.DateUtil.IsCellDateFormatted(sheet.GetRow(r).GetCell(3)), "row " & r + 1)
             Next
+            ' 1970-01-01 08:00 plus the inserted message's 1797500000 seconds.
+            Dim inserted = Enumerable.Range(1, 4).Select(Function(r) sheet.GetRow(r)).Single(Function(row) row.GetCell(4).StringCellValue = "x")
+            Assert.Equal("2026-12-17 17:33", inserted.GetCell(3).DateCellValue.ToString("yyyy-MM-dd HH:mm"))
         End Using
     End Sub
 
