@@ -55,7 +55,6 @@ Namespace selmevio.iPhone
         Private Const ChunkSize As Integer = 49152
         Private ReadOnly m_root As String
         Private ReadOnly m_common As New iPhoneCommonFile
-        Private ReadOnly m_modes As New Dictionary(Of String, String)
         Private ReadOnly m_lock As New Object
         Private m_connectHandlers As iPhoneConnectEventHandler
         Private m_poweredOff As Boolean
@@ -317,20 +316,16 @@ Namespace selmevio.iPhone
                 ElseIf mode Is Nothing OrElse mode.Length <> 3 OrElse mode.Any(Function(c) c < "0"c OrElse c > "7"c) Then
                     lines.Add(p & vbTab & "...FAILED invalid mode")
                 Else
-                    SyncLock m_modes
-                        m_modes(LocalPath(p)) = mode
-                    End SyncLock
+                    Mono.Unix.UnixFileSystemInfo.GetFileSystemEntry(LocalPath(p)).FileAccessPermissions = CType(Convert.ToInt32(mode, 8), Mono.Unix.FileAccessPermissions)
                     lines.Add(p & vbTab & "...SUCCEED")
                 End If
             Next
             result = String.Join(vbLf, lines)
         End Sub
 
+        ' The mode is the permission bits of the file or folder in the phone folder.
         Private Function ModeOf(ByVal local As String) As String
-            SyncLock m_modes
-                If m_modes.ContainsKey(local) Then Return m_modes(local)
-            End SyncLock
-            Return If(Directory.Exists(local), "755", "644")
+            Return Convert.ToString(CInt(Mono.Unix.UnixFileSystemInfo.GetFileSystemEntry(local).FileAccessPermissions), 8).PadLeft(3, "0"c)
         End Function
 #End Region
 
