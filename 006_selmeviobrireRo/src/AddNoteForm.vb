@@ -48,7 +48,8 @@ Public Class AddNoteForm
     End Sub
 
     Private Sub btn_Load_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Load.Click
-        With New OpenFileDialog
+        Using dlg As New OpenFileDialog
+        With dlg
             .Filter = iResource.GetString("Files.Text") + "(*.txt)|*.txt|" + iResource.GetString("Files.AllFile") + "(*.*)|*.*"
             .CheckFileExists = True
             .Multiselect = False
@@ -68,6 +69,7 @@ Public Class AddNoteForm
                 End Using
             End If
         End With
+        End Using
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
