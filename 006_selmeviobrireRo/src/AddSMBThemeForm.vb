@@ -60,8 +60,9 @@ Public Class AddSMBThemeForm
         pnl_Wallpaper.BackgroundImage = Nothing
         If My.Computer.FileSystem.FileExists(strThemeWallpaper) Then
             Try
-                Dim iImage As Image = Image.FromFile(strThemeWallpaper)
-                pnl_Wallpaper.BackgroundImage = CType(iImage.Clone(), Image)
+                Using iImage As Image = Image.FromFile(strThemeWallpaper)
+                    pnl_Wallpaper.BackgroundImage = CType(iImage.Clone(), Image)
+                End Using
             Catch ex As Exception
 
             End Try
@@ -70,8 +71,9 @@ Public Class AddSMBThemeForm
         pic_Dock.Image = Nothing
         If My.Computer.FileSystem.FileExists(strThemeDock) Then
             Try
-                Dim iImage As Image = Image.FromFile(strThemeDock)
-                pic_Dock.Image = CType(iImage.Clone(), Image)
+                Using iImage As Image = Image.FromFile(strThemeDock)
+                    pic_Dock.Image = CType(iImage.Clone(), Image)
+                End Using
             Catch ex As Exception
 
             End Try
