@@ -98,6 +98,7 @@ Public Class AddressSortPackForm
             If My.Computer.FileSystem.FileExists((PyFileName)) = False Then
                 MessageBox.Show(iResource.GetString("AddressSortPack.Message.PYNotExist"), iResource.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Me.pgbSingle.Visible = False
+                mcnnSQLite.Close()
                 Exit Sub
             End If
 
@@ -114,7 +115,7 @@ Public Class AddressSortPackForm
             ' each. A character with no match, or a position past the end, adds a single space, so
             ' "AB" gives py(A) || py(B) || ' '. SQLite leaves recursive triggers off by default,
             ' so this trigger's own UPDATE does not fire it again.
-            cmdText = "DROP TRIGGER IF EXISTS update_ABPersonNameSort_trigger; CREATE TRIGGER update_ABPersonNameSort_trigger AFTER UPDATE ON ABPerson BEGIN UPDATE ABPerson SET FirstSort=(         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.First, ' '), 1, 1)), ' ') ||         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.First, ' '), 2, 1)), ' ') ||         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.First, ' '), 3, 1)), ' ')), LastSort=(         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.Last, ' '), 1, 1)), ' ') ||         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.Last, ' '), 2, 1)), ' ') ||         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.Last, ' '), 3, 1)), ' ')) WHERE ROWID=OLD.ROWID;END;"
+            cmdText = "DROP TRIGGER IF EXISTS update_ABPersonNameSort_trigger; CREATE TRIGGER update_ABPersonNameSort_trigger AFTER UPDATE OF First,Last ON ABPerson BEGIN UPDATE ABPerson SET FirstSort=(         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.First, ' '), 1, 1)), ' ') ||         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.First, ' '), 2, 1)), ' ') ||         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.First, ' '), 3, 1)), ' ')), LastSort=(         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.Last, ' '), 1, 1)), ' ') ||         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.Last, ' '), 2, 1)), ' ') ||         IFNULL((select phoneticize from Pinyin where character=substr(IFNULL(NEW.Last, ' '), 3, 1)), ' ')) WHERE ROWID=OLD.ROWID;END;"
             If SQLiteClass.ExecuteNoQuery(cmdText, mcnnSQLite, Nothing, tCmm, sql) = -1 Then
                 tCmm.Rollback()
                 MessageBox.Show(sql, iResource.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -215,9 +216,9 @@ Public Class AddressSortPackForm
             pgbSingle.Maximum = 4
             pgbSingle.Value = 3
 
-            ' Each UPDATE in Click2Sort also fires the triggers created above, so the section
+            ' Each UPDATE in Click2Sort also fires the prefix triggers created above, so the section
             ' counts follow the new keys.
-            Click2Sort()
+            If Click2Sort() Then GoTo NotCopy
 
             ' Doubling single quotes keeps the version a single SQL literal. This runs outside any
             ' transaction; a failure only shows a message, and the copy still goes ahead.
@@ -240,12 +241,14 @@ Public Class AddressSortPackForm
             Me.MyiPhone.CopyToPhone(Me.mstrAddressTempDB, Me.MyiPhone.CommonFile.AddressBook_DB)
 
         Catch ex As Exception
+            If mcnnSQLite IsNot Nothing Then mcnnSQLite.Close()
             MessageBox.Show(ex.Message, iResource.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
 
         Exit Sub
 NotCopy:
         pgbSingle.Visible = False
+        If mcnnSQLite IsNot Nothing Then mcnnSQLite.Close()
     End Sub
 
     Private Sub MyiPhone_DataTransCompletedEvent(ByVal filename As String, ByVal filesize As Long, ByVal DataTransType As iPhone.iPhoneInterface.enmDataTransType)
@@ -273,7 +276,7 @@ NotCopy:
 
         End If
         ' Clamped so Value never exceeds Maximum, which the ProgressBar would reject.
-        pgbSingle.Value = CInt(IIf(transsize > filesize, filesize, transsize))
+        pgbSingle.Value = CInt(Math.Min(Math.Min(transsize, filesize), pgbSingle.Maximum))
 
     End Sub
 

@@ -173,7 +173,7 @@ Public Class MessagesTests
 
         Assert.True(sInfo Is Nothing, sInfo)
         Assert.Equal("ZHANG", Query(Library & "AddressBook/AddressBook.sqlitedb", "select LastSort from ABPerson where ROWID=1").Rows(0)(0).ToString.Trim)
-        Assert.Equal("JOH SMI", Query(Library & "AddressBook/AddressBook.sqlitedb", "select FirstSort || ' ' || LastSort from ABPerson where ROWID=4").Rows(0)(0))
+        Assert.Equal("JOHN SMITH", Query(Library & "AddressBook/AddressBook.sqlitedb", "select FirstSort || ' ' || LastSort from ABPerson where ROWID=4").Rows(0)(0))
         Assert.Equal("1.0.0", Query(Library & "AddressBook/AddressBook.sqlitedb", "select value from PinyinVersion").Rows(0)(0))
         Assert.Equal(4, Query(Library & "AddressBook/AddressBook.sqlitedb", "select * from sqlite_master where type='trigger'").Rows.Count)
     End Sub
