@@ -62,7 +62,9 @@ Public Class AppFormEx
         If My.Computer.Network.IsAvailable Then
             PostInfomation()
         Else
-            wbWebSite.Document.OpenNew(False)
+            If wbWebSite.Document IsNot Nothing Then
+                wbWebSite.Document.OpenNew(False)
+            End If
             wbWebSite.DocumentText = "<html><head></head><body bgcolor=#202020><br /><br /><div align=center style='color:white'>Cannot connect to our website.</div></body></html>"
         End If
 
@@ -241,13 +243,13 @@ Public Class AppFormEx
     ''' <remarks></remarks>
     Private Sub PostInfomation(Optional ByVal repost As Boolean = False)
         Dim target As String = String.Empty
-        Dim headers As String = "content-type:application/x-www-form-urlencoded\r\n"
+        Dim headers As String = "content-type:application/x-www-form-urlencoded" & vbCrLf
         Dim postdata As String = GetPhoneData() & "&" & GetSoftInfo()
         If repost Then
             postdata &= "repost=1"
         End If
         
-        Dim post As Object = System.Text.Encoding.ASCII.GetBytes(postdata)
+        Dim post As Object = System.Text.Encoding.UTF8.GetBytes(postdata)
         Me.wbWebSite.Navigate(Me.postUrl, target, post, headers)
 
     End Sub
@@ -286,7 +288,7 @@ Public Class AppFormEx
                         PxlXmlFileContent = objText.ReadToEnd
                     End Using
 
-                    result.Append(String.Format(post, index, SearchXmlByKey(PxlXmlFileContent, "RDPxlPackageName"), SearchXmlByKey(PxlXmlFileContent, "CFBundleIdentifier"), SearchXmlByKey(PxlXmlFileContent, "RDPxlPackageURL"), SearchXmlByKey(PxlXmlFileContent, "RDPxlPackageVersion"), SearchXmlByKey(PxlXmlFileContent, "RDPxlPackageFormat")))
+                    result.Append(String.Format(post, index, HttpUtility.UrlEncode(SearchXmlByKey(PxlXmlFileContent, "RDPxlPackageName")), HttpUtility.UrlEncode(SearchXmlByKey(PxlXmlFileContent, "CFBundleIdentifier")), HttpUtility.UrlEncode(SearchXmlByKey(PxlXmlFileContent, "RDPxlPackageURL")), HttpUtility.UrlEncode(SearchXmlByKey(PxlXmlFileContent, "RDPxlPackageVersion")), HttpUtility.UrlEncode(SearchXmlByKey(PxlXmlFileContent, "RDPxlPackageFormat"))))
                     result.Append("&")
                     index += 1
                 End If
@@ -351,6 +353,7 @@ Public Class AppFormEx
 #Region "Install or UnInstall PXL package"
     Private Function InstallPxl(ByVal PxlFile As String) As Boolean
         Dim result As Boolean = False
+        Dim t As Double
 
         Try
             If MyiPhone.CopyToPhone(PxlFile, mstrPXL_AppPxl) Then
@@ -358,10 +361,11 @@ Public Class AppFormEx
                     iWriter.Write(My.Resources.Resources.PxlPickup_install)
                 End Using
                 If MyiPhone.CopyToPhone(gstrTempFolder & "temp.plist", mstrPXL_PxlPickup) Then
+                    t = Microsoft.VisualBasic.Timer
                     Do
                         Threading.Thread.Sleep(100)
                         Application.DoEvents()
-                    Loop While (MyiPhone.Exists(mstrPXL_PxlPickup))
+                    Loop While (MyiPhone.Exists(mstrPXL_PxlPickup) AndAlso (Microsoft.VisualBasic.Timer - t) <= 30)
                     result = Not MyiPhone.Exists(mstrPXL_PxlPickup)
                 End If
             End If
