@@ -184,9 +184,9 @@ Public Class BackupForm
         With New iPhoneBrowser(MyiPhone, iResource)
             If .ShowDialog = DialogResult.OK Then
                 Dim spath As String = .txt_Path.Text
-                ' FindItemWithText matches by prefix, so a path that begins an existing entry is
-                ' also not added.
-                If lvwCustom.FindItemWithText(spath) Is Nothing Then
+                ' FindItemWithText is asked for a whole-text match, so only a path already listed
+                ' is not added again.
+                If lvwCustom.FindItemWithText(spath, False, 0, False) Is Nothing Then
                     lvwCustom.Items.Add(spath)
                 End If
             End If
