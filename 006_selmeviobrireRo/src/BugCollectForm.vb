@@ -49,7 +49,7 @@ Public Class BugCollectForm
         Else
             ' Offline, the notice is written into the browser locally instead of navigating
             ' anywhere.
-            wbWebSite.Document.OpenNew(False)
+            If wbWebSite.Document IsNot Nothing Then wbWebSite.Document.OpenNew(False)
             wbWebSite.DocumentText = "<html><head></head><body bgcolor=#202020><br /><br /><div align=center style='color:white'>Cannot connect to our website.</div></body></html>"
         End If
     End Sub
