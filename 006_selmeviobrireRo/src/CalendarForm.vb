@@ -211,11 +211,11 @@ Public Class CalendarForm
         If dtbRes IsNot Nothing Then
             For Each row As DataRow In dtbRes.Rows
                 Dim start As Date = GetPcTime(row("start_date"), "2001-01-01 00:00")
-                ' Rows whose start_tz is neither "_float" nor empty are shown shifted by a fixed 8
-                ' hours. SaveModify writes "_float", so an event edited here is shown unshifted
-                ' afterwards.
+                ' Rows whose start_tz is neither "_float" nor empty hold UTC times and are shown
+                ' in the local time zone. SaveModify writes "_float", so an event edited here is
+                ' shown unconverted afterwards.
                 If Not (row("start_tz") & "" = "_float" OrElse row("start_tz") & "" = "") Then
-                    start = start.AddHours(8)
+                    start = DateTime.SpecifyKind(start, DateTimeKind.Utc).ToLocalTime()
                 End If
                 Dim listString As String = start.ToString("yyyy/MM/dd HH:mm")
                 ' "All-Day" replaces the time only in the by-date view.
@@ -445,8 +445,8 @@ Public Class CalendarForm
             Dim startDate As Date = GetPcTime(row("start_date"), "2001-01-01 00:00")
             Dim endDate As Date = GetPcTime(row("end_date"), "2001-01-01 00:00")
             If Not (row("start_tz") & "" = "_float" OrElse row("start_tz") & "" = "") Then
-                startDate = startDate.AddHours(8)
-                endDate = endDate.AddHours(8)
+                startDate = DateTime.SpecifyKind(startDate, DateTimeKind.Utc).ToLocalTime()
+                endDate = DateTime.SpecifyKind(endDate, DateTimeKind.Utc).ToLocalTime()
             End If
 
             Me.txt_Starts.Text = startDate.ToString("yyyy/MM/dd HH:mm")
@@ -655,7 +655,7 @@ Public Class CalendarForm
         End Try
 
         ' Text fields go through ReplaceSQL before being placed in quotes. start_tz is set to
-        ' "_float", so the list and detail view show these times without the 8-hour shift.
+        ' "_float", so the list and detail view show these times unconverted.
         Dim strSQL As String = "update event set summary = '" + SQLiteClass.ReplaceSQL(Me.txt_Title.Text.TrimEnd()) + "'," +
                                                     "location = '" + SQLiteClass.ReplaceSQL(Me.txt_Location.Text.TrimEnd()) + "'," +
                                                     "description = '" + SQLiteClass.ReplaceSQL(Me.txt_Note.Text) + "'," +
@@ -710,7 +710,13 @@ Public Class CalendarForm
             Dim endRepeat As Integer = 0
             ' endRepeat stays 0, meaning no end date, unless chk_NeverEndRepeat is checked.
             If Me.chk_NeverEndRepeat.Checked Then
-                endRepeat = GetPhoneTime(Me.txt_EndRepeat.Text, "2001-01-01 00:00")
+                Try
+                    endRepeat = GetPhoneTime(Me.txt_EndRepeat.Text, "2001-01-01 00:00")
+                Catch ex As Exception
+                    Msg = iResource.GetString("Calendar.Message.IncollectDate")
+                    bolSuccess = False
+                    GoTo myExit
+                End Try
             End If
             strSQL &= "insert into recurrence(frequency,interval,week_start,count,cached_end_date,end_date,by_month_months,event_id) values (" + frequency.ToString() + "," + interval.ToString() + ",1,0,0," + endRepeat.ToString() + ",0," & lvwItem.Tag & ");"
         End If
@@ -794,7 +800,8 @@ myExit:
             End If
             Dim err As String = String.Empty
             Dim sql_insert As String = "Insert into Event(summary,location,description,start_date,start_tz,end_date,all_day,calendar_id,orig_event_id,orig_start_date) values('{0}','{1}','{2}',{3},'_float',{4},{5},2,0,0)"
-            ' Outlook start and end times are shifted by 8 hours and stored as "_float".
+            ' Outlook start and end times are shifted by 8 hours, which makes up for GetPhoneTime's
+            ' 08:00 base, and stored as "_float" seconds from 2001-01-01 00:00 as the list reads them.
             sql_insert = String.Format(sql_insert, SQLiteClass.ReplaceSQL(item.Subject & ""), SQLiteClass.ReplaceSQL(item.Location & ""), SQLiteClass.ReplaceSQL(item.Body & ""), GetPhoneTime(item.Start.AddHours(8)), GetPhoneTime(item.End.AddHours(8)), isAllDay)
             SQLiteClass.ExecuteNoQuery(sql_insert, mcnnSQLite, Nothing, Nothing, err)
             curCount += 1
@@ -813,6 +820,7 @@ myExit:
             Return
         End If
         Dim curCount As Integer = 0
+        Dim syncError As String = ""
         For Each row As DataRow In result.Rows
             Dim subject As String = row("summary") & ""
             ' An Outlook item found by GetItemIfExist is updated instead of a new one being
@@ -821,12 +829,14 @@ myExit:
             If outlookItem Is Nothing Then
                 outlookItem = mOutlookApp.CreateItem(1)
             End If
-            ' Any error on a row is swallowed, so the remaining rows are still sent and counted.
+            ' An error on a row is reported after the loop, so the remaining rows are still sent
+            ' and counted.
             Try
                 outlookItem.Subject = subject
                 outlookItem.Location = row("location") & ""
                 outlookItem.Body = row("description") & ""
-                ' No 8-hour shift is applied here, unlike in the list view.
+                ' Times are sent as stored; UTC rows are not converted to local time, unlike in the
+                ' list view.
                 Dim startTime As Date = GetPcTime(row("start_date"), "2001-01-01 00:00")
                 Dim endTime As Date = GetPcTime(row("end_date"), "2001-01-01 00:00")
                 ' Outlook gets the earlier of the two times as Start, so an event whose stored end
@@ -841,11 +851,14 @@ myExit:
                 outlookItem.AllDayEvent = CBool(row("all_day"))
                 outlookItem.Save()
             Catch ex As Exception
-
+                syncError = ex.Message
             End Try
             curCount += 1
             RaiseEvent OnSync(Me, New CommonProgressEventArgs(curCount, result.Rows.Count))
         Next
+        If syncError.Length > 0 Then
+            MessageBox.Show(syncError, iResource.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
     End Sub
 
     Public Sub iPhoneTovCalendar()

@@ -80,6 +80,7 @@ Public Class CalendarNotesTests
         Assert.True(Run(f, "ConnectOutlook"))
         Answering(Sub() Run(f, "SynciPhone"))
         Assert.Equal(3, lvw.Items.Count)
+        Assert.Contains("2026/12/18 15:30", Texts(lvw))
         Assert.Equal(819300600L, Query(CalendarDB, "select start_date from Event where summary = 'Dentist'").Rows(0)(0))
         Answering(Sub() f.Close())
     End Sub
