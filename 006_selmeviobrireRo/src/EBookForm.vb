@@ -152,6 +152,8 @@ Public Class EBookForm
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Me.mblnAllowClose = False AndAlso MessageBox.Show(iResource.GetString("Ebook.Message.IsLeave"), iResource.GetString("Message.Title.Info"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
             e.Cancel = True
+            RemoveHandler MyiPhone.DataTransEvent, AddressOf MyiPhone_DataTransEvent
+            AddHandler MyiPhone.DataTransEvent, AddressOf MyiPhone_DataTransEvent
         End If
     End Sub
 
@@ -241,6 +243,11 @@ Public Class EBookForm
                 If intStep < 0 Then
                     ShowStep(-1)
                 Else
+                    If Me.txt_booktitle.Text.Trim().Length = 0 Then
+                        ShowStep(-1)
+                        Me.txt_booktitle.Focus()
+                        Exit Sub
+                    End If
                     SetButtonStatus(enmButtonStatus.sdDisableAll)
                     Me.lblTitle.Text = iResource.GetString("Ebook.Step6.Info1")
                     ShowPanel(Me.StepPanel5)
@@ -488,7 +495,7 @@ Public Class EBookForm
             strFile = objItem.SubItems(1).Text + objItem.Text
             objBook = New StringBuilder("")
 
-            strExt = Mid(strFile, InStrRev(strFile, "."))
+            strExt = Mid(strFile, InStrRev(strFile, ".")).ToLower()
             ' The book title defaults to the first file's name without extension, e.g.
             ' "D:\a\Book.txt" gives "Book".
             If strName.Length = 0 Then
@@ -496,7 +503,7 @@ Public Class EBookForm
                 strName = Strings.Left(strName, strName.Length - strExt.Length)
             End If
 
-            ' The extension test is case-sensitive; anything but exactly ".umd", ".htm" or ".html"
+            ' The extension is compared in lower case; anything but ".umd", ".htm" or ".html"
             ' is read as plain text.
             If strExt = ".umd" Then
                 objUmd = New UMDFile()
@@ -605,6 +612,7 @@ Public Class EBookForm
     Private Sub CreateBook()
         Dim lngIndex As Long = 0
         Dim lngLine As Long = 0
+        Dim dblSplit As Double
 
         Dim intBook As Integer = 1
 
@@ -647,7 +655,7 @@ Public Class EBookForm
 
             ' Only characters other than CR and LF count toward the limit, and a page is cut only
             ' at a line end or a sentence end, so pages can run past the limit.
-            If Me.chkSplit.Checked AndAlso lngLine >= txtSplitLine.Text Then
+            If Me.chkSplit.Checked AndAlso Double.TryParse(txtSplitLine.Text, dblSplit) AndAlso lngLine >= dblSplit Then
                 If chrBook = vbCr OrElse chrBook = "。"c OrElse chrBook = "？"c OrElse chrBook = "."c OrElse chrBook = "?"c Then
                     ' Pages are numbered from 1 and padded to at least three digits, e.g. 1 gives
                     ' "NO.001.htm" and 1000 gives "NO.1000.htm".
@@ -725,7 +733,7 @@ Public Class EBookForm
     End Function
 
     Private Sub AddressSortPackForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        RemoveHandler MyiPhone.DataTransEvent, AddressOf MyiPhone_DataTransEvent
+        If Not e.Cancel Then RemoveHandler MyiPhone.DataTransEvent, AddressOf MyiPhone_DataTransEvent
     End Sub
 
     Private Sub MyiPhone_DataTransEvent(ByVal filename As String, ByVal filesize As Long, ByVal transsize As Long, ByVal speed As Integer, ByRef blnCancel As Boolean)

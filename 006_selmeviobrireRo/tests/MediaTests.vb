@@ -203,6 +203,13 @@ Public Class MediaTests
         Ctl(f, "chkAutoReset").Checked = True
         Ctl(f, "chkTabs").Checked = True
         Run(f, "btnNext_Click")
+        ' With the title cleared the wizard stays on this step and the save folder keeps its files.
+        File.WriteAllText(mTemp & "/keep.txt", "")
+        Ctl(f, "txtSavePath").Text = mTemp
+        Ctl(f, "txt_booktitle").Text = ""
+        Run(f, "btnNext_Click")
+        Assert.True(File.Exists(mTemp & "/keep.txt"))
+        Ctl(f, "txt_booktitle").Text = "Wrap"
         Run(f, "btnNext_Click")
 
         Dim sPage As String = File.ReadAllText(PhoneFolder & "/var/root/Media/EBooks/Wrap/NO.001.htm")
