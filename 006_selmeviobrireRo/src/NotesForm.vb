@@ -242,6 +242,11 @@ Public Class NotesForm
                 ' to the phone.
                 mblnHasAddOrDel = True
                 objTrans.Commit()
+                If e.Item = mintListViewIndex Then
+                    Dim blnHasChanged As Boolean = mblnHasChanged
+                    txt_Title.Text = e.Label
+                    mblnHasChanged = blnHasChanged
+                End If
             Else
                 objTrans.Rollback()
 
