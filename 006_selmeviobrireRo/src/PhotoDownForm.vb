@@ -2,6 +2,8 @@ Public Class PhotoDownForm
     Inherits selmevio.brataNo.GuiBaseForm
 
     Private mblnAllowClose As Boolean = False
+    Private mblnDownloading As Boolean = False
+    Private mblnCancelDownload As Boolean = False
     Private mintStepIndex As Integer = 1
     Private mintStepCount As Integer = 5
     Private mcolStepFrames As New Collection
@@ -133,21 +135,25 @@ Public Class PhotoDownForm
                 MessageBoxButtons.YesNo, _
                 MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
                 e.Cancel = True
+            ElseIf mblnDownloading Then
+                ' The transfer is stopped first; DownloadPictures closes the form once its loop ends.
+                mblnCancelDownload = True
+                e.Cancel = True
             End If
         End If
     End Sub
 
 
     ''' <summary>
-    ''' Moves by intStep and clamps the index to 0..mintStepCount; intStep 0 just redisplays the
+    ''' Moves by intStep and clamps the index to 1..mintStepCount; intStep 0 just redisplays the
     ''' current step. Going back from step 5 lands on 4, which then steps back again to 3, so the
     ''' download step is never rerun by going back.
     ''' </summary>
     Private Sub ShowStep(Optional ByVal intStep As Integer = 0)
         '上一步、下一步
         mintStepIndex = mintStepIndex + intStep
-        If mintStepIndex <= 0 Then
-            mintStepIndex = 0
+        If mintStepIndex <= 1 Then
+            mintStepIndex = 1
         ElseIf mintStepIndex >= mintStepCount Then
             mintStepIndex = mintStepCount
         End If
@@ -167,6 +173,7 @@ Public Class PhotoDownForm
                 ' keeps the existing list and its selection.
                 If intStep >= 0 Then LoadPictures()
                 SetButtonStatus(enmButtonStatus.sdStepNormal)
+                btnNext.Enabled = (FlowLayoutPanel1.Controls.Count > 0)
                 lblTitle.Text = iResource.GetString("PhotoDown.Step2.SelectPhoto")
             Case 3 '完善文件名称及保存路径
                 SetButtonStatus(enmButtonStatus.sdStepNormal)
@@ -266,7 +273,12 @@ Public Class PhotoDownForm
         Dim intPicCount As Integer = 0
         CheckTempFolder()
 
-        FlowLayoutPanel1.Controls.Clear()
+        Dim objOld As Control
+        Do While FlowLayoutPanel1.Controls.Count > 0
+            objOld = FlowLayoutPanel1.Controls(0)
+            If TypeOf objOld Is sdPicture AndAlso CType(objOld, sdPicture).Image IsNot Nothing Then CType(objOld, sdPicture).Image.Dispose()
+            objOld.Dispose()
+        Loop
         btnSelectAll.Enabled = False
         btnReSelect.Enabled = False
         btnSelectNone.Enabled = False
@@ -355,12 +367,14 @@ Public Class PhotoDownForm
         End If
 
         pgbTotal.Value = 0
+        mblnDownloading = True
         txtPicSavePath2.Text = txtPicSavePath.Text
         Dim objControl As Object
         Dim objSDPicture As sdPicture
         Dim strTHM() As String
         Dim strTmp As String
         For Each objControl In FlowLayoutPanel1.Controls
+            If mblnCancelDownload Then Exit For
             If TypeName(objControl) = "sdPicture" Then
                 objSDPicture = CType(objControl, sdPicture)
                 If objSDPicture.Checked = True Then
@@ -386,7 +400,7 @@ Public Class PhotoDownForm
                         pgbTotal.Value += 1
                         lblTotalProgress.Text = String.Format(iResource.GetString("PhotoDown.TotalProgress.Current"), IIf(chkOnlyDelete.Checked, iResource.GetString("PhotoDown.Step4.Delete"), iResource.GetString("PhotoDown.Step4.Download")), pgbTotal.Value, pgbTotal.Maximum)
                         If chkOnlyDelete.Checked = False Then MyiPhone.DownFromPhone(CStr(objSDPicture.Tag), strTmp)
-                        If chkOnlyDelete.Checked OrElse chkDelPic.Checked Then
+                        If Not mblnCancelDownload AndAlso (chkOnlyDelete.Checked OrElse chkDelPic.Checked) Then
                             ' Both the thumbnail and the full photo are removed from the phone, so
                             ' neither is listed on the next load.
                             MyiPhone.DeleteFile(Strings.Left(CType(objSDPicture.Tag, String), objSDPicture.Tag.ToString.Length - 4) & ".THM")
@@ -396,6 +410,12 @@ Public Class PhotoDownForm
                 End If
             End If
         Next
+        mblnDownloading = False
+        If mblnCancelDownload Then
+            mblnAllowClose = True
+            Me.Close()
+            Exit Sub
+        End If
 
         '--删除PosterImage.jpg
         DeletePosterImage()
@@ -523,6 +543,7 @@ Public Class PhotoDownForm
 
     Private Sub MyiPhone_DataTransEvent(ByVal filename As String, ByVal filesize As Long, ByVal transsize As Long, ByVal speed As Integer, ByRef blnCancel As Boolean) Handles MyiPhone.DataTransEvent
         Dim strSource As String
+        If mblnCancelDownload Then blnCancel = True
         strSource = Mid(filename, InStrRev(filename, "\") + 1)
         ' The bar is reset only when a transfer of a different size starts.
         If pgbSingle.Maximum <> filesize Then
