@@ -8,6 +8,7 @@ Public Class PhotoUpForm
 
 #Region "窗体功能"
     Private mblnAllowClose As Boolean = False
+    Private mblnAbortUpload As Boolean = False
     Private mintStepIndex As Integer = 1
     Private mintStepCount As Integer = 5
     Private mcolStepFrames As New Collection
@@ -122,6 +123,11 @@ Public Class PhotoUpForm
             ' The default button is No. Answering No cancels the close.
             If MessageBox.Show(iResource.GetString("PhotoUpload.Message.Abort"), iResource.GetString("Message.Title.Info"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 e.Cancel = True
+            ElseIf mintStepIndex = 4 Then
+                ' Step 4 is only current while the upload runs; the upload loop closes the form
+                ' once the current copy has finished.
+                mblnAbortUpload = True
+                e.Cancel = True
             End If
         End If
     End Sub
@@ -147,17 +153,18 @@ Public Class PhotoUpForm
             Case 2
                 Call SetButtonStatus(enmButtonStatus.sdStepNormal)
                 Me.lblTitle.Text = iResource.GetString("PhotoUpload.Step2.PhotoSource")
-                Me.txtPicReadPath.Text = My.Computer.FileSystem.SpecialDirectories.MyPictures
+                If intStep > 0 Then Me.txtPicReadPath.Text = My.Computer.FileSystem.SpecialDirectories.MyPictures
                 ShowPanel(Me.StepPanel2)
             Case 3
                 Call SetButtonStatus(enmButtonStatus.sdDisableAll)
                 ShowPanel(Me.StepPanel3)
-                Call SetButtonStatus(enmButtonStatus.sdStepNormal)
                 Me.lblTitle.Text = iResource.GetString("PhotoUpload.Step3.SelectUploadPhote")
                 ' Going back from step 4 arrives here with a negative step. That keeps the current
                 ' selection instead of rescanning the folder.
                 If intStep >= 0 Then
                     Call LoadPictures()
+                Else
+                    Call SetButtonStatus(enmButtonStatus.sdStepNormal)
                 End If
                 Me.lblTitle.Text = iResource.GetString("PhotoUpload.Step3.LoadFinsh")
                 Application.DoEvents()
@@ -264,6 +271,14 @@ Public Class PhotoUpForm
     Private Sub LoadPictures()
         Dim intIndex As Integer = 0
 
+        Me.picView.Image = Nothing
+        Do While Me.FlowLayoutPanel1.Controls.Count > 0
+            Dim objOldControl As Control = Me.FlowLayoutPanel1.Controls(0)
+            Dim objOldImage As System.Drawing.Image = Nothing
+            If TypeName(objOldControl) = "sdPicture" Then objOldImage = CType(objOldControl, sdPicture).Image
+            objOldControl.Dispose()
+            If objOldImage IsNot Nothing Then objOldImage.Dispose()
+        Loop
         Me.FlowLayoutPanel1.Controls.Clear()
 
         Dim intSearchOption As Microsoft.VisualBasic.FileIO.SearchOption
@@ -272,6 +287,7 @@ Public Class PhotoUpForm
 
         Dim objPhoto As sdPicture
         Dim strFileName As String
+        Try
         For Each strFileName In My.Computer.FileSystem.GetFiles( _
                 Me.txtPicReadPath.Text, intSearchOption, "*.jpg")
             intIndex += 1
@@ -294,7 +310,11 @@ Public Class PhotoUpForm
 
             System.Windows.Forms.Application.DoEvents()
         Next
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, iResource.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
+        Call SetButtonStatus(enmButtonStatus.sdStepNormal)
         ' With no JPEGs found, Next stays disabled and the wizard cannot reach the upload step.
         Me.btnNext.Enabled = intIndex > 0
 
@@ -318,6 +338,7 @@ Public Class PhotoUpForm
         Dim objPicture As sdPicture = Nothing
         Dim objControl
         For Each objControl In Me.FlowLayoutPanel1.Controls
+            If mblnAbortUpload Then Exit For
             If TypeName(objControl) = "sdPicture" Then
                 ' The late-bound Checked read relies on the TypeName test above. Only sdPicture
                 ' controls reach it.
@@ -364,6 +385,11 @@ Public Class PhotoUpForm
                 End If
             End If
         Next
+        If mblnAbortUpload Then
+            mblnAllowClose = True
+            Me.Close()
+            Return
+        End If
         ' objPicture is the last checked picture in panel order, so that photo becomes the poster.
         ' If nothing was checked, no poster is written.
         If Not objPicture Is Nothing Then
