@@ -97,6 +97,7 @@ Partial Public Class RestoreForm
     Private Sub ControlsEnabled(ByVal Enabled As Boolean)
         btn_close.Enabled = Enabled
         btn_minimize.Enabled = Enabled
+        lvwList.Enabled = Enabled
         lvwDefault.Enabled = Enabled
         lvwCustom.Enabled = Enabled
         btnStart.Enabled = Enabled
