@@ -21,6 +21,7 @@ Public Class SMSForm
     Private mstrAddressTempDB As String = gstrTempFolder & "AddressBook.sqlitedb"
     Private mcnnSQLite As SQLiteConnection = Nothing
     Private mcnnAddress As SQLiteConnection = Nothing
+    Private mobjShownItem As ListViewItem = Nothing
 
     '传入的iPhone
     Private MyiPhone As iPhoneInterface
@@ -147,7 +148,7 @@ Public Class SMSForm
                 End Try
             End If
 
-            If mcnnAddress.State = ConnectionState.Closed Then
+            If Not mcnnAddress Is Nothing AndAlso mcnnAddress.State = ConnectionState.Closed Then
                 mcnnAddress.Open()
             End If
 
@@ -249,6 +250,7 @@ Public Class SMSForm
     End Function
 
     Private Sub GetSMSByItem(ByVal objItem As ListViewItem, Optional ByVal blnOpenNew As Boolean = False)
+        mobjShownItem = objItem
         Dim strErrString As String = ""
         ' Tag holds the digits-only form, so the leading wildcard also catches stored addresses
         ' that still carry a country prefix. Ordering by ROWID descending puts the newest message
@@ -436,9 +438,9 @@ Public Class SMSForm
                     Dim trans As SQLiteTransaction = mcnnSQLite.BeginTransaction
                     If SQLiteClass.ExecuteNoQuery(sql, mcnnSQLite, Nothing, trans) > 0 Then
                         ' The thread is redrawn before Commit, on the same connection, so the
-                        ' deleted row is already gone from it. This relies on the conversation
-                        ' still being selected.
-                        GetSMSByItem(lvwList.SelectedItems(0))
+                        ' deleted row is already gone from it. The conversation redrawn is the
+                        ' one currently shown.
+                        GetSMSByItem(mobjShownItem)
                         mblnHasChanged = True
                         trans.Commit()
                     Else
@@ -506,6 +508,7 @@ Public Class SMSForm
     End Sub
 
     Private Sub btnSendSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendSMS.Click
+        If Not ResolvePendingChanges() Then Exit Sub
         Dim SendSMSForm As New SendSMSForm(MyiPhone, iResource)
         Dim strTos As String = ""
         For Each objItem As ListViewItem In lvwList.SelectedItems
@@ -517,7 +520,7 @@ Public Class SMSForm
         SendSMSForm.ShowDialog()
         If SendSMSForm.IsSendSMS Then
             mcnnSQLite.Close()
-            mcnnAddress.Close()
+            If Not mcnnAddress Is Nothing Then mcnnAddress.Close()
             ' Sending writes to the phone's database, so both databases are downloaded again and
             ' the list is rebuilt.
             CreateConnection()
@@ -525,10 +528,24 @@ Public Class SMSForm
     End Sub
 
     Private Sub btn_Refresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Refresh.Click
+        If Not ResolvePendingChanges() Then Exit Sub
         mcnnSQLite.Close()
-        mcnnAddress.Close()
+        If Not mcnnAddress Is Nothing Then mcnnAddress.Close()
         CreateConnection()
     End Sub
+
+    Private Function ResolvePendingChanges() As Boolean
+        If mblnHasChanged Then
+            Dim dlgResult As Windows.Forms.DialogResult = MessageBox.Show(iResource.GetString("Message.IsSaveToPhone"), iResource.GetString("Message.Title.Info"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3)
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then Return False
+            If dlgResult = Windows.Forms.DialogResult.Yes Then
+                btn_update_Click(btn_update, New System.EventArgs())
+                Return Not mblnHasChanged
+            End If
+            mblnHasChanged = False
+        End If
+        Return True
+    End Function
 
     Private Sub SMSForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F5 Then
@@ -568,16 +585,15 @@ Public Class SMSForm
                     .Cells(1, 5) = iResource.GetString("SMS.Report.Columns.4")
                     intRowPoint = 2
 
-                    ' "@" is Excel's text format, so numbers in these cells are kept as typed
-                    ' instead of being converted.
-                    .Range(.Cells(2, 1), .Cells(intRowPoint + lvwList.Items.Count, 5)).NumberFormatLocal = "@"
-                    .Range(.Cells(2, 4), .Cells(intRowPoint + lvwList.Items.Count, 4)).NumberFormatLocal = "yyyy-MM-dd HH:mm"
-
                     '填充数据
                     For Each Item As ListViewItem In lvwList.Items
                         Dim dltData As DataTable = GetSMS(Item)
 
                         If Not dltData Is Nothing AndAlso dltData.Rows.Count > 0 Then
+                            ' "@" is Excel's text format, so numbers in these cells are kept as typed
+                            ' instead of being converted; the rows are this conversation's messages.
+                            .Range(.Cells(intRowPoint, 1), .Cells(intRowPoint + dltData.Rows.Count - 1, 5)).NumberFormatLocal = "@"
+                            .Range(.Cells(intRowPoint, 4), .Cells(intRowPoint + dltData.Rows.Count - 1, 4)).NumberFormatLocal = "yyyy-MM-dd HH:mm"
                             For Each dr As DataRow In dltData.Rows
                                 .Cells(intRowPoint, 1) = IIf(dr.Item("flags") = 3, iResource.GetString("SMS.Report.State.Send"), iResource.GetString("SMS.Report.State.Receive"))
                                 .Cells(intRowPoint, 2) = Item.Text
