@@ -181,6 +181,9 @@ Public Class SendSMSForm
         If IsNothing(mcnnAddress) OrElse mcnnAddress.State <> ConnectionState.Open Then
             Exit Function
         End If
+        If tel.Trim.Length = 0 Then
+            Exit Function
+        End If
 
         Dim sql As String
         Dim dt As DataTable
@@ -241,7 +244,7 @@ Public Class SendSMSForm
             ' report per entry.
             Do
                 For Each f As String In MyiPhone.GetFiles(mstrSendSmsPath)
-                    If f.StartsWith("send.") Then
+                    If f.StartsWith(filename & ".") Then
                         ' The third dot-separated field of a report name is read as the phone
                         ' number. Example: "send.<guid>.<number>.S" splits into four parts, and
                         ' point(2) holds the number.
@@ -276,9 +279,9 @@ Public Class SendSMSForm
                             MyiPhone.DeleteFile(mstrSendSmsPath & f)
                         End If
                     End If
-                    System.Threading.Thread.Sleep(100)
-                    System.Windows.Forms.Application.DoEvents()
                 Next
+                System.Threading.Thread.Sleep(100)
+                System.Windows.Forms.Application.DoEvents()
             Loop While numOfSend < to_nums.Length
             Me.lbl_Info.Text = iResource.GetString("SendSMS.Button.PersonSendTo")
             Me.txt_To.Visible = True
