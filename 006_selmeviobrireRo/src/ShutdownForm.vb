@@ -94,6 +94,7 @@ Public Class ShutdownForm
         btn_restart.Enabled = state
         btn_reboot.Enabled = state
         btn_shutdown.Enabled = state
+        btn_shutdown_Confirm.Enabled = state
     End Sub
 
     Private Sub btn_shutdown_Confirm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_shutdown_Confirm.Click
