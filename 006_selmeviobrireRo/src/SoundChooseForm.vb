@@ -56,6 +56,7 @@ Public Class SoundChooseForm
             ' ShowDialog blocks until the editor window closes, so this chooser stays open behind
             ' it and only closes afterwards.
             Form.ShowDialog()
+            Form.Dispose()
         End If
 
         ' Runs on every path, including when neither option is checked and no editor was opened.
