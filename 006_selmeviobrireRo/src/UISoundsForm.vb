@@ -150,8 +150,8 @@ Public Class UISoundsForm
             ' With MultiSelect on, only the first selected item is replaced. An empty selection
             ' throws here and is reported by the Catch below.
             strName = lvwList.SelectedItems.Item(0).Name
-            strExt = Mid(strFile, InStrRev(strFile, ".")).ToLower
-            strTitle = Mid(strFile, InStrRev(strFile, "\") + 1)
+            strExt = System.IO.Path.GetExtension(strFile).ToLower
+            strTitle = System.IO.Path.GetFileName(strFile)
             strTitle = Strings.Left(strTitle, strTitle.Length - strExt.Length)
             strExt = ".caf"
 
