@@ -28,7 +28,12 @@ Public Class BitmapRegion
         ' The image must really be a Bitmap, because any other Image subtype makes this cast
         ' throw.
         objGPath = CalculateControlGraphicsPath(control, CType(bitmap, Bitmap))
+        Dim objOldRegion As [Region] = control.Region
         control.Region = New [Region](objGPath)
+        objGPath.Dispose()
+        If objOldRegion IsNot Nothing Then
+            objOldRegion.Dispose()
+        End If
 
         control.Location = objTmp
     End Sub
