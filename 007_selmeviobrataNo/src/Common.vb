@@ -9,14 +9,14 @@ Public Module Common
     ''' <summary>
     ''' Only the first two bytes are read. Hex does not pad, so 0x0F gives "F". The result is UTF-8
     ''' for EF BB (the third BOM byte is not checked), big-endian for FE FF and little-endian for FF
-    ''' FE. A file shorter than two bytes, a missing file, or one that cannot be opened read/write
+    ''' FE. A file shorter than two bytes, a missing file, or one that cannot be opened for reading
     ''' yields Encoding.Default.
     ''' </summary>
     Public Function CheckEncoding(ByVal file As String) As System.Text.Encoding
 
         Dim sr As System.Text.Encoding = System.Text.Encoding.Default
         Try
-            Using fs As New IO.FileStream(file, IO.FileMode.Open)
+            Using fs As New IO.FileStream(file, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                 Dim bom(1) As Byte
                 fs.Read(bom, 0, 2)
                 Dim value As String = Hex(bom(0)) + Hex(bom(1))
@@ -45,8 +45,8 @@ Public Module Common
     Public Function CompareFile(ByVal filePath1 As String, ByVal filePath2 As String) As Boolean
 
         Dim compareResult As Boolean = False
-        Dim fileStream1 As New FileStream(filePath1, FileMode.Open, FileAccess.Read)
-        Dim fileStream2 As New FileStream(filePath2, FileMode.Open, FileAccess.Read)
+        Using fileStream1 As New FileStream(filePath1, FileMode.Open, FileAccess.Read)
+        Using fileStream2 As New FileStream(filePath2, FileMode.Open, FileAccess.Read)
 
         If fileStream1.Length = fileStream2.Length Then
             Dim hashValue1 As Byte()
@@ -66,6 +66,8 @@ Public Module Common
 
         fileStream1.Close()
         fileStream2.Close()
+        End Using
+        End Using
 
         Return compareResult
 
