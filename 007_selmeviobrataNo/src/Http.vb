@@ -34,15 +34,15 @@ Public Class Http
     End Function
 
     Public Function DownLoadFile(ByVal URL As String, ByVal ShowMessage As Boolean, ByVal AppTappInstaller As Boolean) As String
-        Return DownLoadFile(URL, "", ShowMessage, False, Nothing)
+        Return DownLoadFile(URL, "", ShowMessage, AppTappInstaller, Nothing)
     End Function
 
     Public Function DownLoadFile(ByVal URL As String, ByVal ShowMessage As Boolean, ByVal AppTappInstaller As Boolean, ByVal tallaRel As Object) As String
-        Return DownLoadFile(URL, "", ShowMessage, False, tallaRel)
+        Return DownLoadFile(URL, "", ShowMessage, AppTappInstaller, tallaRel)
     End Function
 
     Public Function DownLoadFile(ByVal URL As String, ByVal file As String, ByVal ShowMessage As Boolean, ByVal AppTappInstaller As Boolean) As String
-        Return DownLoadFile(URL, file, ShowMessage, False, Nothing)
+        Return DownLoadFile(URL, file, ShowMessage, AppTappInstaller, Nothing)
     End Function
 
     ''' <summary>
@@ -97,7 +97,7 @@ Public Class Http
                         Dim CurProg As Int64
 
                         ' With no Content-Length, ByteLen is -1, so only ReadLen ends the loop.
-                        While ReadLen > 0 Or bufferLen < ByteLen
+                        While ReadLen > 0
                             bufferLen = ReadLen + bufferLen
                             Application.DoEvents()
                             WriteStream.Write(SaveByte, 0, ReadLen)
@@ -143,7 +143,7 @@ Public Class Http
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function DownLoadFile(ByVal URL As String, ByVal file As String) As Boolean
-        ' Shows a message on failure and returns True only when the whole body was written.
+        ' Shows a message on failure and returns True once the body has been read to its end.
         Dim Prog As System.Windows.Forms.ProgressBar = Nothing
         Return DownLoadFile(URL, file, Prog, True)
     End Function
@@ -177,9 +177,9 @@ Public Class Http
             Request.AllowWriteStreamBuffering = True
             Request.UserAgent = "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 6.0)"
 
-            Dim Response As System.Net.HttpWebResponse = Request.GetResponse()
+            Using Response As System.Net.HttpWebResponse = Request.GetResponse()
             Dim ByteLen As Long = Response.ContentLength
-            If Prog IsNot Nothing Then
+            If Prog IsNot Nothing AndAlso ByteLen >= 0 Then
                 Prog.Maximum = ByteLen
             End If
             filename = System.IO.Path.GetFileName(file)
@@ -197,7 +197,7 @@ Public Class Http
                         bufferLen = ReadLen + bufferLen
                         Application.DoEvents()
                         WriteStream.Write(SaveByte, 0, ReadLen)
-                        If Prog IsNot Nothing Then
+                        If Prog IsNot Nothing AndAlso ByteLen >= 0 Then
                             Prog.Value = CInt(bufferLen)
                         End If
                         RaiseEvent ProgressChanged(Me, New DownLoadEventArgs(URL, file, filename, ByteLen, bufferLen))
@@ -205,6 +205,7 @@ Public Class Http
                         Application.DoEvents()
                     End While
                 End Using
+            End Using
             End Using
 
             Return True
