@@ -268,6 +268,7 @@ Public Class Resource
             With pRegKey.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
 
                 strAutoRun = DirectCast(.GetValue(StartUpRegistry_Name, String.Empty), String)
+                .Close()
             End With
             pRegKey.Close()
 
@@ -320,15 +321,14 @@ Public Class Resource
             Dim ProberWnd As IntPtr = FindWindow(Nothing, "Prober.Active.Run.PriviZo")
             Dim strProber As String = My.Application.Info.DirectoryPath & IIf(My.Application.Info.DirectoryPath.EndsWith("\"), "", "\") + "Prober.exe"
             If Value = True Then
-                If ProberWnd = 0 Then
-                    If System.IO.File.Exists(strProber) Then
-                        strProber = """" + strProber + """" + " -r"
+                If System.IO.File.Exists(strProber) Then
+                    strProber = """" + strProber + """" + " -r"
+                    If ProberWnd = 0 Then
                         Shell(strProber, AppWinStyle.Hide)
-                    Else
-                        MessageBox.Show(Resource.GetInstance.GetString("Active.Error"), Resource.GetInstance.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
-
-
+                Else
+                    MessageBox.Show(Resource.GetInstance.GetString("Active.Error"), Resource.GetInstance.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Exit Property
                 End If
             Else
 
@@ -406,6 +406,8 @@ Public Class Resource
 
             Catch Ex As Exception
                 Return False
+            Finally
+                rook.Close()
             End Try
         Else
             Try
@@ -414,6 +416,8 @@ Public Class Resource
                 im.Close()
             Catch Ex As Exception
                 Return False
+            Finally
+                rook.Close()
             End Try
         End If
         Return True
