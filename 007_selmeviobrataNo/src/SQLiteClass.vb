@@ -77,9 +77,9 @@ Public Class SQLiteClass
         ' Returns Nothing on failure; an empty table means the query ran but matched no rows.
         Dim objTable As New DataTable
         Try
-            Dim objAda As New SQLiteDataAdapter(pstrSQL, pobjConn)
-            objAda.Fill(objTable)
-            objAda.Dispose()
+            Using objAda As New SQLiteDataAdapter(pstrSQL, pobjConn)
+                objAda.Fill(objTable)
+            End Using
         Catch ex As Exception
             pstrErrMsg = ex.Message
             objTable = Nothing
