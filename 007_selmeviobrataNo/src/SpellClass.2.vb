@@ -22,9 +22,9 @@ Partial Public Class SpellClass
                         ' Row 163 holds full-width ASCII, whose trail byte is the ASCII code plus
                         ' 128: bytes 163,193 give 193-128=65, "A".
                         speStr = Chr(ChineseCharacters(i + 1) - 128).ToString()
-                        ' With this option only letters and digits survive from this row. Without
+                        ' Without this option only letters and digits survive from this row. With
                         ' it every full-width symbol is kept.
-                        If (options And SpellOptions.EnableUnicodeLetter) = SpellOptions.EnableUnicodeLetter Then
+                        If (options And SpellOptions.EnableUnicodeLetter) <> SpellOptions.EnableUnicodeLetter Then
                             If (Asc(speStr(0)) < 97 OrElse Asc(speStr(0)) > 122) AndAlso _
                                 (Asc(speStr(0)) < 65 OrElse Asc(speStr(0)) > 90) AndAlso _
                                 (Asc(speStr(0)) < 48 OrElse Asc(speStr(0)) > 57) Then

@@ -90,7 +90,7 @@ Public Class LibraryTests
         Assert.Equal("LVAA1", SpellClass.MakeSpellCode("绿 Ａa1!", 0))
         Assert.Equal("ZS", SpellClass.MakeSpellCode("张三", SpellOptions.FirstLetterOnly))
         Assert.Equal("WANG?1", SpellClass.MakeSpellCode("王、①", SpellOptions.TranslateUnknowWordToInterrogation))
-        Assert.Equal("W ", SpellClass.MakeSpellCode("王 ！", SpellOptions.All))
+        Assert.Equal("W !", SpellClass.MakeSpellCode("王 ！", SpellOptions.All))
     End Sub
 
     ' L9: download from a local server, with the progress bar following the bytes.
