@@ -5,7 +5,7 @@ Public Class Util
 
     Public Enum WindowStyle
         Normal = 1
-        Minimized = 2
+        Minimized = 7
         Maximized = 3
     End Enum
 
