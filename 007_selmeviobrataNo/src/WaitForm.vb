@@ -31,7 +31,7 @@ Public Class WaitForm
 
     Public Property ProgressValue() As Int64
         Get
-            Return CInt(m_Value)
+            Return m_Value
         End Get
         Set(ByVal Value As Int64)
             ' Clamps the value to the range 0 to ProgressMaxValue.
