@@ -20,8 +20,8 @@ Public Class ndForm
 
     ''' <summary>
     ''' Hooks run in a fixed order, and controls are collected and buttons wired only after them, so
-    ''' controls a subclass adds in any hook are included. An exception anywhere silently skips the
-    ''' remaining steps.
+    ''' controls a subclass adds in any hook are included. An exception anywhere skips the
+    ''' remaining steps and is rethrown to the caller.
     ''' </summary>
     Private Sub ndForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.KeyPreview = True
@@ -47,6 +47,7 @@ Public Class ndForm
             Application.DoEvents()
             Activate()
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
