@@ -131,7 +131,7 @@ Partial Public Class ndGuiForm
         End If
     End Sub
 
-    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MainForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Invalidate()
     End Sub
 End Class
