@@ -35,11 +35,12 @@ namespace selmevio.iPhoneExplorer
         }
 
         /// <summary>
-        /// Closes without setting operateType, so Show reports whatever choice the shared instance
-        /// held before.
+        /// Closes and sets operateType to Cancel, so Show does not report a choice the shared
+        /// instance held before.
         /// </summary>
         private void btn_close_Click(object sender, EventArgs e)
         {
+            this.operateType = OperateTypes.Cancel;
             base.Close();
         }
 
