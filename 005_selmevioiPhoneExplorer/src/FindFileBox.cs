@@ -62,6 +62,7 @@ namespace selmevio.iPhoneExplorer
             btnOK.Tag = "BeginSearch";
             btn_close.Click += (sender, e) =>
             {
+                this.Continue = false;
                 this.Close();
             };
 
@@ -238,17 +239,19 @@ namespace selmevio.iPhoneExplorer
                     // name.
                     if (filter.Length > 0)
                     {
-                        // Backslashes and plus signs are escaped, "*" becomes ".*" and "?" becomes
-                        // ".?", and the result is wrapped in word boundaries; "*.jpg" becomes
-                        // "\b.*.jpg\b", which matches "Photo.JPG" because case is ignored.
+                        // Backslashes, dots and plus signs are escaped, "*" becomes ".*" and "?" becomes
+                        // ".?", and the result is anchored at both ends; "*.jpg" becomes
+                        // "^.*\.jpg$", which matches "Photo.JPG" because case is ignored. "*.*"
+                        // stands for every name, as in a file dialog.
+                        filter = filter.Replace("*.*", "*");
                         filter = filter.Replace("\\", "\\\\");
+                        filter = filter.Replace(".", "\\.");
                         filter = filter.Replace("*", ".*");
                         filter = filter.Replace("?", ".?");
                         filter = filter.Replace("+", "\\+");
-                        filter = @"\b" + filter + @"\b";
+                        filter = "^" + filter + "$";
 
-                        // With only word boundaries and no start or end anchors, the pattern may
-                        // match anywhere inside the name.
+                        // With start and end anchors, the pattern must match the whole name.
                         System.Text.RegularExpressions.Match m = System.Text.RegularExpressions.Regex.Match(pstrFile, filter, System.Text.RegularExpressions.RegexOptions.IgnoreCase);
                         if (m.Success)
                         {
