@@ -256,9 +256,10 @@ namespace selmevio.iPhoneExplorer
             string retMessage = "";
             foreach (string s in ss)
             {
-                if (s.Trim().EndsWith("SUCCEED") == false)
+                if (s.Trim() != "" && s.Trim().EndsWith("SUCCEED") == false)
                 {
-                    retMessage += s.Substring(0, s.IndexOf('\t')) + "\n\r";
+                    int tab = s.IndexOf('\t');
+                    retMessage += (tab >= 0 ? s.Substring(0, tab) : s) + "\n\r";
                 }
             }
 
@@ -289,6 +290,7 @@ namespace selmevio.iPhoneExplorer
             // Any result other than OK, including closing the form, is reported as Cancel. Either
             // way the shared instance is dropped.
             DialogResult d = Instance.ShowDialog();
+            instance.Dispose();
             if (d == DialogResult.OK)
             {
                  instance = null;
@@ -307,6 +309,7 @@ namespace selmevio.iPhoneExplorer
             Instance.PathList = pathlist;
 
             DialogResult d = Instance.ShowDialog();
+            instance.Dispose();
             if (d == DialogResult.OK)
             {
                 instance = null;
