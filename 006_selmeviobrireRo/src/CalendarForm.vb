@@ -390,7 +390,7 @@ Public Class CalendarForm
         Call SaveModify()
     End Sub
 
-    Private Sub CallHistoryForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub CalendarForm_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If mblnHasChanged = True OrElse mblnHasAddOrDel Then ' -- 当数据改变时，询问是否保存到手机中！
             Dim ds As System.Windows.Forms.DialogResult
             ds = MessageBox.Show(iResource.GetString("Message.IsSaveToPhone"), iResource.GetString("Message.Title.Info"), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button3)

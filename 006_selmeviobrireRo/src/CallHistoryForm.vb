@@ -283,7 +283,7 @@ Public Class CallHistoryForm
 #End Region
 
 #Region "列表排序"
-    Private Sub lvwFiles_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvwList.ColumnClick
+    Private Sub lvwList_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvwList.ColumnClick
         Me.ListViewSort(e.Column, sender)
     End Sub
 

@@ -732,7 +732,7 @@ Public Class EBookForm
         End Try
     End Function
 
-    Private Sub AddressSortPackForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub EBookForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not e.Cancel Then RemoveHandler MyiPhone.DataTransEvent, AddressOf MyiPhone_DataTransEvent
     End Sub
 

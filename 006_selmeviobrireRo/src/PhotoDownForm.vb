@@ -532,7 +532,7 @@ Public Class PhotoDownForm
         ClearTempFolder()
     End Sub
 
-    Private Sub EBookForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub PhotoDownForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Buttons keep a 12-pixel margin from the bottom-right corner. Next sits 30 pixels left of
         ' Cancel, Back sits 10 pixels left of Next, and Finish overlays Next.
         btnExit.Location = New Point(Me.ClientRectangle.Width - btnExit.Width - 12, Me.ClientRectangle.Height - 12 - btnExit.Height)

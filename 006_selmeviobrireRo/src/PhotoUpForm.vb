@@ -509,7 +509,7 @@ Public Class PhotoUpForm
         ClearTempFolder()
     End Sub
 
-    Private Sub EBookForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub PhotoUpForm_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Keeps the buttons anchored to the bottom-right corner with 12 px margins. Finish follows
         ' Next so the two always overlap.
         Me.btnExit.Location = New Point(Me.ClientRectangle.Width - Me.btnExit.Width - 12, Me.ClientRectangle.Height - 12 - Me.btnExit.Height)
