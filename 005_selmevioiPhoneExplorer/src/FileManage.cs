@@ -668,9 +668,9 @@ namespace selmevio.iPhoneExplorer
             {
                 string p = lvRemoteFile.Tag.ToString();
                 List<string> strs = new List<string>();
-                foreach (String abc in (String[])e.Data.GetData("FileDrop", true))
+                foreach (String droppedFile in (String[])e.Data.GetData("FileDrop", true))
                 {
-                    strs.Add(abc);
+                    strs.Add(droppedFile);
                 }
                 if (strs.Count > 0)
                 {

@@ -206,13 +206,13 @@ namespace selmevio.iPhoneExplorer
 
         private void SetAttributesToCheckBox(string Attribute)
         {
-            List<int> xx = ConvertAttributeStringToBinary(Attribute);
+            List<int> bits = ConvertAttributeStringToBinary(Attribute);
             // A list that doesn't hold nine bits leaves the boxes as they are.
-            if (xx.Count == CheckBoxList.Count)
+            if (bits.Count == CheckBoxList.Count)
             {
                 for (int i = 0; i < 9; i++)
                 {
-                    CheckBoxList[i].Checked = (xx[i] == 1);
+                    CheckBoxList[i].Checked = (bits[i] == 1);
                 }
             }
         }

@@ -112,7 +112,7 @@ Public Class PhoneNumberChooseForm
         Dim middle As String = String.Empty
         Dim first As String = String.Empty
         Dim key As String = String.Empty
-        Dim avar As String = String.Empty
+        Dim firstSort As String = String.Empty
         Dim partialName As String = String.Empty
         Dim listGroup As New Dictionary(Of String, List(Of KeyValuePair(Of Integer, PairObject)))
         listGroup.Clear()
@@ -124,7 +124,7 @@ Public Class PhoneNumberChooseForm
         ' Only the first load picks the contacts of Numbers; a re-sort leaves the chosen list as it is.
         Dim blnFirstLoad As Boolean = Me.lvwList.Items.Count = 0
         Me.lvwList.Items.Clear()
-        avar = ""
+        firstSort = ""
         lName = ""
         fName = ""
         Last = ""
@@ -135,7 +135,7 @@ Public Class PhoneNumberChooseForm
         tblName = GetABPersonName(True)
 
         For Each dr As System.Data.DataRow In tblName.Rows
-            avar = dr("FirstSort").ToString.Trim
+            firstSort = dr("FirstSort").ToString.Trim
             lName = dr("LastSort").ToString.Trim
             Last = dr("Last").ToString.Trim
             middle = dr("Middle").ToString.Trim
@@ -144,7 +144,7 @@ Public Class PhoneNumberChooseForm
             ' The first load passes mblnSort, which starts False, so contacts are first grouped by
             ' LastSort with the last name shown first.
             If orderbyFirstSort Then
-                key = GetFirstChar(avar)
+                key = GetFirstChar(firstSort)
                 fName = first
                 lName = Last
             Else

@@ -110,17 +110,17 @@ Partial Public Class RestoreForm
         lvwCustom.Items.Clear()
 
         If My.Computer.FileSystem.DirectoryExists(mstrRestorePath) Then
-            Dim istr As String
-            For Each [cstr] As String In My.Computer.FileSystem.GetDirectories(mstrRestorePath)
+            Dim folderPath As String
+            For Each backupFolder As String In My.Computer.FileSystem.GetDirectories(mstrRestorePath)
                 ' A trailing backslash is forced so the folder name always sits second from the
                 ' end after Split. For example, "...\Restore\bk1\" splits to end with "bk1" and
                 ' "", so index Length-2 gives "bk1".
-                istr = [cstr] & IIf([cstr].EndsWith("\"), "", "\")
+                folderPath = backupFolder & IIf(backupFolder.EndsWith("\"), "", "\")
 
                 ' Only subfolders containing a Config.ini count as backups. Any other folder is
                 ' left out of the list.
-                If My.Computer.FileSystem.FileExists(istr & "Config.ini") Then
-                    Dim strs() As String = istr.Split(New Char() {"\"c, IO.Path.DirectorySeparatorChar})
+                If My.Computer.FileSystem.FileExists(folderPath & "Config.ini") Then
+                    Dim strs() As String = folderPath.Split(New Char() {"\"c, IO.Path.DirectorySeparatorChar})
                     Dim str As String = strs(strs.Length - 2)
                     lvwList.Items.Add(str)
                 End If
@@ -302,8 +302,8 @@ Partial Public Class RestoreForm
         Dim strBackupItems As String = gIniClass.GetIniAllSection(strIniFile)
         ' The section names are split on the null character. Empty entries from the trailing nulls
         ' match no Case and add nothing.
-        Dim dimstrs() As String = strBackupItems.Split(New Char() {vbNullChar})
-        For Each astr As String In dimstrs
+        Dim backupItems() As String = strBackupItems.Split(New Char() {vbNullChar})
+        For Each astr As String In backupItems
             Dim itmItems As ListViewItem = Nothing
             ' Lower-casing makes section names match regardless of case in the file. The
             ' lower-cased form is what gets stored in Tag.
@@ -353,8 +353,8 @@ Partial Public Class RestoreForm
                     itmItems = lvwDefault.Items.Add(iResource.GetString("Backup.Item.Safari"))
                 Case "custom"
                     str = gIniClass.GetIniSectionAllKey(astr, strIniFile)
-                    Dim cunstomstrs() As String = str.Split(New Char() {vbNullChar})
-                    For Each ikey As String In cunstomstrs
+                    Dim customKeys() As String = str.Split(New Char() {vbNullChar})
+                    For Each ikey As String In customKeys
                         ' Empty pieces left by the null separators are skipped so they do not
                         ' become blank rows.
                         If Not ikey Is Nothing AndAlso ikey.Length > 0 Then

@@ -388,7 +388,7 @@ Public Class SendSMSForm
             Me.btn_send.Enabled = True
         End If
 
-        Dim icallman As String = String.Empty
+        Dim recipients As String = String.Empty
         Dim s As String = txt_To.Text
         Dim name As String = String.Empty
 
@@ -396,13 +396,13 @@ Public Class SendSMSForm
         For Each i As String In s.Split(",")
             name &= GetCallMan(i) & ","
         Next
-        icallman = name.TrimEnd(",")
+        recipients = name.TrimEnd(",")
         ' This keeps the title short. A 25-character list becomes its first 18 characters plus "
         ' ...".
-        If icallman.Length > 18 Then
-            icallman = icallman.Substring(0, 18) & " ..."
+        If recipients.Length > 18 Then
+            recipients = recipients.Substring(0, 18) & " ..."
         End If
-        Me.Text = icallman
+        Me.Text = recipients
     End Sub
 
     Private Sub txt_To_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_To.Enter

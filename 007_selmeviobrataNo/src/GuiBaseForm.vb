@@ -688,29 +688,29 @@ Public Class GuiBaseForm
     ''' the close box, so a form that draws its own caption buttons keeps them uncovered.
     ''' </summary>
     Private Sub SetButtonLoacation()
-        Dim diwei As New Point
-        Dim zuobiao As Integer
-        zuobiao = Me.Width - 10
+        Dim buttonLocation As New Point
+        Dim buttonLeft As Integer
+        buttonLeft = Me.Width - 10
         If Me.m_bCloseBox = True Then
-            zuobiao = zuobiao - Me.btn_close.Width
-            diwei = New Point(zuobiao, 0)
-            Me.btn_close.Location = diwei
+            buttonLeft = buttonLeft - Me.btn_close.Width
+            buttonLocation = New Point(buttonLeft, 0)
+            Me.btn_close.Location = buttonLocation
             Me.btn_close.Visible = True
         Else
             Me.btn_close.Visible = False
         End If
         If Me.m_bCloseBox AndAlso Me.MaximizeBox = True Then
-            zuobiao = zuobiao - Me.btn_maximize.Width
-            diwei = New Point(zuobiao, 0)
-            Me.btn_maximize.Location = diwei
+            buttonLeft = buttonLeft - Me.btn_maximize.Width
+            buttonLocation = New Point(buttonLeft, 0)
+            Me.btn_maximize.Location = buttonLocation
             Me.btn_maximize.Visible = True
         Else
             Me.btn_maximize.Visible = False
         End If
         If Me.m_bCloseBox AndAlso MinimizeBox Then
-            zuobiao = zuobiao - Me.btn_minimize.Width
-            diwei = New Point(zuobiao, 0)
-            Me.btn_minimize.Location = diwei
+            buttonLeft = buttonLeft - Me.btn_minimize.Width
+            buttonLocation = New Point(buttonLeft, 0)
+            Me.btn_minimize.Location = buttonLocation
             Me.btn_minimize.Visible = True
         Else
             Me.btn_minimize.Visible = False

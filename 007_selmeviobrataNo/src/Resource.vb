@@ -392,32 +392,32 @@ Public Class Resource
     ''' </summary>
     Private Function RunWhenStart(ByVal Started As Boolean, ByVal name As String, ByVal path As String) As Boolean
         Dim im As RegistryKey
-        Dim rook As RegistryKey
+        Dim runKey As RegistryKey
 
         im = Registry.LocalMachine
-        rook = im.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
+        runKey = im.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
 
         If Started = True Then
             Try
 
-                rook.SetValue(name, path)
+                runKey.SetValue(name, path)
 
                 im.Close()
 
             Catch Ex As Exception
                 Return False
             Finally
-                rook.Close()
+                runKey.Close()
             End Try
         Else
             Try
-                rook.DeleteValue(name)
+                runKey.DeleteValue(name)
 
                 im.Close()
             Catch Ex As Exception
                 Return False
             Finally
-                rook.Close()
+                runKey.Close()
             End Try
         End If
         Return True

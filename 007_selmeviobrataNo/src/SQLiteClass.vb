@@ -108,19 +108,19 @@ Public Class SQLiteClass
     ''' <remarks>当返回Reader时,需要自己关闭Reader</remarks>
     Public Shared Function ExecuteReader(ByVal pstrSQL As String, ByVal pobjConn As SQLiteConnection, Optional ByRef pstrErrMsg As String = "") As System.Data.IDataReader
         ' Returns Nothing on failure, with the message in pstrErrMsg.
-        Dim mPobjReder As IDataReader = Nothing
+        Dim objReader As IDataReader = Nothing
         Dim objComm As SQLiteCommand = Nothing
         Try
             objComm = pobjConn.CreateCommand
             objComm.CommandText = pstrSQL
-            mPobjReder = objComm.ExecuteReader
+            objReader = objComm.ExecuteReader
         Catch ex As Exception
             pstrErrMsg = ex.Message
-            mPobjReder = Nothing
+            objReader = Nothing
         Finally
             If objComm IsNot Nothing Then objComm.Dispose()
         End Try
-        Return mPobjReder
+        Return objReader
     End Function
 #End Region
 

@@ -107,11 +107,11 @@ Public Class WMMessager
         Select Case m.Msg
             Case Win32.WM_COPYDATA
 
-                Dim mystr As COPYDATASTRUCT = New COPYDATASTRUCT
-                mystr = DirectCast(m.GetLParam(mystr.GetType()), COPYDATASTRUCT)
+                Dim copyData As COPYDATASTRUCT = New COPYDATASTRUCT
+                copyData = DirectCast(m.GetLParam(copyData.GetType()), COPYDATASTRUCT)
                 ' wParam of WM_COPYDATA carries the sender's handle, which is reported as
                 ' WinHandle.
-                Me.MessageNotify(m.WParam.ToInt32(), mystr.lpData)
+                Me.MessageNotify(m.WParam.ToInt32(), copyData.lpData)
         End Select
 
     End Sub
