@@ -800,7 +800,7 @@ namespace selmevio.iPhoneExplorer
             // download on the root, which is why the delete branch can use CurrentNode.Parent.
             ToolStripMenuItem tsi = (ToolStripMenuItem)sender;
             TreeNode CurrentNode = remoteFoldTree.SelectedNode;
-            switch (tsi.Name.ToString())
+            switch (tsi.Name)
             {
                 case "prtCreateFolder":
                     CreateFolder();
@@ -1084,7 +1084,7 @@ namespace selmevio.iPhoneExplorer
             // first selected row that is not "..".
             ToolStripMenuItem tsi = (ToolStripMenuItem)sender;
             TreeNode CurrentNode = remoteFoldTree.SelectedNode;
-            switch (tsi.Name.ToString())
+            switch (tsi.Name)
             {
                 case "prfCreateFolder":
                     //创建文件夹
@@ -1598,7 +1598,7 @@ namespace selmevio.iPhoneExplorer
             // context menu and keyboard shortcuts.
             ToolStripMenuItem tsi = (ToolStripMenuItem)sender;
 
-            switch (tsi.Name.ToString())
+            switch (tsi.Name)
             {
                 #region 菜单 - 编辑 - X
                 case "FileMenu_Edit_ReName":
@@ -1668,7 +1668,7 @@ namespace selmevio.iPhoneExplorer
             // Handles File menu commands by item Name; closing still passes through
             // FileManage_FormClosing.
             ToolStripMenuItem tsi = (ToolStripMenuItem)sender;
-            switch (tsi.Name.ToString())
+            switch (tsi.Name)
             {
                 #region 菜单 - 文件 - X
                 case "FileMenu_File_Close":

@@ -261,9 +261,7 @@ Public Class AppFormEx
     ''' <remarks></remarks>
     Private Function GetPhoneData() As String
         Dim post As String = "utpversion={0}&cmd={1}&source={2}&sourceversion={3}&phone={4}&iccid={5}&fwversion={6}&return={7}&charset={8}"
-        Dim result As String
-        result = String.Format(post, "1.0.0", "checkupdate", "iphonepcsuite", My.Application.Info.Version.ToString(4), "iphone", Me.MyiPhone.ICCID, Me.MyiPhone.Version, "none", "utf-8")
-        Return result
+        Return String.Format(post, "1.0.0", "checkupdate", "iphonepcsuite", My.Application.Info.Version.ToString(4), "iphone", Me.MyiPhone.ICCID, Me.MyiPhone.Version, "none", "utf-8")
     End Function
     Private Function GetSoftInfo() As String
         Dim index As Integer

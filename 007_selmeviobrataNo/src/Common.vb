@@ -101,11 +101,10 @@ Public Module Common
 
         Dim fs As New FileStream(filePath, FileMode.Open, FileAccess.Read)
         Dim md5 As New MD5CryptoServiceProvider
-        Dim by As Byte() = md5.ComputeHash(fs)
+        Dim hashBytes As Byte() = md5.ComputeHash(fs)
         fs.Close()
-        Dim db6 As String = Convert.ToBase64String(by)
 
-        Return db6
+        Return Convert.ToBase64String(hashBytes)
     End Function
 
 End Module

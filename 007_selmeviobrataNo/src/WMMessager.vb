@@ -107,8 +107,7 @@ Public Class WMMessager
         Select Case m.Msg
             Case Win32.WM_COPYDATA
 
-                Dim copyData As COPYDATASTRUCT = New COPYDATASTRUCT
-                copyData = DirectCast(m.GetLParam(copyData.GetType()), COPYDATASTRUCT)
+                Dim copyData As COPYDATASTRUCT = DirectCast(m.GetLParam(GetType(COPYDATASTRUCT)), COPYDATASTRUCT)
                 ' wParam of WM_COPYDATA carries the sender's handle, which is reported as
                 ' WinHandle.
                 Me.MessageNotify(m.WParam.ToInt32(), copyData.lpData)
