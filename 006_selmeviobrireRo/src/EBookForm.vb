@@ -152,8 +152,6 @@ Public Class EBookForm
     Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Me.mblnAllowClose = False AndAlso MessageBox.Show(iResource.GetString("Ebook.Message.IsLeave"), iResource.GetString("Message.Title.Info"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
             e.Cancel = True
-            RemoveHandler MyiPhone.DataTransEvent, AddressOf MyiPhone_DataTransEvent
-            AddHandler MyiPhone.DataTransEvent, AddressOf MyiPhone_DataTransEvent
         End If
     End Sub
 
@@ -732,6 +730,8 @@ Public Class EBookForm
         End Try
     End Function
 
+    ' Handlers run in the order they are declared, so MainForm_FormClosing has already decided
+    ' e.Cancel here.
     Private Sub EBookForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not e.Cancel Then RemoveHandler MyiPhone.DataTransEvent, AddressOf MyiPhone_DataTransEvent
     End Sub
