@@ -279,7 +279,6 @@ Public Class PhotoUpForm
             objOldControl.Dispose()
             If objOldImage IsNot Nothing Then objOldImage.Dispose()
         Loop
-        Me.FlowLayoutPanel1.Controls.Clear()
 
         Dim intSearchOption As Microsoft.VisualBasic.FileIO.SearchOption
         intSearchOption = IIf(Me.chkSubFolder.Checked, FileIO.SearchOption.SearchAllSubDirectories, FileIO.SearchOption.SearchTopLevelOnly)
