@@ -64,8 +64,6 @@ Public Module Common
             End If
         End If
 
-        fileStream1.Close()
-        fileStream2.Close()
         End Using
         End Using
 
