@@ -62,8 +62,8 @@ namespace selmevio.iPhoneExplorer
         private IDataObject dataobj;
         /// <summary>
         /// Records that the current drag started in the list view so lvRemoteFile_DragEnter can
-        /// refuse a drop of the list onto itself; it is cleared once a drag out of the window
-        /// completes.
+        /// refuse a drop of the list onto itself; it is cleared once the drag ends, wherever it
+        /// ends.
         /// </summary>
         private Control DropBeginer;
 
@@ -536,7 +536,7 @@ namespace selmevio.iPhoneExplorer
 
             // Every non-root folder gets a ".." row first. The selection helpers and the
             // select-all commands recognise it by that text and skip it.
-            if (thisNode.Parent != null)
+            if (loadlistview && thisNode.Parent != null)
             {
                 ListViewItem x = lvRemoteFile.Items.Add("..", "up_folder");
                 // The assignment inside the argument evaluates to the string "", so the string
@@ -547,7 +547,8 @@ namespace selmevio.iPhoneExplorer
             }
 
             // The list remembers which phone folder it currently shows.
-            lvRemoteFile.Tag = itemPath;
+            if (loadlistview)
+                lvRemoteFile.Tag = itemPath;
 
             foreach (string folder in myPhone.GetDirectories(itemPath))
             {
@@ -644,11 +645,11 @@ namespace selmevio.iPhoneExplorer
             if (e.Node.Text != "loading")
             {
                 // Expanding a node that is not selected fetches its children to replace the
-                // placeholder, which also refills the list with that folder's contents; a selected
-                // node was already loaded when it was selected.
+                // placeholder; the list keeps showing the selected folder, which the list
+                // operations work in. A selected node was already loaded when it was selected.
                 if (!e.Node.IsSelected)
                 {
-                    ShowiPhoneFiles(e.Node, e.Node.Tag.ToString());
+                    ShowiPhoneFiles(e.Node, e.Node.Tag.ToString(), false);
                 }
             }
         }
@@ -725,6 +726,7 @@ namespace selmevio.iPhoneExplorer
                 }
                 dataobj = new DataObject("FileDrop", strs.ToArray());
                 DoDragDrop(dataobj, DragDropEffects.Move);
+                DropBeginer = null;
             }
 
         }
@@ -937,7 +939,8 @@ namespace selmevio.iPhoneExplorer
             string newPath = remoteFoldTree.SelectedNode.Parent.Name + "/" + rename;
             // On a clash this method shows a message and cancels the edit itself, yet it still
             // returns the label, so the caller leaves the already cancelled edit alone. On success
-            // the node's Tag and Name take the new path, so later loads and lookups use it.
+            // the node's Tag and Name take the new path, and its subfolders and the list are
+            // reloaded under it, so later loads and lookups use it.
             if (myPhone.Exists(newPath))
             {
                 MessageBox.Show(this, PublicClass.iResource.GetString("FileManage.Message.UpdateFailureNameExit"),
@@ -950,6 +953,7 @@ namespace selmevio.iPhoneExplorer
                 myPhone.Rename(oldFullName, newPath);
 
                 remoteFoldTree.SelectedNode.Tag = remoteFoldTree.SelectedNode.Name = newPath;
+                ShowiPhoneFiles(remoteFoldTree.SelectedNode, newPath);
             }
             return rename;
         }
@@ -2073,6 +2077,7 @@ namespace selmevio.iPhoneExplorer
                 pnlProgress.BringToFront();
                 // yes is true because the folder is brand new, so no overwrite prompt can
                 // interrupt the drag.
+                FullYesAll = cancelTransEvent = false;
                 MutiDownloadFile(downFiles, localpath, true);
                 pnlProgress.Visible = false;
                 object data = dataobj.GetData("FileDrop");

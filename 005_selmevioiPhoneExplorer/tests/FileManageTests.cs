@@ -97,6 +97,13 @@ public class FileManageTests : IDisposable
         ListViewItem big = List.Items["/var/root/Media/Docs/big.txt"];
         Assert.Equal(new[] { "big.txt", "4.88KB", "File" }, big.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(s => s.Text));
         Assert.Equal("Folder", List.Items["/var/root/Media/Docs/Sub"].SubItems[2].Text);
+        // Expanding a folder that is not selected leaves the list on the selected one.
+        fm.GotoiPhonePath("/var/root/Media");
+        string[] media = Rows;
+        TreeNode docs = Tree.SelectedNode.Nodes["/var/root/Media/Docs"];
+        docs.Expand();
+        Assert.Equal("Sub", docs.Nodes[0].Text);
+        Assert.Equal(media, Rows);
     }
 
     [Fact]
@@ -231,6 +238,15 @@ public class FileManageTests : IDisposable
         Assert.False(File.Exists(Phone + "/var/root/Media/Docs/old.txt"));
         Assert.Equal("/var/root/Media/Docs/renamed.txt", List.SelectedItems[0].Name);
         File.Delete(Phone + "/var/root/Media/Docs/renamed.txt");
+        // A renamed tree folder's loaded subfolders open under the new name.
+        Directory.CreateDirectory(Phone + "/var/root/Media/Old/Inner");
+        File.WriteAllText(Phone + "/var/root/Media/Old/Inner/x.txt", "x");
+        fm.GotoiPhonePath("/var/root/Media/Old");
+        Call(fm, "remoteFoldTree_AfterLabelEdit", Tree, new NodeLabelEditEventArgs(Tree.SelectedNode, "New"));
+        Assert.True(File.Exists(Phone + "/var/root/Media/New/Inner/x.txt"));
+        Tree.SelectedNode = Tree.SelectedNode.Nodes[0];
+        Assert.Equal(new[] { "..", "x.txt" }, Rows);
+        Directory.Delete(Phone + "/var/root/Media/New", true);
     }
 
     [Fact]
