@@ -316,7 +316,8 @@ Public Class AppFormEx
                     Http.DownLoadFile(url, path, pgbSingle)
                     If My.Computer.FileSystem.FileExists(path) Then
                         lblSingleProgress.Text = iResource.GetString("WebRes.BeginUpdate") & fileName
-                        If UnInstallPxl(path) Then
+                        ' The site names the package file after its bundle identifier, which the uninstall request takes.
+                        If UnInstallPxl(IO.Path.GetFileNameWithoutExtension(fileName)) Then
                             lblSingleProgress.Text = iResource.GetString("WebRes.BeginInstall") & fileName
                             If InstallPxl(path) Then
                                 lblSingleProgress.Text = iResource.GetString("WebRes.FinishInstallRestart")

@@ -117,6 +117,8 @@ Public Class DeviceTests
                 Assert.True(e.Cancel)
             Next
             Assert.Equal(New String() {"Hello 1.1", "Notes 1.0"}, Texts(lvwList, 0, 1).OrderBy(Function(s) s).ToArray)
+            ' The update first removes the old package by its bundle identifier.
+            Assert.Contains("PXL uninstall com.example.hello", File.ReadAllText(PhoneFolder & ".log"))
 
             ' Uninstall the selected one through the drop folder.
             lvwList.SelectedItems.Clear()
