@@ -132,7 +132,7 @@ Public Class PhoneNumberChooseForm
         first = ""
         key = ""
         partialName = ""
-        tblName = GetABPersonName(True)
+        tblName = GetABPersonName(orderbyFirstSort)
 
         For Each dr As System.Data.DataRow In tblName.Rows
             firstSort = dr("FirstSort").ToString.Trim

@@ -110,9 +110,14 @@ Public Class MessagesTests
     Public Sub M3_PhoneNumberChoose_GroupsFindsByPinyinInitialsAndReturnsNumbers()
         Dim f As New PhoneNumberChooseForm(NewPhone(), MyPCSuite.MyResource)
         f.Numbers = "5551234"
+        Query(Library & "AddressBook/AddressBook.sqlitedb", "insert into ABPerson(ROWID, First, Last, FirstSort, LastSort) values (6, 'Zed', 'Sa', 'Zed', 'Sa')")
+        Query(Library & "AddressBook/AddressBook.sqlitedb", "insert into ABMultiValue values (6, 3, '5550000')")
+        File.Delete(gstrTempFolder.Replace("\", "/") & "AddressBook.sqlitedb")
         Shown(f)
         Dim lvw As ListView = Ctl(f, "lvwList")
         Assert.Equal("S", lvw.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "5551234").Group.Name)
+        ' Within a last-name group the contacts follow their last names.
+        Assert.Equal(New String() {"Sa Zed", "Smith John"}, lvw.Items.Cast(Of ListViewItem).Where(Function(i) i.Group.Name = "S").Select(Function(i) i.Text).ToArray)
         Assert.Equal(New String() {"5551234"}, Texts(Ctl(f, "lvwSelect"), 1))
 
         Ctl(f, "txt_Search").Text = "zs"
