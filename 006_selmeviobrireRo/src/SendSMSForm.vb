@@ -211,6 +211,8 @@ Public Class SendSMSForm
     Private Sub btn_send_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_send.Click
         Dim to_nums() As String
         Dim to_nums_string As String = PublicModule.NumberFormat(txt_To.Text.Trim)
+        ' A number given twice is sent to once, as its reports would share one file name.
+        to_nums_string = String.Join(",", to_nums_string.Split(",").Distinct())
         ' Empty entries still count. "a,b," gives three entries, so three reports are awaited.
         to_nums = to_nums_string.Split(",")
         ' The "N" GUID format is 32 hex digits with no dots or hyphens. So the request name has
@@ -239,9 +241,9 @@ Public Class SendSMSForm
 
             ' ready send sms
             Dim numOfSend As Integer = 0
-            ' This loop ends only when the count of ".S" and ".F" reports reaches the number of
-            ' comma-separated entries in to_nums. Failures count too, so the loop waits for one
-            ' report per entry.
+            ' This loop ends when the count of ".S" and ".F" reports reaches the number of
+            ' comma-separated entries in to_nums, or when the phone is gone. Failures count too, so
+            ' the loop waits for one report per entry.
             Do
                 For Each f As String In MyiPhone.GetFiles(mstrSendSmsPath)
                     If f.StartsWith(filename & ".") Then
@@ -282,7 +284,7 @@ Public Class SendSMSForm
                 Next
                 System.Threading.Thread.Sleep(100)
                 System.Windows.Forms.Application.DoEvents()
-            Loop While numOfSend < to_nums.Length
+            Loop While numOfSend < to_nums.Length AndAlso MyiPhone.IsConnected
             Me.lbl_Info.Text = iResource.GetString("SendSMS.Button.PersonSendTo")
             Me.txt_To.Visible = True
             Me.btn_add.Visible = True
@@ -292,9 +294,9 @@ Public Class SendSMSForm
             If notSend.Length > 0 Then
                 MessageBox.Show(iResource.GetString("SendSMS.Message.ErrorPhoneNums") & vbCrLf & vbCrLf & notSend, _
                 iResource.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-            Else
-                ' The message is cleared only when every entry succeeded, so a failed send can be
-                ' retried with the same text.
+            ElseIf numOfSend = to_nums.Length Then
+                ' The message is cleared only when every entry succeeded, so a failed or cut-off
+                ' send can be retried with the same text.
                 txt_SMS.Text = ""
             End If
         End If
