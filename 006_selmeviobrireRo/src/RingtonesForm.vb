@@ -47,7 +47,7 @@ Public Class RingtonesForm
             .BringToFront()
         End With
 
-        Me.btn_Check.Enabled = (Not (Val(Replace(Me.MyiPhone.Version, ".", "")) <= 102))
+        Me.btn_Check.Enabled = (Not (New Version(Me.MyiPhone.Version) <= New Version(1, 0, 2)))
 
         Me.Text = Me.iResource.GetString("Ringtone.Text")
         Me.LoadList()
@@ -174,7 +174,7 @@ Public Class RingtonesForm
                     besweet = gstrAppFolder & "Codes\besweet.exe"
                     faac = gstrAppFolder & "Codes\faac.exe"
 
-                    If (Val(Me.MyiPhone.Version.Replace(".", "")) > 102 AndAlso ext = ".mp3") OrElse ext = ".wav" Then
+                    If (New Version(Me.MyiPhone.Version) > New Version(1, 0, 2) AndAlso ext = ".mp3") OrElse ext = ".wav" Then
                         If Not My.Computer.FileSystem.FileExists(besweet) OrElse Not My.Computer.FileSystem.FileExists(faac) Then
                             MessageBox.Show(Me.iResource.GetString("Ringtone.Message.Alert"), Me.iResource.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Information)
                             GoTo EndDeal
@@ -182,7 +182,7 @@ Public Class RingtonesForm
                     End If
 
 
-                    If Val(Me.MyiPhone.Version.Replace(".", "")) > 102 AndAlso ext = ".mp3" Then
+                    If New Version(Me.MyiPhone.Version) > New Version(1, 0, 2) AndAlso ext = ".mp3" Then
                         Dim wavName As String = gstrTempFolder & CustomName & ".wav"
                         MyWaitForm.SetStatusText(Me.iResource.GetString("Ringtone.WaitFormInfo1"))
                         With New Process
@@ -253,7 +253,7 @@ Public Class RingtonesForm
                     End If
 
 
-                    If Val(Me.MyiPhone.Version.Replace(".", "")) > 102 Then
+                    If New Version(Me.MyiPhone.Version) > New Version(1, 0, 2) Then
                         ext = ".m4r"
                     End If
 

@@ -135,7 +135,9 @@ Namespace selmevio.iPhone
 
         Public ReadOnly Property VersionNumber As Integer
             Get
-                Return CInt(Version.Replace(".", ""))
+                ' 1.1.3 gives 113 and 2.0 gives 200, so two-part versions compare right.
+                Dim v As New System.Version(Version)
+                Return v.Major * 100 + v.Minor * 10 + Math.Max(v.Build, 0)
             End Get
         End Property
 
