@@ -321,11 +321,11 @@ Public Class GuiBaseForm
                     ElseIf Me.m_GuiPositionData.Height1 = 0 OrElse Me.m_GuiPositionData.Height2 = 0 Then
                         '左中右
                         '绘制第一列
-                        g.DrawImage(Me.m_GuiBackground, New Rectangle(0, 0, Me.m_GuiPositionData.Width1, Me.m_GuiPositionData.Height1), New Rectangle(0, 0, Me.m_GuiPositionData.Width1, Me.m_GuiPositionData.Height1), GraphicsUnit.Pixel)
+                        g.DrawImage(Me.m_GuiBackground, New Rectangle(0, 0, Me.m_GuiPositionData.Width1, Me.ClientRectangle.Height), New Rectangle(0, 0, Me.m_GuiPositionData.Width1, Me.m_GuiBackground.Height), GraphicsUnit.Pixel)
                         '绘制第二列
-                        g.DrawImage(Me.m_GuiBackground, New Rectangle(Me.m_GuiPositionData.Width1, 0, Me.ClientRectangle.Width - (Me.m_GuiPositionData.Width1 + Me.m_GuiPositionData.Width2), Me.m_GuiPositionData.Height1), New Rectangle(Me.m_GuiPositionData.Width1, 0, Me.m_GuiBackground.Width - (Me.m_GuiPositionData.Width1 + Me.m_GuiPositionData.Width2), Me.m_GuiPositionData.Height1), GraphicsUnit.Pixel)
+                        g.DrawImage(Me.m_GuiBackground, New Rectangle(Me.m_GuiPositionData.Width1, 0, Me.ClientRectangle.Width - (Me.m_GuiPositionData.Width1 + Me.m_GuiPositionData.Width2), Me.ClientRectangle.Height), New Rectangle(Me.m_GuiPositionData.Width1, 0, Me.m_GuiBackground.Width - (Me.m_GuiPositionData.Width1 + Me.m_GuiPositionData.Width2), Me.m_GuiBackground.Height), GraphicsUnit.Pixel)
                         '绘制第三列
-                        g.DrawImage(Me.m_GuiBackground, New Rectangle(Me.ClientRectangle.Width - Me.m_GuiPositionData.Width2, 0, Me.m_GuiPositionData.Width2, Me.m_GuiPositionData.Height1), New Rectangle(Me.m_GuiBackground.Width - Me.m_GuiPositionData.Width2, 0, Me.m_GuiPositionData.Width2, Me.m_GuiPositionData.Height1), GraphicsUnit.Pixel)
+                        g.DrawImage(Me.m_GuiBackground, New Rectangle(Me.ClientRectangle.Width - Me.m_GuiPositionData.Width2, 0, Me.m_GuiPositionData.Width2, Me.ClientRectangle.Height), New Rectangle(Me.m_GuiBackground.Width - Me.m_GuiPositionData.Width2, 0, Me.m_GuiPositionData.Width2, Me.m_GuiBackground.Height), GraphicsUnit.Pixel)
 
                     Else '3 * 3
                         '绘制第一行

@@ -93,6 +93,12 @@ Public Class FormTests
                 f.DrawToBitmap(bmp, New Rectangle(0, 0, 400, 300))
                 Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(200, 150).ToArgb())
             End Using
+            ' A left, middle and right skin fills the whole height too.
+            f.ndGuiPositionData = "5,0,5,0"
+            Using bmp As New Bitmap(400, 300)
+                f.DrawToBitmap(bmp, New Rectangle(0, 0, 400, 300))
+                Assert.Equal(Color.Red.ToArgb(), bmp.GetPixel(200, 150).ToArgb())
+            End Using
 
             Dim leave As Bitmap = Solid(Color.Blue), hover As Bitmap = Solid(Color.Green), down As Bitmap = Solid(Color.Black)
             f.BtnOK.MouseLeaveImage = leave
