@@ -58,6 +58,8 @@ Public Class OutLookSyncHelper
 			Dim con As New ContactDTO
 
 			Dim oItem As Object = folder.Items(c)
+			' Only contacts (Outlook's class 40) are read; a distribution list has none of their fields.
+			If oItem.[Class] <> 40 Then Continue For
 
 			Dim cp As New PersonDTO
 			' The folder name becomes GroupName, including the default folder's own name.
@@ -947,7 +949,7 @@ jMyNextMyNext:
 		If folder.Items.Count > 0 Then
 			For i As Integer = 1 To folder.Items.Count
 				Dim item As Object = folder.Items(i)
-				If item.FirstName.ToLower = firstName.ToLower AndAlso item.MiddleName.ToLower = middleName.ToLower AndAlso item.LastName.ToLower = lastName.ToLower Then
+				If item.[Class] = 40 AndAlso item.FirstName.ToLower = firstName.ToLower AndAlso item.MiddleName.ToLower = middleName.ToLower AndAlso item.LastName.ToLower = lastName.ToLower Then
 					itemList.Add(item)
 				End If
 			Next

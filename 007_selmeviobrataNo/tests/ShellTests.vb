@@ -10,6 +10,8 @@ Public Class ShellTests
     <Fact>
     Public Sub OutlookContacts_SaveReportsProgressAndConflicts_AndLoadBack()
         Environment.SetEnvironmentVariable("SELMEVIO_OUTLOOK", Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml"))
+        ' A distribution list in the group's folder is neither matched nor loaded.
+        File.WriteAllText(Environment.GetEnvironmentVariable("SELMEVIO_OUTLOOK"), "<Outlook><Folder Name=""Contacts"" Type=""10""><Folder Name=""Friends"" Type=""10""><Item Class=""DistListItem""><DLName>Team</DLName></Item></Folder></Folder></Outlook>")
         Dim progress As New List(Of Integer)
         Dim first As New OutLookSyncHelper
         AddHandler first.OnProgress, Sub(s, e) progress.Add(e.Current)

@@ -1,7 +1,7 @@
 ' Stand-in for Outlook's automation objects (ProgId "Outlook.Application"), a host program that isn't here.
 ' VB's CreateObject("Outlook.Application") finds Application by its ProgId among the assemblies of the
 ' application folder. Only what the suite calls is here: the MAPI namespace, the default contacts (10) and
-' calendar (9) folders, subfolders, contact and appointment items. Every Save writes all folders to one XML
+' calendar (9) folders, subfolders, contact, distribution list and appointment items. Every Save writes all folders to one XML
 ' file, named by the environment variable SELMEVIO_OUTLOOK (default: Outlook.xml in the user's local
 ' application data folder, under selmevio), and each new Application loads it back.
 
@@ -178,6 +178,13 @@ Namespace Outlook
         Public Property LastModificationTime As Date = Date.Now
         Public Property Body As String = ""
 
+        ''' <summary>Outlook's object class: 26 appointment, 40 contact, 69 distribution list.</summary>
+        Public ReadOnly Property [Class] As Integer
+            Get
+                Return If(TypeOf Me Is AppointmentItem, 26, If(TypeOf Me Is ContactItem, 40, 69))
+            End Get
+        End Property
+
         Public Sub Save()
             LastModificationTime = Date.Now
             ' Outlook reads an unset text back as "", never Nothing.
@@ -198,7 +205,7 @@ Namespace Outlook
         End Function
 
         Friend Shared Function FromXml(ByVal x As XElement, ByVal folder As MAPIFolder) As OutlookItem
-            Dim item As OutlookItem = If(x.@Class = "AppointmentItem", CType(New AppointmentItem, OutlookItem), New ContactItem)
+            Dim item As OutlookItem = If(x.@Class = "AppointmentItem", CType(New AppointmentItem, OutlookItem), If(x.@Class = "DistListItem", New DistListItem, New ContactItem))
             item.Parent = folder
             For Each p As PropertyInfo In item.Fields()
                 Dim v As XElement = x.Element(p.Name)
@@ -222,6 +229,14 @@ Namespace Outlook
         Public Property Start As Date = Date.Now
         Public Property [End] As Date = Date.Now
         Public Property AllDayEvent As Boolean
+
+    End Class
+
+    ''' <summary>A distribution list, which can lie among the contacts.</summary>
+    Public Class DistListItem
+        Inherits OutlookItem
+
+        Public Property DLName As String = ""
 
     End Class
 
