@@ -43,9 +43,18 @@ namespace selmevio.altaVex
         private List<CommonMhod> stringDetails = new List<CommonMhod>();
         private List<ItemBase> otherDetails = new List<ItemBase>();
         /// <summary>
-        /// 获取该播放列表的名称
+        /// 获取或设置该播放列表的名称
         /// </summary>
-        public string PlaylistName { get { return nameRecord.Value; } }
+        public string PlaylistName
+        {
+            get { return nameRecord.Value; }
+            // A new playlist has no name record yet; naming it creates one.
+            set
+            {
+                if (nameRecord == null) nameRecord = new CommonMhod(IsBE);
+                nameRecord.Value = value;
+            }
+        }
         /// <summary>
         /// Items wraps this list in a new read-only view on every call; the view follows later
         /// changes but cannot change the list.
