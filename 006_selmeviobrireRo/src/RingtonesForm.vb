@@ -47,7 +47,7 @@ Public Class RingtonesForm
             .BringToFront()
         End With
 
-        Me.btn_Check.Enabled = (Not (New Version(Me.MyiPhone.Version) <= New Version(1, 0, 2)))
+        Me.btn_Check.Enabled = (Not (Me.MyiPhone.VersionNumber <= 102))
 
         Me.Text = Me.iResource.GetString("Ringtone.Text")
         Me.LoadList()
@@ -174,7 +174,7 @@ Public Class RingtonesForm
                     besweet = gstrAppFolder & "Codes\besweet.exe"
                     faac = gstrAppFolder & "Codes\faac.exe"
 
-                    If (New Version(Me.MyiPhone.Version) > New Version(1, 0, 2) AndAlso ext = ".mp3") OrElse ext = ".wav" Then
+                    If (Me.MyiPhone.VersionNumber > 102 AndAlso ext = ".mp3") OrElse ext = ".wav" Then
                         If Not My.Computer.FileSystem.FileExists(besweet) OrElse Not My.Computer.FileSystem.FileExists(faac) Then
                             MessageBox.Show(Me.iResource.GetString("Ringtone.Message.Alert"), Me.iResource.GetString("Message.Title.Info"), MessageBoxButtons.OK, MessageBoxIcon.Information)
                             GoTo EndDeal
@@ -182,7 +182,7 @@ Public Class RingtonesForm
                     End If
 
 
-                    If New Version(Me.MyiPhone.Version) > New Version(1, 0, 2) AndAlso ext = ".mp3" Then
+                    If Me.MyiPhone.VersionNumber > 102 AndAlso ext = ".mp3" Then
                         Dim wavName As String = gstrTempFolder & CustomName & ".wav"
                         MyWaitForm.SetStatusText(Me.iResource.GetString("Ringtone.WaitFormInfo1"))
                         With New Process
@@ -253,7 +253,7 @@ Public Class RingtonesForm
                     End If
 
 
-                    If New Version(Me.MyiPhone.Version) > New Version(1, 0, 2) Then
+                    If Me.MyiPhone.VersionNumber > 102 Then
                         ext = ".m4r"
                     End If
 
